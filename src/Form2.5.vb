@@ -249,7 +249,7 @@ Partial Public Class Form2
 
         AddHandler chart.MouseMove, AddressOf chart_MouseMove
         AddHandler chart.MouseDown, AddressOf Chartzoom_and_value
-        AddHandler chart.Click, AddressOf chart_Click
+        AddHandler chart.Click, AddressOf Rightmouse_onchart
         AddHandler chart.KeyDown, AddressOf chartKeyDown
         AddHandler chart.KeyUp, AddressOf chartKeyUp
 
@@ -458,7 +458,7 @@ Partial Public Class Form2
             newlabel.BackColor = cont.ForeColor
             newlabel.ForeColor = newlabel.BackColor
 
-            AddHandler newlabel.Click, AddressOf Labels_colorclick
+            AddHandler newlabel.Click, AddressOf Rightmouse_legend
             cont.BackColor = Color.Silver
             cont.ForeColor = Color.Black
             cont.Left += 20

@@ -1,0 +1,133 @@
+Imports System.Reflection
+Imports System.Threading
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Starts the program once, as a user starts it (its own Main, on a UI thread of its own, in a
+''' working folder that holds the tool stand-ins), and lets the tests act on its windows there.
+''' Default form instances belong to the UI thread, so every look at a form goes through Run.
+''' </summary>
+Public Module Ui
+    Public ReadOnly Root As String = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", ".."))
+    Public ReadOnly Data As String = Path.Combine(Root, "tests", "data")
+    Public Work As String
+    Private ui_thread As Thread
+    Private anchor As Control
+
+    Public Sub Start()
+        If ui_thread IsNot Nothing Then Return
+        Work = Path.Combine(Path.GetTempPath(), "app-tests-" & Process.GetCurrentProcess.Id)
+        Directory.CreateDirectory(Work)
+        Dim stubs As String = Path.Combine(Root, "stubs")
+        For Each f In {"muscle.exe", "blastn.exe", "makeblastdb.exe"}
+            File.Copy(Path.Combine(stubs, f), Path.Combine(Work, f), True)
+        Next
+        Environment.SetEnvironmentVariable("PATH", stubs & ":" & Environment.GetEnvironmentVariable("PATH"))
+        Environment.CurrentDirectory = Work
+        ui_thread = New Thread(Sub() WindowsApplication1.My.MyApplication.Main(New String() {}))
+        ui_thread.SetApartmentState(ApartmentState.STA)
+        ui_thread.IsBackground = True
+        ui_thread.Start()
+        Dim until As Date = Now.AddSeconds(60)
+        While anchor Is Nothing
+            If Now > until Then Throw New TimeoutException("the start window did not come up")
+            Thread.Sleep(100)
+            For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
+                If f.IsHandleCreated Then anchor = f
+            Next
+        End While
+    End Sub
+
+    ''' <summary>Runs f on the UI thread and waits for its result.</summary>
+    Public Function Run(Of T)(f As Func(Of T)) As T
+        Start()
+        Return CType(anchor.Invoke(f), T)
+    End Function
+
+    Public Sub Run(a As Action)
+        Start()
+        anchor.Invoke(a)
+    End Sub
+
+    ''' <summary>Starts a on the UI thread without waiting: for a step that opens a modal dialog.</summary>
+    Public Sub Post(a As Action)
+        Start()
+        anchor.BeginInvoke(a)
+    End Sub
+
+    ''' <summary>Lets the UI thread handle what is queued (Invoke returns only after it ran).</summary>
+    Public Sub Settle()
+        Run(Sub() Application.DoEvents())
+    End Sub
+
+    Public Function WaitFor(cond As Func(Of Boolean), Optional seconds As Integer = 120) As Boolean
+        Dim until As Date = Now.AddSeconds(seconds)
+        While Now < until
+            If Run(cond) Then Return True
+            Thread.Sleep(200)
+        End While
+        Return False
+    End Function
+
+    Private Function OpenDialog(typename As String, seconds As Integer) As Form
+        Dim found As Form = Nothing
+        WaitFor(Function()
+                    found = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.GetType.Name = typename AndAlso f.Visible)
+                    Return found IsNot Nothing
+                End Function, seconds)
+        Return found
+    End Function
+
+    Private Function Field(o As Object, name As String) As Object
+        Dim t As Type = o.GetType
+        While t IsNot Nothing
+            Dim fi = t.GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public)
+            If fi IsNot Nothing Then Return fi.GetValue(o)
+            t = t.BaseType
+        End While
+        Return Nothing
+    End Function
+
+    ''' <summary>
+    ''' Waits for a message box, answers it with the button whose text starts with answer (OK, Yes,
+    ''' No...) and returns its text; Nothing when none came.
+    ''' </summary>
+    Public Function Answer(Optional answer As String = "OK", Optional seconds As Integer = 120) As String
+        Dim box As Form = OpenDialog("MessageBoxForm", seconds)
+        If box Is Nothing Then Return Nothing
+        Return Run(Function()
+                       Dim text As String = CStr(Field(box, "msgbox_text"))
+                       For Each b As Button In CType(Field(box, "buttons"), Button())
+                           If b IsNot Nothing AndAlso b.Text.Replace("&", "").StartsWith(answer, StringComparison.OrdinalIgnoreCase) Then b.PerformClick() : Return text
+                       Next
+                       box.Close()
+                       Return text
+                   End Function)
+    End Function
+
+    ''' <summary>Waits for a file dialog and gives it path (Nothing: Cancel).</summary>
+    Public Sub ChooseFile(filepath As String, Optional seconds As Integer = 60)
+        Dim dlg As Form = OpenDialog("DialogForm", seconds)
+        If dlg Is Nothing Then Throw New TimeoutException("no file dialog came up")
+        Run(Sub()
+                Dim owner As Object = Field(dlg, "owner")
+                If filepath Is Nothing Then CType(Field(owner, "cancelButton"), Button).PerformClick() : Return
+                If TypeOf owner Is FolderBrowserDialog Then
+                    owner.SelectedPath = filepath
+                    dlg.DialogResult = DialogResult.OK
+                    Return
+                End If
+                CType(Field(owner, "fileNameComboBox"), ComboBox).Text = filepath
+                CType(Field(owner, "openSaveButton"), Button).PerformClick()
+            End Sub)
+    End Sub
+
+    ''' <summary>Copies a file of tests/data into the working folder and gives its full path.</summary>
+    Public Function Copy(name As String) As String
+        Start()
+        Dim target As String = Path.Combine(Work, name)
+        File.Copy(Path.Combine(Data, name), target, True)
+        Return target
+    End Function
+End Module

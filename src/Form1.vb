@@ -243,7 +243,7 @@ Partial Public Class Form1
             ' Closing flushes results2, so anything reading it afterwards sees every row,
             ' including the end row.
             ofr.Close()
-            best_same_serotype_assignment_for_unique_seqs()
+            best_same_serotype_assignment_for_unique_seqs2()
 
             Dim ifr2 As New StreamReader("results2")                    'In this subroutine, results from file 2 are grouped here for specific names (e.g.virus variants)
             Dim ofr2 As New StreamWriter("final_results", False, Encoding.ASCII)

@@ -9,7 +9,7 @@ Imports System.Threading
 ''' Default form instances belong to the UI thread, so every look at a form goes through Run.
 ''' </summary>
 Public Module Ui
-    Public ReadOnly Root As String = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", ".."))
+    Public ReadOnly Root As String = Path.GetFullPath(Path.Combine(Path.GetDirectoryName(GetType(Ui).Assembly.Location), "..", "..", "..", ".."))
     Public ReadOnly Data As String = Path.Combine(Root, "tests", "data")
     Public Work As String
     Private ui_thread As Thread
@@ -90,16 +90,16 @@ Public Module Ui
     End Function
 
     ''' <summary>
-    ''' Waits for a message box, answers it with the button whose text starts with answer (OK, Yes,
+    ''' Waits for a message box, answers it with the button whose text starts with button (OK, Yes,
     ''' No...) and returns its text; Nothing when none came.
     ''' </summary>
-    Public Function Answer(Optional answer As String = "OK", Optional seconds As Integer = 120) As String
+    Public Function Answer(Optional button As String = "OK", Optional seconds As Integer = 120) As String
         Dim box As Form = OpenDialog("MessageBoxForm", seconds)
         If box Is Nothing Then Return Nothing
         Return Run(Function()
                        Dim text As String = CStr(Field(box, "msgbox_text"))
                        For Each b As Button In CType(Field(box, "buttons"), Button())
-                           If b IsNot Nothing AndAlso b.Text.Replace("&", "").StartsWith(answer, StringComparison.OrdinalIgnoreCase) Then b.PerformClick() : Return text
+                           If b IsNot Nothing AndAlso b.Text.Replace("&", "").StartsWith(button, StringComparison.OrdinalIgnoreCase) Then b.PerformClick() : Return text
                        Next
                        box.Close()
                        Return text

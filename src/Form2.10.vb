@@ -267,7 +267,8 @@ Partial Public Class Form2
         End If
     End Sub
 
-    Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) _
+        Handles Timer1.Tick
         If ComboBox4.BackColor = Color.Red Then
             ComboBox4.BackColor = Color.White
         Else
@@ -374,19 +375,23 @@ Partial Public Class Form2
 
     End Sub
 
-    Private Sub RadioButton1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RadioButton1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) _
+        Handles RadioButton1.CheckedChanged
         gapvsgap = 1
     End Sub
 
-    Private Sub RadioButton2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RadioButton2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) _
+        Handles RadioButton2.CheckedChanged
         gapvsgap = 0
     End Sub
 
-    Private Sub RadioButton6_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RadioButton6_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) _
+        Handles RadioButton6.CheckedChanged
         gapvsnongap = 1
     End Sub
 
-    Private Sub RadioButton5_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RadioButton5_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) _
+        Handles RadioButton5.CheckedChanged
         gapvsnongap = 0
     End Sub
 

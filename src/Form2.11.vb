@@ -36,7 +36,8 @@ Partial Public Class Form2
         MsgBox("• Left click on the plot area to mark a spot." & vbNewLine & "• Left click on a line of the plot to show series information." & vbNewLine & "• Left click on the plot area and then Right click to show X and Y axis values." & vbNewLine & "• Hold Left click on the plot area and drag the mouse to specify an area to zoom in." & vbNewLine & "• When zoomed in, middle click to zoom out once." & vbNewLine & "• Left click on legend series to hide it from the plot." & vbNewLine & "• Right click on legend series to change the series color." & vbNewLine & "• When an annotation image is added, mouse-scroll on the image to change its size." & vbNewLine & vbNewLine & "BLAST on NCBI servers of a user-specified query fragment:" & vbNewLine & vbNewLine & "• Hold down the Alt button, left click on the plot area to select a starting point and move mouse to the right. Left click again to mark an ending point." & vbNewLine & "• As soon as the ending point is specified, the selected part from the query sequence will be ready to be blasted on NCBI. A panel containing information about the fragment will appear, providing a link. Click on this link to open the NCBI Blast website on your default web browser where the selected fragment should already be set as the query sequence.")
     End Sub
 
-    Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
+        Handles Button4.Click
         For Each f As Form In My.Application.OpenForms
             If f.Text = ComboBox4.Text Then
                 Dim svbtn As Control = Nothing
@@ -72,7 +73,8 @@ Partial Public Class Form2
         Next
     End Sub
 
-    Private Sub BackgroundWorker2_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
+    Private Sub BackgroundWorker2_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) _
+        Handles BackgroundWorker2.DoWork
         RichTextBox1.Dock = DockStyle.Fill
         RichTextBox1.Clear()
         RichTextBox1.Visible = True
@@ -101,7 +103,8 @@ Partial Public Class Form2
         RichTextBox1.Visible = False
     End Sub
 
-    Private Sub CheckBox1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CheckBox1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) _
+        Handles CheckBox1.CheckedChanged
         Panel1.AutoScrollPosition = New System.Drawing.Point(0, 0)
         If CheckBox1.Checked = False Then
             ' Unchecking rebuilds the panel from the current ListBox4 selection instead of undoing

@@ -21,7 +21,8 @@ Partial Public Class Form2
     Friend WithEvents SaveFileDialog3 As System.Windows.Forms.SaveFileDialog
 
 
-    Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
+        Handles Button6.Click
         Dim str As Object = "Enter the ID of a sequence included in the query or database file"
         Dim str7 As Object = "Add sequence"
         Dim str8 As String = ""
@@ -66,16 +67,19 @@ Partial Public Class Form2
 
     End Sub
 
-    Private Sub Button6_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Button6_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) _
+        Handles Button6.MouseLeave
         Me.Button6.BackgroundImage = My.Resources.add0
     End Sub
 
-    Private Sub Button6_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub Button6_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) _
+        Handles Button6.MouseMove
         Me.Button6.BackgroundImage = My.Resources.add1
     End Sub
 
 
-    Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
+        Handles Button7.Click
         Dim directory = System.IO.Directory.GetCurrentDirectory()
 
         Form1.SaveFileDialog1.Title = "Results file name"
@@ -92,7 +96,8 @@ Partial Public Class Form2
 
     End Sub
 
-    Private Sub CheckBox7_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CheckBox7_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) _
+        Handles CheckBox7.CheckedChanged
         If CheckBox7.Checked = False Then
             ListBox4.Items.Clear()
             Dim s3 As Integer
@@ -144,7 +149,8 @@ Partial Public Class Form2
 
     End Sub
 
-    Private Sub Button23_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button23_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
+        Handles Button23.Click
         Do
             For Each Control As Windows.Forms.Control In Me.Panel11.Controls
                 If Control.Name.Contains("piclabel") Then
@@ -442,7 +448,8 @@ k2:
 
     End Sub
 
-    Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
+        Handles Button5.Click
         SaveFileDialog3.Title = "Save genotyping results"
         SaveFileDialog3.FileName = "query_evolutionary_groups"
         SaveFileDialog3.DefaultExt = "txt"
@@ -450,7 +457,8 @@ k2:
         SaveFileDialog3.ShowDialog()
     End Sub
 
-    Private Sub SaveFileDialog3_FileOk(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs)
+    Private Sub SaveFileDialog3_FileOk(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) _
+        Handles SaveFileDialog3.FileOk
         mergedfilepath = Nothing
         mergedfilepath = SaveFileDialog3.FileName
         Dim outStream3 As New StreamWriter(mergedfilepath, False, Encoding.ASCII)
@@ -473,7 +481,8 @@ k2:
 
     End Sub
 
-    Private Sub Button14_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button14_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
+        Handles Button14.Click
         Dim taxonomy_mode As Boolean
         taxonomy_mode = False
         If MsgBox("Whould you like to include the evolutionary group of each sequence?", MsgBoxStyle.YesNo, "T-RECS") = MsgBoxResult.No Then

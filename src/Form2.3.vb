@@ -581,7 +581,8 @@ Partial Public Class Form2
             End If
         End If
     End Sub
-    Private Sub CheckBox1_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CheckBox1_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) _
+        Handles CheckBox1.MouseLeave
 
         Label20.Text = Nothing
 

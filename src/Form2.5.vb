@@ -493,11 +493,13 @@ Partial Public Class Form2
 
     End Sub
 
-    Private Sub Button3_MouseLeave(sender As System.Object, e As System.EventArgs)
+    Private Sub Button3_MouseLeave(sender As System.Object, e As System.EventArgs) _
+        Handles Button3.MouseLeave
         Label20.Text = ""
     End Sub
 
-    Private Sub Button3_MouseMove(sender As System.Object, e As System.Windows.Forms.MouseEventArgs)
+    Private Sub Button3_MouseMove(sender As System.Object, e As System.Windows.Forms.MouseEventArgs) _
+        Handles Button3.MouseMove
         Label20.Text = "Generates a graph where the similarity between the query sequence and the selected sequences is shown. (P-distance method is used) "
     End Sub
 
@@ -534,7 +536,8 @@ Partial Public Class Form2
         Label20.Text = "Every overlaping possible donor sequence is blasted to the acceptor sequence. Only those with the best bitscore are kept"
     End Sub
 
-    Private Sub CheckBox1_MouseMove(sender As System.Object, e As System.Windows.Forms.MouseEventArgs)
+    Private Sub CheckBox1_MouseMove(sender As System.Object, e As System.Windows.Forms.MouseEventArgs) _
+        Handles CheckBox1.MouseMove
         Label20.Text = "Overlaping possible donor sequences are compared to each other. The sequence(s) with the largest size is/are kept"
     End Sub
 

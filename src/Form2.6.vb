@@ -286,14 +286,16 @@ Partial Public Class Form2
     End Sub
 
 
-    Private Sub CheckBox3_MouseLeave(sender As Object, e As System.EventArgs)
+    Private Sub CheckBox3_MouseLeave(sender As Object, e As System.EventArgs) _
+        Handles CheckBox3.MouseLeave
         Label20.Text = Nothing
     End Sub
 
     ''' <summary>
     ''' The hint stays in Label20 until MouseLeave clears it.
     ''' </summary>
-    Private Sub CheckBox3_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs)
+    Private Sub CheckBox3_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) _
+        Handles CheckBox3.MouseMove
         Label20.Text = "If this option is checked, every gap will be ignored. If it is not checked, every gap will be considered as a mismatch"
     End Sub
 

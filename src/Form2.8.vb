@@ -150,7 +150,7 @@ Partial Public Class Form2
             makequery.Close()
 
             Dim db As String = "smart_filtering_db"
-            Dim com1 As String = "makeblastdb -dbtype nucl -in " & Chr(34) & "\" & db & Chr(34) & " -out data"
+            Dim com1 As String = "makeblastdb -dbtype nucl -in " & Chr(34) & db & Chr(34) & " -out data"
             'here the smart_filtering_db should contain only the selected sequence (like CP1537)
             Dim com2 As String = "blastn -query query_for_filtering -db data -evalue " & Form1.evalue & " -word_size " & Form1.word_size & " -gapopen " & Form1.gap_open & " -gapextend " & Form1.gap_extend & " -penalty " & Form1.penalty & " -reward " & Form1.reward & " -outfmt " & Chr(34) & "6 qseqid sseqid evalue qstart qend sstart send bitscore qlen slen pident ppos" & Chr(34) & "> plotresults"
 

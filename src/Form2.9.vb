@@ -5,7 +5,8 @@ Partial Public Class Form2
     Friend WithEvents Label5 As System.Windows.Forms.Label
     Friend WithEvents Timer1 As System.Windows.Forms.Timer
 
-    Private Sub Button12_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub Button12_Click(ByVal sender As Object, ByVal e As EventArgs) _
+        Handles Button12.Click
         Try
             remove_dgv_empty_rows()
             If everythingok = False Then
@@ -386,7 +387,8 @@ Partial Public Class Form2
         DataGridView1.Visible = True
         Button23.Enabled = False
     End Sub
-    Private Sub CheckBox5_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CheckBox5_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) _
+        Handles CheckBox5.CheckedChanged
         If CheckBox5.Checked = True Then
             CheckBox111.Checked = True
         Else

@@ -1,5 +1,6 @@
 Option Compare Text
 
+Imports System.IO
 Imports System.Text.RegularExpressions
 
 Partial Public Class Form1
@@ -76,27 +77,72 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Picks the query file (Form8 calls it and reads Label21 back). To be written.
+    ''' Picks the query file (Form8 calls it and reads Label21 back). A cancelled dialog leaves the
+    ''' file and the label as they were ("-" until a file is chosen).
     ''' </summary>
-    Public Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Public Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
+        Handles Button1.Click
+        OpenFileDialog1.Title = "Query file"
+        OpenFileDialog1.FileName = ""
+        If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
+            queryfilename = OpenFileDialog1.FileName
+            open_queryfile()
+            Label21.Text = queryfilename
+        End If
     End Sub
 
     ''' <summary>
-    ''' Picks the database file (Form8 calls it and reads Label22 back). To be written.
+    ''' Picks the database file (Form8 calls it and reads Label22 back), as Button1_Click does for
+    ''' the query file.
     ''' </summary>
-    Public Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Public Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
+        Handles Button2.Click
+        OpenFileDialog1.Title = "Database file"
+        OpenFileDialog1.FileName = ""
+        If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
+            databasefilename = OpenFileDialog1.FileName
+            open_databasefile()
+            Label22.Text = databasefilename
+        End If
     End Sub
 
     ''' <summary>
-    ''' Reads queryfilename into Seqhash. To be written.
+    ''' Reads queryfilename into Seqhash.
     ''' </summary>
     Public Sub open_queryfile()
+        read_fasta(queryfilename, Seqhash)
     End Sub
 
     ''' <summary>
-    ''' Reads databasefilename into dbhash. To be written.
+    ''' Reads databasefilename into dbhash.
     ''' </summary>
     Public Sub open_databasefile()
+        read_fasta(databasefilename, dbhash)
+    End Sub
+
+    ''' <summary>
+    ''' A FASTA file into ID -> sequence, after emptying the table. The ID is the header up to the
+    ''' first space, and the lines of a sequence are joined into one.
+    ''' </summary>
+    Private Sub read_fasta(ByVal fastafile As String, ByVal seqtable As Hashtable)
+        seqtable.Clear()
+        Dim header_regex As New Regex("^>(\S+)")
+        Dim afile As New StreamReader(fastafile)
+        Dim anostring As String
+        Dim id As String = Nothing
+        Do
+            anostring = afile.ReadLine()
+            ' Is Nothing and not = Nothing, so a blank line between records does not end the read.
+            If anostring Is Nothing Then Exit Do
+            Dim matchheader = header_regex.Match(anostring)
+            If matchheader.Success Then
+                id = matchheader.Groups(1).ToString
+                seqtable(id) = ""
+            ElseIf id <> Nothing Then
+                seqtable(id) = seqtable(id) & anostring.Trim
+            End If
+        Loop
+        afile.Close()
     End Sub
 
     ''' <summary>
@@ -106,9 +152,23 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Runs a whole command line (Form2.5, Form2.8, Form7). To be written.
+    ''' Runs a whole command line (Form2.5, Form2.8, Form7) through the command interpreter, which
+    ''' handles its quotes and its ">" redirection: cmd.exe on Windows, /bin/sh here. It returns
+    ''' when the command has ended, whatever wait says, since every caller reads the files the
+    ''' command writes right after.
     ''' </summary>
     Public Sub RunCommandCom(ByVal command As String, ByVal arguments As String, ByVal permanent As Boolean, ByVal wait As Boolean)
+        Dim p As New Process()
+        Dim pi As New ProcessStartInfo()
+        ' The line goes to sh -c inside single quotes, where a quote of its own is written '\''.
+        pi.FileName = "/bin/sh"
+        pi.Arguments = "-c '" & (command & " " & arguments).Replace("'", "'\''") & "'"
+        pi.UseShellExecute = False
+        pi.CreateNoWindow = True
+        p.StartInfo = pi
+        p.Start()
+        p.WaitForExit()
+        p.Close()
     End Sub
 
     ''' <summary>

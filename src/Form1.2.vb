@@ -10,7 +10,8 @@ Partial Public Class Form1
     ''' The tab control fills the form below its top edge. The other controls are sized from its
     ''' width with fixed margins.
     ''' </summary>
-    Private Sub Form1_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Form1_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs) _
+        Handles Me.Resize
         TabControl1.Height = Me.Height - TabControl1.Top
         TabControl1.Width = Me.Width
         Label24.Width = TabControl1.Width - 50
@@ -135,10 +136,12 @@ Partial Public Class Form1
         Form2.show_results()
     End Sub
 
-    Private Sub TextBox10_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TextBox10_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) _
+        Handles TextBox10.TextChanged
     End Sub
 
-    Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
+        Handles Button7.Click
         Try
             If Seqhash(TextBox10.Text) <> Nothing And RadioButton1.Checked = True Then
                 RichTextBox2.Text = ">" & TextBox10.Text & vbCrLf & Seqhash(TextBox10.Text)
@@ -178,15 +181,18 @@ Partial Public Class Form1
         End Try
     End Sub
 
-    Private Sub Button13_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Button13_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) _
+        Handles Button13.MouseLeave
         Label20.Text = ""
     End Sub
 
-    Private Sub Button13_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub Button13_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) _
+        Handles Button13.MouseMove
         Label20.Text = "Load and edit a T-RECS results file"
     End Sub
 
-    Private Sub Button12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
+        Handles Button12.Click
         If DataGridView1.Rows.Count > 1 Then
             ' While -1 loops until an Exit. The scan starts after the last match. If it fails
             ' after a previous match, the start is reset to -1 and rows are scanned once more from
@@ -211,14 +217,16 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub ComboBox3_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ComboBox3_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) _
+        Handles ComboBox3.SelectedIndexChanged
         ' This resets the search start, so searching a newly chosen column begins at the first
         ' row.
         somethingfoundat = -1
         datagridviewcolumn1 = ComboBox3.SelectedIndex
     End Sub
 
-    Private Sub Button13_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button13_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
+        Handles Button13.Click
         If busy = True Then Exit Sub
         OpenFileDialog2.Title = "Results file"
         If OpenFileDialog2.ShowDialog = System.Windows.Forms.DialogResult.OK Then
@@ -315,7 +323,8 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
+    Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) _
+        Handles BackgroundWorker1.RunWorkerCompleted
         ' Any text left in TextBox14 apart from line breaks is treated the same as a user cancel.
         If TextBox14.Text.Replace(vbCrLf, Nothing) <> Nothing Then canceled = True
         If canceled Then
@@ -351,7 +360,8 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) _
+        Handles Timer1.Tick
         Label39.Text = Format(My.Computer.Info.AvailablePhysicalMemory / 1024 / 1024, "###,## MB")
         If Panel4.Visible And CheckBox1.Checked Then
             Dim tothits As Integer
@@ -432,7 +442,8 @@ Partial Public Class Form1
         Return hasprocess
     End Function
 
-    Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
+        Handles Button4.Click
         If checkprocess() = True Then
             ' canceled is set before CancelAsync so the completed handler reports a cancel instead
             ' of formatting results.
@@ -446,7 +457,8 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub Button11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
+        Handles Button11.Click
         If busy = True Then Exit Sub
         Dim msgcancel As MsgBoxResult = MsgBox("Are you sure you want to cancel this project?", MsgBoxStyle.YesNo, "T-RECS")
         If msgcancel = MsgBoxResult.Yes Then
@@ -457,7 +469,8 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub Button10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
+        Handles Button10.Click
         Dim mypath As String = System.IO.Directory.GetCurrentDirectory
         SaveFileDialog1.Title = "Results file name"
         SaveFileDialog1.DefaultExt = "txt"
@@ -542,7 +555,8 @@ Partial Public Class Form1
         MsgBox("File saved", MsgBoxStyle.Information)
     End Sub
 
-    Private Sub Button15_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button15_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
+        Handles Button15.Click
         If busy = True Then Exit Sub
         ' Results can be shown once per load; changes to Label21–23 also disable this button.
         Button15.Enabled = False
@@ -550,7 +564,8 @@ Partial Public Class Form1
         Form2.show_results()
     End Sub
 
-    Public Sub Panel3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Public Sub Panel3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
+        Handles Panel3.Click
         If busy = True Then Exit Sub
         Panel5.Enabled = False
         Button9_Click(Nothing, Nothing)
@@ -559,27 +574,33 @@ Partial Public Class Form1
         max_target_seqs = dbhash.Keys.Count
     End Sub
 
-    Private Sub Panel3_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Panel3_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) _
+        Handles Panel3.MouseLeave
         Panel3.Visible = False
         Label20.Text = ""
     End Sub
 
-    Private Sub Panel3_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub Panel3_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) _
+        Handles Panel3.MouseMove
         Label20.Text = "Start Blast. IMPORTANT: Completion time depends on your system performance and query/database file size"
     End Sub
 
-    Private Sub Label22_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Label22_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
+        Handles Label22.Click
     End Sub
 
-    Private Sub Panel2_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub Panel2_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) _
+        Handles Panel2.MouseMove
         Panel3.Visible = True
     End Sub
 
-    Private Sub Panel2_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs)
+    Private Sub Panel2_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) _
+        Handles Panel2.Paint
 
     End Sub
 
-    Private Sub Panel5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Panel5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
+        Handles Panel5.Click
         If busy = True Then Exit Sub
         ' This works like Button4: when no blastn process runs, the panel is only hidden.
         If checkprocess() = True Then
@@ -593,66 +614,80 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub Panel5_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Panel5_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) _
+        Handles Panel5.MouseLeave
         Panel5.BackgroundImage = PictureBox2.Image
         Label20.Text = ""
     End Sub
 
-    Private Sub Panel5_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub Panel5_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) _
+        Handles Panel5.MouseMove
         Panel5.BackgroundImage = PictureBox1.Image
         Label20.Text = "Cancel the blast process"
     End Sub
 
-    Private Sub Panel5_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs)
+    Private Sub Panel5_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) _
+        Handles Panel5.Paint
 
     End Sub
 
-    Private Sub Label21_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Label21_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) _
+        Handles Label21.TextChanged
         Button15.Enabled = False
     End Sub
 
-    Private Sub Label22_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Label22_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) _
+        Handles Label22.TextChanged
         Button15.Enabled = False
     End Sub
 
-    Private Sub Label23_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Label23_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) _
+        Handles Label23.TextChanged
         Button15.Enabled = False
     End Sub
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
     End Sub
 
-    Private Sub CheckBox1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CheckBox1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) _
+        Handles CheckBox1.CheckedChanged
         Label34.Text = "Blast In Progress"
     End Sub
 
 
-    Private Sub CheckBox1_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub CheckBox1_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) _
+        Handles CheckBox1.MouseMove
         Label20.Text = "If this option is checked blast progress will be displayed. However, this may slow down the process."
     End Sub
 
-    Private Sub CheckBox1_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub CheckBox1_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) _
+        Handles CheckBox1.MouseLeave
         Label20.Text = ""
     End Sub
 
-    Private Sub Panel3_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs)
+    Private Sub Panel3_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) _
+        Handles Panel3.Paint
 
     End Sub
 
-    Private Sub Panel3_ContextMenuStripChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Panel3_ContextMenuStripChanged(ByVal sender As Object, ByVal e As System.EventArgs) _
+        Handles Panel3.ContextMenuStripChanged
 
     End Sub
 
-    Private Sub Button3_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button3_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) _
+        Handles Button3.Click
         themode = 0
         format_results()
     End Sub
 
-    Private Sub RichTextBox2_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RichTextBox2_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) _
+        Handles RichTextBox2.TextChanged
     End Sub
 
 
-    Private Sub CopyToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CopyToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
+        Handles CopyToolStripMenuItem.Click
         If RichTextBox2.SelectedText <> "" Then
             Clipboard.SetText(RichTextBox2.SelectedText)
         End If

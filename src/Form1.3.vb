@@ -146,9 +146,49 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Starts the blast (Panel3_Click calls it). To be written.
+    ''' Starts the blast (also through Panel3_Click). Every query is cut into windows of the
+    ''' Window size, one every Step, written to query_formated.fasta as ACC---START-->END: START is
+    ''' the 0-based offset of the window in the query and END = START + window, the positions that
+    ''' the results window draws. A last stretch shorter than a window is left out. The database
+    ''' file becomes the blast database "data", and blastn runs in BackgroundWorker1.
     ''' </summary>
-    Private Sub Button9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
+        Handles Button9.Click
+        window = TextBox1.Text
+        wstep = TextBox2.Text
+        evalue = TextBox3.Text
+        gap_open = TextBox4.Text
+        gap_extend = TextBox5.Text
+        penalty = TextBox6.Text
+        reward = TextBox7.Text
+        word_size = TextBox8.Text
+        percentage = CInt(CDbl(TextBox9.Text))
+        ' Every database sequence may be listed for each window, so that the best hit of the
+        ' query's own group is there to compare with.
+        max_target_seqs = dbhash.Keys.Count
+
+        Dim ofile As New StreamWriter("query_formated.fasta", False, System.Text.Encoding.ASCII)
+        For Each key In Seqhash.Keys
+            Dim sequence As String = Seqhash(key)
+            Dim start As Integer = 0
+            While start + window <= sequence.Length
+                ofile.WriteLine(">" & key & "---" & start & "-->" & (start + window))
+                ofile.WriteLine(sequence.Substring(start, window))
+                start = start + wstep
+            End While
+        Next
+        ofile.Close()
+
+        RunCommandCom("makeblastdb -dbtype nucl -in " & Chr(34) & databasefilename & Chr(34) & " -out data", "", False, True)
+
+        canceled = False
+        TextBox14.Text = ""
+        createhash = True
+        progress_hash.Clear()
+        Label34.Text = "Blast In Progress"
+        Panel4.Visible = True
+        timestart = Now
+        BackgroundWorker1.RunWorkerAsync()
     End Sub
 
     ''' <summary>
@@ -178,21 +218,102 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Finds the major donor of each acceptor after format_results. To be written.
+    ''' The major donor of each acceptor of final_results: the donor that is the best hit (the
+    ''' first row, as results2 keeps blastn's order) in most of the acceptor's windows, the one met
+    ''' first on a tie. It fills major_donor_hash1 (acceptor -> donor) and from_to_major_donor_hash
+    ''' (acceptor -> the START-END of those windows, tab separated), and adds them to final_results
+    ''' as the MAJOR_DONORS section that savedgv writes, so that fill_datagrid reads them back.
     ''' </summary>
     Private Sub find_major_donors()
+        major_donor_hash1.Clear()
+        from_to_major_donor_hash.Clear()
+        Dim window_regex As New Regex("^(\S+)---(\S+)-->(\S+)$")
+        Dim acceptors As New List(Of String)
+        'ACCEPTOR TAB DONOR, IN THE ORDER MET, WITH THE NUMBER AND THE START-END OF ITS WINDOWS
+        Dim pairs As New List(Of String)
+        Dim pair_windows As New Hashtable
+        Dim pair_fromto As New Hashtable
+
+        Dim ifr As New StreamReader("final_results")
+        Dim anostring As String = ifr.ReadLine()
+        Dim lastwindow As String = Nothing
+        Do
+            anostring = ifr.ReadLine()
+            If anostring Is Nothing Then Exit Do
+            Dim fields As String() = anostring.Split(vbTab)
+            If fields.Count > 3 AndAlso fields(1) <> lastwindow Then
+                lastwindow = fields(1)
+                Dim matchwindow = window_regex.Match(fields(1))
+                If matchwindow.Success Then
+                    Dim acceptor As String = matchwindow.Groups(1).ToString
+                    Dim pair As String = acceptor & vbTab & fields(3)
+                    If Not acceptors.Contains(acceptor) Then acceptors.Add(acceptor)
+                    If Not pairs.Contains(pair) Then pairs.Add(pair)
+                    pair_windows(pair) = pair_windows(pair) + 1
+                    pair_fromto(pair) = pair_fromto(pair) & vbTab & matchwindow.Groups(2).ToString & "-" & matchwindow.Groups(3).ToString
+                End If
+            End If
+        Loop
+        ifr.Close()
+
+        For Each acceptor In acceptors
+            Dim most As Integer = 0
+            For Each pair In pairs
+                If pair.StartsWith(acceptor & vbTab) And pair_windows(pair) > most Then
+                    most = pair_windows(pair)
+                    major_donor_hash1(acceptor) = pair.Substring(acceptor.Length + 1)
+                    from_to_major_donor_hash(acceptor) = pair_fromto(pair).ToString.Substring(1)
+                End If
+            Next
+        Next
+
+        Dim ofr As New StreamWriter("final_results", True, System.Text.Encoding.ASCII)
+        ofr.WriteLine("<MAJOR_DONORS>")
+        For Each acceptor In acceptors
+            ofr.WriteLine(acceptor & vbTab & major_donor_hash1(acceptor) & vbTab & from_to_major_donor_hash(acceptor))
+        Next
+        ofr.Close()
     End Sub
 
     ''' <summary>
-    ''' Tells how long the blast took. To be written.
+    ''' Tells how long the blast took (DoWork measures it).
     ''' </summary>
     Private Sub blast_time_message(ByVal timestart As Date, ByVal timeend As Date, ByVal seconds As Integer, ByVal minutes As Integer, ByVal hours As Integer)
+        MsgBox("Blast completed." & vbNewLine & vbNewLine & "Started: " & timestart.ToString & vbNewLine & "Ended: " & timeend.ToString & vbNewLine & _
+               "Time: " & hours & " hours, " & minutes & " minutes, " & seconds & " seconds", MsgBoxStyle.Information)
     End Sub
 
     ''' <summary>
-    ''' Runs blastn in the background. To be written.
+    ''' Runs blastn on the windows against "data" into results1, through proc so that Cancel can
+    ''' kill it. What blastn writes to its error stream goes to TextBox14, which RunWorkerCompleted
+    ''' takes as a failed run.
     ''' </summary>
-    Private Sub BackgroundWorker1_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
+    Private Sub BackgroundWorker1_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) _
+        Handles BackgroundWorker1.DoWork
+        Dim errortext As String
+        proc = New Process()
+        proc.StartInfo.FileName = "blastn"
+        proc.StartInfo.Arguments = "-query query_formated.fasta -db data -out results1 -evalue " & evalue & " -word_size " & word_size & _
+            " -gapopen " & gap_open & " -gapextend " & gap_extend & " -penalty " & penalty & " -reward " & reward & _
+            " -outfmt " & Chr(34) & "6 qseqid sseqid evalue qstart qend sstart send bitscore qlen slen pident ppos" & Chr(34) & _
+            " -max_target_seqs " & max_target_seqs
+        proc.StartInfo.UseShellExecute = False
+        proc.StartInfo.CreateNoWindow = True
+        proc.StartInfo.RedirectStandardError = True
+        Try
+            proc.Start()
+            errortext = proc.StandardError.ReadToEnd
+            proc.WaitForExit()
+        Catch ex As Exception
+            errortext = ex.Message
+        End Try
+
+        timeend = Now
+        Dim elapsed As Long = DateDiff(DateInterval.Second, timestart, timeend)
+        hours = elapsed \ 3600
+        minutes = (elapsed Mod 3600) \ 60
+        seconds = elapsed Mod 60
+        TextBox14.Invoke(Sub() TextBox14.Text = errortext)
     End Sub
 
 End Class

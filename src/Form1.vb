@@ -435,7 +435,8 @@ Partial Public Class Form1
 
 #End Region
 
-    Public Sub Button8_Click(sender As System.Object, e As System.EventArgs)
+    Public Sub Button8_Click(sender As System.Object, e As System.EventArgs) _
+        Handles Button8.Click
         idfilename = Nothing
 
         ' The file path comes either from Form4's save dialog or from a new open dialog.
@@ -588,19 +589,24 @@ Partial Public Class Form1
         afile2.Close()
 
     End Sub
-    Private Sub Button9_MouseLeave(sender As System.Object, e As System.EventArgs)
+    Private Sub Button9_MouseLeave(sender As System.Object, e As System.EventArgs) _
+        Handles Button9.MouseLeave
         Label20.Text = ""
     End Sub
-    Private Sub Button9_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs)
+    Private Sub Button9_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) _
+        Handles Button9.MouseMove
         Label20.Text = "Start Blast. IMPORTANT: Completion time depends on your system performance and query/database file size"
     End Sub
-    Private Sub Button10_MouseLeave(sender As System.Object, e As System.EventArgs)
+    Private Sub Button10_MouseLeave(sender As System.Object, e As System.EventArgs) _
+        Handles Button10.MouseLeave
         Label20.Text = ""
     End Sub
-    Private Sub Button10_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs)
+    Private Sub Button10_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) _
+        Handles Button10.MouseMove
         Label20.Text = "Start a new project"
     End Sub
-    Private Sub Form1_FormClosed(sender As System.Object, e As System.Windows.Forms.FormClosedEventArgs)
+    Private Sub Form1_FormClosed(sender As System.Object, e As System.Windows.Forms.FormClosedEventArgs) _
+        Handles Me.FormClosed
 
     End Sub
     Public Sub deletefiles()
@@ -691,7 +697,8 @@ Partial Public Class Form1
         End If
 
     End Sub
-    Private Sub Form1_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub Form1_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) _
+        Handles Me.FormClosing
 
         ' Closing is cancelled while a blastn process runs, so its files are not deleted mid-run.
         If checkprocess() = True Then
@@ -708,7 +715,8 @@ Partial Public Class Form1
     End Sub
 
 
-    Private Sub Form1_Load(sender As Object, e As System.EventArgs)
+    Private Sub Form1_Load(sender As Object, e As System.EventArgs) _
+        Handles Me.Load
         Timer1.Interval = 1
         Timer1.Enabled = True
         fixcontrols()

@@ -32,7 +32,7 @@ Public Class Form14
             stage_done(Label9)
             stage_reached(Label10)
             general_recomb_seek = False
-            Form8.Label22.Text = Directory.GetCurrentDirectory() & "\db_centroids_oneline"
+            Form8.Label22.Text = Path.Combine(Directory.GetCurrentDirectory(), "db_centroids_oneline")
             BeginInvoke(New MethodInvoker(AddressOf search))
         End If
     End Sub
@@ -155,7 +155,7 @@ Public Class Form14
         show_results(Label3.Text, results_before)
     End Sub
     Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button7.Click
-        show_results(Directory.GetCurrentDirectory() & "\db_centroids_oneline", results_after)
+        show_results(Path.Combine(Directory.GetCurrentDirectory(), "db_centroids_oneline"), results_after)
     End Sub
     Private Sub show_results(ByVal databasefile As String, ByVal resultsfile As String)
         Form1.databasefilename = databasefile

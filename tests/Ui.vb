@@ -50,10 +50,38 @@ Public Module Ui
         anchor.Invoke(a)
     End Sub
 
-    ''' <summary>Starts a on the UI thread without waiting: for a step that opens a modal dialog.</summary>
+    ''' <summary>
+    ''' Starts a on the UI thread without waiting: for a step that opens a modal dialog. It first
+    ''' lets the step posted before end, so that no step runs inside a dialog that is closing.
+    ''' </summary>
     Public Sub Post(a As Action)
         Start()
-        anchor.BeginInvoke(a)
+        Finish()
+        posted_done.Reset()
+        anchor.BeginInvoke(Sub()
+                               Try
+                                   a()
+                               Catch ex As Exception
+                                   posted_error = ex
+                               Finally
+                                   posted_done.Set()
+                               End Try
+                           End Sub)
+    End Sub
+    Private posted_error As Exception
+    Private ReadOnly posted_done As New ManualResetEventSlim(True)
+
+    ''' <summary>Waits for the step posted last to end, and fails with its exception.</summary>
+    Public Sub Finish(Optional seconds As Integer = 120)
+        If Not posted_done.Wait(seconds * 1000) Then Throw New TimeoutException("a posted step did not end")
+        Failed()
+    End Sub
+
+    Private Sub Failed()
+        If posted_error Is Nothing Then Return
+        Dim ex As Exception = posted_error
+        posted_error = Nothing
+        Throw New Exception("a posted step failed", ex)
     End Sub
 
     ''' <summary>Lets the UI thread handle what is queued (Invoke returns only after it ran).</summary>
@@ -64,6 +92,7 @@ Public Module Ui
     Public Function WaitFor(cond As Func(Of Boolean), Optional seconds As Integer = 120) As Boolean
         Dim until As Date = Now.AddSeconds(seconds)
         While Now < until
+            Failed()
             If Run(cond) Then Return True
             Thread.Sleep(200)
         End While

@@ -1,0 +1,54 @@
+Imports WindowsApplication1.My
+
+''' <summary>Pipeline Analysis (Form14), run from the start window on the small data.</summary>
+Public Class PipelineTests
+    Private Shared Function F14() As Form14
+        Return MyProject.Forms.Form14
+    End Function
+
+    Private Shared Sub GiveFiles(outdir As String)
+        Dim query As String = Ui.Copy("query.fasta"), db As String = Ui.Copy("database.fasta"), groups As String = Ui.Copy("groups.txt")
+        Ui.Run(Sub() MyProject.Forms.Form15.Button1.PerformClick())
+        Ui.Post(Sub() F14.Button1.PerformClick())
+        Ui.ChooseFile(query)
+        Ui.Post(Sub() F14.Button2.PerformClick())
+        Ui.ChooseFile(db)
+        Ui.Finish()
+        Ui.Run(Sub() F14.Button3.PerformClick())
+        Ui.Post(Sub() MyProject.Forms.Form4.Button1.PerformClick())
+        Ui.ChooseFile(groups)
+        Assert.Equal("Successfully loaded 12 IDs", Ui.Answer())
+        Ui.Post(Sub() F14.Button4.PerformClick())
+        Ui.ChooseFile(outdir)
+        Ui.Finish()
+        Ui.Run(Sub() F14.Activate())
+    End Sub
+
+    <Fact>
+    Public Sub Pipeline_saves_the_results_before_and_after_clustering()
+        Ui.Start()
+        Dim outdir As String = Path.Combine(Ui.Work, "pipeline_out")
+        Directory.CreateDirectory(outdir)
+        GiveFiles(outdir)
+        Assert.True(Ui.WaitFor(Function() F14.Button5.Enabled, 10))
+        Ui.Run(Sub() F14.Button5.PerformClick())
+        Dim said As New List(Of String)
+        Dim until As Date = Now.AddMinutes(5)
+        While Not Ui.Run(Function() F14.Button7.Enabled) And Now < until
+            Dim text As String = Ui.Answer(seconds:=5)
+            If text IsNot Nothing Then said.Add(text)
+        End While
+        Assert.True(said.Where(Function(t) t = "File saved").Count = 2, String.Join(" | ", said))
+        Dim before As String = File.ReadAllText(Path.Combine(outdir, "results_before_clustering.txt"))
+        Assert.Contains(vbTab & "REC_1---", before)
+        Assert.Contains(vbTab & "GB" & vbTab & "GB_", before)
+        Assert.True(File.Exists(Path.Combine(outdir, "results_after_clustering.txt")))
+        Ui.Post(Sub() F14.Button6.PerformClick())
+        Assert.Equal("Total possible acceptors found: 1", Ui.Answer())
+        Ui.Finish()
+        Assert.True(Ui.Run(Function() MyProject.Forms.Form2.Visible AndAlso MyProject.Forms.Form2.ListBox4.Items.Contains("REC_1")))
+        Ui.Post(Sub() F14.Button7.PerformClick())
+        Assert.StartsWith("Total possible acceptors found", Ui.Answer())
+        Ui.Finish()
+    End Sub
+End Class

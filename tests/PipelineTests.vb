@@ -1,3 +1,4 @@
+Imports System.Drawing
 Imports WindowsApplication1.My
 
 ''' <summary>Pipeline Analysis (Form14), run from the start window on the small data.</summary>
@@ -50,5 +51,36 @@ Public Class PipelineTests
         Ui.Post(Sub() F14.Button7.PerformClick())
         Assert.StartsWith("Total possible acceptors found", Ui.Answer())
         Ui.Finish()
+    End Sub
+
+    <Fact>
+    Public Sub Failed_clustering_stops_the_pipeline_after_the_first_results()
+        Ui.Start()
+        Dim outdir As String = Path.Combine(Ui.Work, "pipeline_failed")
+        Directory.CreateDirectory(outdir)
+        GiveFiles(outdir)
+        Assert.True(Ui.WaitFor(Function() F14.Button5.Enabled, 10))
+        ' Without the stubs folder on PATH, usearch is not found and no centroids are written.
+        Dim path_before As String = Environment.GetEnvironmentVariable("PATH")
+        Environment.SetEnvironmentVariable("PATH", String.Join(":", path_before.Split(":"c).Where(Function(p) Not p.EndsWith("stubs"))))
+        Try
+            Ui.Run(Sub() F14.Button5.PerformClick())
+            Dim said As New List(Of String)
+            Do
+                said.Add(Ui.Answer(seconds:=30))
+            Loop Until said.Last Is Nothing OrElse said.Last.StartsWith("Centroids file was not found")
+            Assert.True(said.Contains("File saved"), String.Join(" | ", said))
+        Finally
+            Environment.SetEnvironmentVariable("PATH", path_before)
+        End Try
+        Assert.True(File.Exists(Path.Combine(outdir, "results_before_clustering.txt")))
+        Assert.False(File.Exists(Path.Combine(outdir, "results_after_clustering.txt")))
+        Assert.Equal({Color.Green, Color.Green, Color.DarkOrange, Color.Black, Color.Black},
+                     Ui.Run(Function() {F14.Label7, F14.Label8, F14.Label9, F14.Label10, F14.Label11}.Select(Function(l) l.ForeColor).ToArray))
+        Assert.False(Ui.Run(Function() F14.Button6.Enabled Or F14.Button7.Enabled))
+        Ui.Run(Sub()
+                   F14.autotrecs = False
+                   F14.is_doing_autotrecs = False
+               End Sub)
     End Sub
 End Class

@@ -51,6 +51,11 @@ Public Class PipelineTests
         Ui.Post(Sub() F14.Button7.PerformClick())
         Assert.StartsWith("Total possible acceptors found", Ui.Answer())
         Ui.Finish()
+        Ui.Run(Sub()
+                   F14.has_done_autotrecs = False
+                   MyProject.Forms.Form2.Hide()
+                   F14.Hide()
+               End Sub)
     End Sub
 
     <Fact>
@@ -81,6 +86,9 @@ Public Class PipelineTests
         Ui.Run(Sub()
                    F14.autotrecs = False
                    F14.is_doing_autotrecs = False
+                   MyProject.Forms.Form1.Hide()
+                   MyProject.Forms.Form2.Hide()
+                   F14.Hide()
                End Sub)
     End Sub
 End Class

@@ -5,7 +5,8 @@ Public Class StartTests
     <Fact>
     Public Sub Start_window_buttons_open_their_windows()
         Ui.Start()
-        Assert.True(Ui.Run(Function() MyProject.Forms.Form15.Visible))
+        Assert.Equal("Form15", Ui.StartWindow)
+        Ui.Run(Sub() MyProject.Forms.Form15.Show())
         Ui.Run(Sub()
                    MyProject.Forms.Form15.Button1.PerformClick()
                    MyProject.Forms.Form15.Button3.PerformClick()

@@ -12,6 +12,8 @@ Public Module Ui
     Public ReadOnly Root As String = Path.GetFullPath(Path.Combine(Path.GetDirectoryName(GetType(Ui).Assembly.Location), "..", "..", "..", ".."))
     Public ReadOnly Data As String = Path.Combine(Root, "tests", "data")
     Public Work As String
+    ''' <summary>The window that the program's start brought up first.</summary>
+    Public StartWindow As String
     Private ui_thread As Thread
     Private anchor As Control
 
@@ -37,6 +39,7 @@ Public Module Ui
                 If f.IsHandleCreated Then anchor = f
             Next
         End While
+        StartWindow = anchor.GetType.Name
     End Sub
 
     ''' <summary>Runs f on the UI thread and waits for its result.</summary>

@@ -212,9 +212,35 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Writes final_results without the group filter (themode 1). To be written.
+    ''' Genotyping (themode 1): writes final_results with the header and columns of format_results,
+    ''' one row per window with its best hit (blastn lists the hits of a window from the best
+    ''' down), without the group filter.
     ''' </summary>
     Private Sub format_results_no_filter()
+        Dim ifr As New StreamReader("results1")
+        Dim ofr As New StreamWriter("final_results", False, System.Text.Encoding.ASCII)
+        ofr.WriteLine("Q-ORGANISM" & vbTab & "Q-ACCESSION" & vbTab & "S-ORGANISM" & vbTab & "S-ACCESSION" & vbTab & "E-VALUE" _
+                    & vbTab & "Q-START" & vbTab & "Q-END" & vbTab & "S-START" & vbTab & "S-END" & vbTab & "BITSCORE" _
+                    & vbTab & "Q-LENGTH" & vbTab & "S-LENGTH" & vbTab & "PIDENT" & vbTab & "PPOS" & vbTab & "S-ORGANISM" _
+                    & vbTab & "S-ACCESSION" & vbTab & "E-VALUE" & vbTab & "Q-START" & vbTab & "Q-END" & vbTab & "S-START" & vbTab & "S-END" & vbTab & "BITSCORE" _
+                    & vbTab & "Q-LENGTH" & vbTab & "S-LENGTH" & vbTab & "PIDENT" & vbTab & "PPOS")
+        Dim anostring As String
+        Dim lastwindow As String = Nothing
+        Do
+            anostring = ifr.ReadLine()
+            If anostring Is Nothing Then Exit Do
+            Dim matchanostring = final_results_regex.Match(anostring.Replace(" ", ""))
+            If matchanostring.Success Then
+                Dim query As String = matchanostring.Groups(1).ToString
+                Dim subject As String = matchanostring.Groups(3).ToString
+                If query & matchanostring.Groups(2).ToString <> lastwindow Then
+                    lastwindow = query & matchanostring.Groups(2).ToString
+                    ofr.WriteLine(genbankexp_hash(query) & vbTab & query & matchanostring.Groups(2).ToString & genbankexp_hash(subject) & vbTab & subject & matchanostring.Groups(4).ToString)
+                End If
+            End If
+        Loop
+        ifr.Close()
+        ofr.Close()
     End Sub
 
     ''' <summary>

@@ -292,24 +292,29 @@ Partial Public Class Form1
                 ' until the first match, so this message can only come from the first data line.
                 If sorf1 = Nothing Then
                     MsgBox("No recombination events found.", MsgBoxStyle.Information)
+                    parsecsvresult.Close()
                     Exit Sub
                 End If
                 ' Every query and subject ID must be present in the loaded hashes. The first one
                 ' missing stops the load before the grid is touched.
                 If dbhash.ContainsKey(sorf1) = False Then
                     MsgBox("Query file: ID " & sorf1 & " was not found in database file")
+                    parsecsvresult.Close()
                     Exit Sub
                 End If
                 If Seqhash.ContainsKey(qorf1) = False Then
                     MsgBox("Query file: ID " & qorf1 & " was not found in query file")
+                    parsecsvresult.Close()
                     Exit Sub
                 End If
                 If genbankexp_hash.ContainsKey(sorf1) = False Then
                     MsgBox("Query file: ID " & sorf1 & " was not found in IDs and groups file")
+                    parsecsvresult.Close()
                     Exit Sub
                 End If
                 If genbankexp_hash.ContainsKey(qorf1) = False Then
                     MsgBox("Query file: ID " & qorf1 & " was not found in IDs and groups file")
+                    parsecsvresult.Close()
                     Exit Sub
                 End If
                 line1 = parsecsvresult.ReadLine

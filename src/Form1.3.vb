@@ -121,6 +121,16 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
+    ''' Sequence Tool: the from/to boxes are open only while "Show sequence from position:" is
+    ''' chosen; Button7_Click tells the whole sequence from a part by TextBox11.Enabled.
+    ''' </summary>
+    Private Sub RadioButton2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) _
+        Handles RadioButton2.CheckedChanged
+        TextBox11.Enabled = RadioButton2.Checked
+        TextBox12.Enabled = RadioButton2.Checked
+    End Sub
+
+    ''' <summary>
     ''' A FASTA file into ID -> sequence, after emptying the table. The ID is the header up to the
     ''' first space, and the lines of a sequence are joined into one.
     ''' </summary>

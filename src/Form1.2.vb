@@ -574,8 +574,7 @@ Partial Public Class Form1
         If busy = True Then Exit Sub
         Panel5.Enabled = False
         Button9_Click(Nothing, Nothing)
-        ' This is assigned after Button9_Click returns, so code run inside that call still sees
-        ' the earlier value.
+        ' Button9_Click has set the same value before it started the run.
         max_target_seqs = dbhash.Keys.Count
     End Sub
 

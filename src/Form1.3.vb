@@ -191,6 +191,8 @@ Partial Public Class Form1
 
         RunCommandCom("makeblastdb -dbtype nucl -in " & Chr(34) & databasefilename & Chr(34) & " -out data", "", False, True)
 
+        ' fill_datagrid only adds rows, so the rows of an earlier run go first.
+        DataGridView1.Rows.Clear()
         canceled = False
         TextBox14.Text = ""
         createhash = True

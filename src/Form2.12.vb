@@ -233,7 +233,7 @@ Partial Public Class Form2
         Me.Panel3.Height = Me.Panel3.Height + (bottom_pos - Me.Panel3.Height)
 
         Dim newBitmap As New Bitmap(Me.Panel3.Width, Me.Panel3.Height)
-        Me.Panel3.DrawToBitmap(newBitmap, Me.Panel3.ClientRectangle)
+        drawtobitmap_with_children(Me.Panel3, newBitmap)
         PictureBox2.BackgroundImage = newBitmap
         Me.PictureBox2.SizeMode = PictureBoxSizeMode.AutoSize
 
@@ -251,7 +251,7 @@ Partial Public Class Form2
         Me.Panel11.Width = Me.Panel11.Width + (max_right1 - Me.Panel11.Width)
         Me.Panel11.Height = bottom_pos
         Dim newBitmap1 As New Bitmap(Me.Panel11.Width, Me.Panel11.Height)
-        Me.Panel11.DrawToBitmap(newBitmap1, Me.Panel11.ClientRectangle)
+        drawtobitmap_with_children(Me.Panel11, newBitmap1)
         PictureBox1.BackgroundImage = newBitmap1
         Me.PictureBox1.SizeMode = PictureBoxSizeMode.AutoSize
 
@@ -274,7 +274,7 @@ Partial Public Class Form2
         Me.Panel5.Width = PictureBox1.Width + PictureBox2.Width
         Me.Panel5.Height = PictureBox1.Height
         Dim newBitmap3 As New Bitmap(Me.Panel5.Width, Me.Panel5.Height)
-        Me.Panel5.DrawToBitmap(newBitmap3, Me.Panel5.ClientRectangle)
+        drawtobitmap_with_children(Me.Panel5, newBitmap3)
 
         PictureBox3.Image = newBitmap3
         PictureBox3.Size = Panel5.Size

@@ -452,7 +452,7 @@ Partial Public Class Form2
         xmax = 0
 
         Dim ss As System.Drawing.Bitmap = New Bitmap(Panel1.Width, Panel1.Height)
-        Panel1.DrawToBitmap(ss, Panel1.ClientRectangle)
+        drawtobitmap_with_children(Panel1, ss)
 
         PictureBox2.BackgroundImage = ss
         PictureBox2.SizeMode = PictureBoxSizeMode.AutoSize
@@ -482,7 +482,7 @@ Partial Public Class Form2
         Label3.Visible = False
 
         Dim ssq As System.Drawing.Bitmap = New Bitmap(Panel4.Width, Panel4.Height)
-        Panel4.DrawToBitmap(ssq, Panel4.ClientRectangle)
+        drawtobitmap_with_children(Panel4, ssq)
         PictureBox1.BackgroundImage = ssq
         PictureBox1.SizeMode = PictureBoxSizeMode.AutoSize
         PictureBox1.Width = Panel4.Width
@@ -503,7 +503,7 @@ Partial Public Class Form2
         End If
         Panel5.BackColor = Color.White
         Dim lwin As Bitmap = New Bitmap(Panel5.Width, Panel5.Height)
-        Panel5.DrawToBitmap(lwin, Panel5.ClientRectangle)
+        drawtobitmap_with_children(Panel5, lwin)
         ' This image is what FileOk saves.
         PictureBox3.Image = lwin
         PictureBox3.Size = Panel5.Size
@@ -519,6 +519,30 @@ Partial Public Class Form2
         ' reads neither argument.
         ListBox4_SelectedIndexChanged(Nothing, Nothing)
 
+    End Sub
+
+    ''' <summary>
+    ''' Mono's DrawToBitmap draws a control without its children, so each child is drawn on its own
+    ''' image and laid onto the control's image, back to front. A panel hidden for the capture
+    ''' (Panel4, Panel3) is shown while its children are drawn, so that a child hidden on its own
+    ''' (Label3, the cursor line) stays out of the image.
+    ''' </summary>
+    Private Sub drawtobitmap_with_children(ByVal ctrl As Control, ByVal bmp As Bitmap)
+        ctrl.DrawToBitmap(bmp, ctrl.ClientRectangle)
+        Dim hidden As Boolean = Not ctrl.Visible
+        If hidden Then ctrl.Visible = True
+        Dim g As Graphics = Graphics.FromImage(bmp)
+        For i = ctrl.Controls.Count - 1 To 0 Step -1
+            Dim child As Control = ctrl.Controls(i)
+            If child.Visible And child.Width > 0 And child.Height > 0 Then
+                Dim childbmp As New Bitmap(child.Width, child.Height)
+                drawtobitmap_with_children(child, childbmp)
+                g.DrawImage(childbmp, child.Left, child.Top, child.Width, child.Height)
+                childbmp.Dispose()
+            End If
+        Next
+        g.Dispose()
+        If hidden Then ctrl.Visible = False
     End Sub
 
     Private Sub Button3_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs)

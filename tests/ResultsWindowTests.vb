@@ -49,15 +49,18 @@ Public Class ResultsWindowTests
     <Fact>
     Public Sub Acceptor_view_shows_positions_and_texts_under_the_mouse_and_right_click_recolours_a_bar()
         LoadResults(0)
-        Ui.Run(Sub()
-                   Dim f2 = MyProject.Forms.Form2
-                   Raise(f2.Panel1, "OnMouseMove", New MouseEventArgs(MouseButtons.None, 0, 500, 100, 0))
-               End Sub)
-        Assert.Equal("600", Ui.Run(Function() MyProject.Forms.Form2.Label2.Text))
+        ' The labels are read in the same step as the move, before the real pointer moves anything.
+        Assert.Equal("600", Ui.Run(Function()
+                                       Raise(MyProject.Forms.Form2.Panel1, "OnMouseMove", New MouseEventArgs(MouseButtons.None, 0, 500, 100, 0))
+                                       Return MyProject.Forms.Form2.Label2.Text
+                                   End Function))
         Dim bar = DonorBars().First
-        Ui.Run(Sub() Raise(bar, "OnMouseMove", New MouseEventArgs(MouseButtons.None, 0, 10, 5, 0)))
-        Assert.Equal(Ui.Run(Function() bar.Text), Ui.Run(Function() MyProject.Forms.Form2.Label4.Text))
-        Assert.Equal(CStr(CInt((10 + bar.Left) / (1000 / 1200))), Ui.Run(Function() MyProject.Forms.Form2.Label2.Text))
+        Dim shown = Ui.Run(Function()
+                               Raise(bar, "OnMouseMove", New MouseEventArgs(MouseButtons.None, 0, 10, 5, 0))
+                               Return {MyProject.Forms.Form2.Label4.Text, MyProject.Forms.Form2.Label2.Text}
+                           End Function)
+        Assert.Equal(Ui.Run(Function() bar.Text), shown(0))
+        Assert.Equal(CStr(CInt((10 + bar.Left) / (1000 / 1200))), shown(1))
         Ui.Post(Sub() Raise(bar, "OnMouseClick", New MouseEventArgs(MouseButtons.Right, 1, 10, 5, 0)))
         ChooseColor(Drawing.Color.Teal)
         Assert.True(Ui.WaitFor(Function() bar.BackColor.ToArgb = Drawing.Color.Teal.ToArgb))
@@ -236,19 +239,22 @@ Public Class ResultsWindowTests
             Assert.Equal(0, (CInt(f(4)) - 200) Mod 100)
         Next
         CloseResults()
-        ' The longest span, then the same file without its second window.
+        ' The longest span, then the same file without its second and third windows: the first
+        ' window ends before the fourth starts.
         Dim longest = spans.Select(Function(x) x.Split(" "c)).OrderByDescending(Function(f) CInt(f(4))).First
-        Assert.True(CInt(longest(4)) >= 400, String.Join(" ", longest))
-        Dim second = CInt(longest(2)) + 100
-        Dim cut = rows.FindIndex(Function(l) l.Split(vbTab(0)).Length > 3 AndAlso l.Split(vbTab(0))(1) = longest(0) & "---" & second & "-->" & (second + 200) AndAlso l.Split(vbTab(0))(3) = longest(1))
-        Assert.True(cut > 0)
-        rows.RemoveAt(cut)
+        Assert.True(CInt(longest(4)) >= 500, String.Join(" ", longest))
+        For Each wstart In {CInt(longest(2)) + 100, CInt(longest(2)) + 200}
+            Dim cut = rows.FindIndex(Function(l) l.Split(vbTab(0)).Length > 3 AndAlso l.Split(vbTab(0))(1) = longest(0) & "---" & wstart & "-->" & (wstart + 200) AndAlso l.Split(vbTab(0))(3) = longest(1))
+            Assert.True(cut > 0)
+            rows.RemoveAt(cut)
+        Next
         Dim file = IO.Path.Combine(OutDir("spans"), "results_cut.txt")
         IO.File.WriteAllLines(file, rows)
         LoadResults(0, file)
         spans = Ui.Run(Function() MyProject.Forms.Form2.ListBox3.Items.Cast(Of String).ToArray)
         Assert.DoesNotContain(String.Join(" ", longest), spans)
         Assert.Contains(longest(0) & " " & longest(1) & " " & longest(2) & " " & (CInt(longest(2)) + 200) & " 200", spans)
+        Assert.Contains(longest(0) & " " & longest(1) & " " & (CInt(longest(2)) + 300) & " " & longest(3) & " " & (CInt(longest(3)) - CInt(longest(2)) - 300), spans)
         CloseResults()
     End Sub
 
@@ -306,7 +312,7 @@ Public Class ResultsWindowTests
     ''' earlier test is closed first, as a user closes it.
     ''' </summary>
     Private Shared Sub OpenBlastWindow(mode As Integer)
-        Ui.WaitFor(Function() MyProject.Forms.Form15.Visible OrElse MyProject.Forms.Form8.Visible)
+        Ui.WaitFor(Function() MyProject.Forms.Form15.Visible OrElse MyProject.Forms.Form8.Visible, 10)
         Ui.Run(Sub()
                    For Each f In Application.OpenForms.OfType(Of WindowsApplication1.Form2).ToList
                        f.Close()

@@ -45,12 +45,25 @@ Public Module Ui
     ''' <summary>Runs f on the UI thread and waits for its result.</summary>
     Public Function Run(Of T)(f As Func(Of T)) As T
         Start()
-        Return CType(anchor.Invoke(f), T)
+        Dim r As IAsyncResult = anchor.BeginInvoke(f)
+        Ended(r)
+        Return CType(anchor.EndInvoke(r), T)
     End Function
 
     Public Sub Run(a As Action)
         Start()
-        anchor.Invoke(a)
+        Dim r As IAsyncResult = anchor.BeginInvoke(a)
+        Ended(r)
+        anchor.EndInvoke(r)
+    End Sub
+
+    ''' <summary>
+    ''' A step that has not ended in a minute waits on a message box that the test did not expect:
+    ''' the box is answered so that the run goes on, and the test fails with its text.
+    ''' </summary>
+    Private Sub Ended(r As IAsyncResult)
+        If r.AsyncWaitHandle.WaitOne(60000) Then Return
+        Throw New TimeoutException("the step did not end; message: " & Answer(seconds:=1))
     End Sub
 
     ''' <summary>

@@ -72,7 +72,7 @@ Partial Class Form13
         Me.ListBox1.ItemHeight = 16
         Me.ListBox1.Location = New System.Drawing.Point(12, 32)
         Me.ListBox1.Name = "ListBox1"
-        Me.ListBox1.Size = New System.Drawing.Size(260, 330)
+        Me.ListBox1.Size = New System.Drawing.Size(260, 440)
         Me.ListBox1.TabIndex = 1
         '
         'Label1
@@ -94,7 +94,7 @@ Partial Class Form13
         Me.ListBox2.ItemHeight = 16
         Me.ListBox2.Location = New System.Drawing.Point(284, 32)
         Me.ListBox2.Name = "ListBox2"
-        Me.ListBox2.Size = New System.Drawing.Size(260, 330)
+        Me.ListBox2.Size = New System.Drawing.Size(260, 440)
         Me.ListBox2.TabIndex = 3
         '
         'Panel2
@@ -105,7 +105,7 @@ Partial Class Form13
         Me.Panel2.Controls.Add(Me.Label9)
         Me.Panel2.Location = New System.Drawing.Point(556, 12)
         Me.Panel2.Name = "Panel2"
-        Me.Panel2.Size = New System.Drawing.Size(332, 350)
+        Me.Panel2.Size = New System.Drawing.Size(332, 460)
         Me.Panel2.TabIndex = 4
         '
         'Chart1
@@ -115,7 +115,7 @@ Partial Class Form13
         Me.Chart1.Dock = System.Windows.Forms.DockStyle.Fill
         Me.Chart1.Location = New System.Drawing.Point(0, 82)
         Me.Chart1.Name = "Chart1"
-        Me.Chart1.Size = New System.Drawing.Size(330, 266)
+        Me.Chart1.Size = New System.Drawing.Size(330, 376)
         Me.Chart1.TabIndex = 2
         Me.Chart1.Text = "Chart1"
         '
@@ -208,7 +208,7 @@ Partial Class Form13
         '
         Me.Panel1.Controls.Add(Me.ListBox3)
         Me.Panel1.Controls.Add(Me.Label10)
-        Me.Panel1.Location = New System.Drawing.Point(12, 370)
+        Me.Panel1.Location = New System.Drawing.Point(12, 480)
         Me.Panel1.Name = "Panel1"
         Me.Panel1.Size = New System.Drawing.Size(532, 132)
         Me.Panel1.TabIndex = 5
@@ -241,7 +241,7 @@ Partial Class Form13
         'Button1
         '
         Me.Button1.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(161, Byte))
-        Me.Button1.Location = New System.Drawing.Point(556, 370)
+        Me.Button1.Location = New System.Drawing.Point(556, 480)
         Me.Button1.Name = "Button1"
         Me.Button1.Size = New System.Drawing.Size(164, 28)
         Me.Button1.TabIndex = 6
@@ -251,7 +251,7 @@ Partial Class Form13
         'Button2
         '
         Me.Button2.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(161, Byte))
-        Me.Button2.Location = New System.Drawing.Point(724, 370)
+        Me.Button2.Location = New System.Drawing.Point(724, 480)
         Me.Button2.Name = "Button2"
         Me.Button2.Size = New System.Drawing.Size(164, 28)
         Me.Button2.TabIndex = 7
@@ -262,7 +262,7 @@ Partial Class Form13
         '
         Me.CheckBox1.Appearance = System.Windows.Forms.Appearance.Button
         Me.CheckBox1.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(161, Byte))
-        Me.CheckBox1.Location = New System.Drawing.Point(556, 404)
+        Me.CheckBox1.Location = New System.Drawing.Point(556, 514)
         Me.CheckBox1.Name = "CheckBox1"
         Me.CheckBox1.Size = New System.Drawing.Size(332, 28)
         Me.CheckBox1.TabIndex = 8
@@ -274,7 +274,7 @@ Partial Class Form13
         '
         Me.CheckBox2.Appearance = System.Windows.Forms.Appearance.Button
         Me.CheckBox2.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(161, Byte))
-        Me.CheckBox2.Location = New System.Drawing.Point(556, 438)
+        Me.CheckBox2.Location = New System.Drawing.Point(556, 548)
         Me.CheckBox2.Name = "CheckBox2"
         Me.CheckBox2.Size = New System.Drawing.Size(332, 28)
         Me.CheckBox2.TabIndex = 9
@@ -285,7 +285,7 @@ Partial Class Form13
         'Button3
         '
         Me.Button3.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(161, Byte))
-        Me.Button3.Location = New System.Drawing.Point(788, 474)
+        Me.Button3.Location = New System.Drawing.Point(788, 584)
         Me.Button3.Name = "Button3"
         Me.Button3.Size = New System.Drawing.Size(100, 28)
         Me.Button3.TabIndex = 10
@@ -305,7 +305,7 @@ Partial Class Form13
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(900, 514)
+        Me.ClientSize = New System.Drawing.Size(900, 624)
         Me.Controls.Add(Me.Button3)
         Me.Controls.Add(Me.CheckBox2)
         Me.Controls.Add(Me.CheckBox1)

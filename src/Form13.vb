@@ -52,6 +52,7 @@ Public Class Form13
         With Chart1.ChartAreas(0)
             .AxisY.Minimum = 0
             .AxisY.Maximum = 100
+            .AxisX.Interval = 1
         End With
         With Chart1.Series(0)
             .Points.DataBind(member_perc.DefaultView, "Member", "Identity", Nothing)

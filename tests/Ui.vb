@@ -45,6 +45,7 @@ Public Module Ui
     ''' <summary>Runs f on the UI thread and waits for its result.</summary>
     Public Function Run(Of T)(f As Func(Of T)) As T
         Start()
+        If Not anchor.InvokeRequired Then Return f()
         Dim r As IAsyncResult = anchor.BeginInvoke(f)
         Ended(r)
         Return CType(anchor.EndInvoke(r), T)
@@ -52,6 +53,7 @@ Public Module Ui
 
     Public Sub Run(a As Action)
         Start()
+        If Not anchor.InvokeRequired Then a() : Return
         Dim r As IAsyncResult = anchor.BeginInvoke(a)
         Ended(r)
         anchor.EndInvoke(r)
@@ -63,8 +65,15 @@ Public Module Ui
     ''' </summary>
     Private Sub Ended(r As IAsyncResult)
         If r.AsyncWaitHandle.WaitOne(60000) Then Return
-        Throw New TimeoutException("the step did not end; message: " & Answer(seconds:=1))
+        If answering Then Throw New TimeoutException("the program does not answer")
+        answering = True
+        Try
+            Throw New TimeoutException("the step did not end; message: " & Answer(seconds:=1))
+        Finally
+            answering = False
+        End Try
     End Sub
+    Private answering As Boolean
 
     ''' <summary>
     ''' Starts a on the UI thread without waiting: for a step that opens a modal dialog. It first

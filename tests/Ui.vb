@@ -175,6 +175,8 @@ Public Module Ui
                 CType(Field(owner, "fileNameComboBox"), ComboBox).Text = filepath
                 CType(Field(owner, "openSaveButton"), Button).PerformClick()
             End Sub)
+        ' A file dialog opened again before this one is gone returns at once without showing.
+        WaitFor(Function() Not Application.OpenForms.Cast(Of Form).Any(Function(f) f.GetType.Name = "DialogForm"), 10)
     End Sub
 
     ''' <summary>Copies a file of tests/data into the working folder and gives its full path.</summary>

@@ -7,14 +7,32 @@ Public Class PipelineTests
         Return MyProject.Forms.Form14
     End Function
 
+    ''' <summary>
+    ''' A file button and its dialog. Mono's file dialog, opened again while the one before is
+    ''' still going, may return at once without showing: the click is then made again.
+    ''' </summary>
+    Private Shared Sub Pick(click As Action, filepath As String)
+        For attempt = 1 To 3
+            Ui.Post(click)
+            Try
+                Ui.ChooseFile(filepath, 10)
+                Ui.Finish()
+                Return
+            Catch ex As Exception
+                Try
+                    Ui.Finish()
+                Catch
+                End Try
+            End Try
+        Next
+        Throw New TimeoutException("no file dialog came up")
+    End Sub
+
     Private Shared Sub GiveFiles(outdir As String)
         Dim query As String = Ui.Copy("query.fasta"), db As String = Ui.Copy("database.fasta"), groups As String = Ui.Copy("groups.txt")
         Ui.Run(Sub() MyProject.Forms.Form15.Button1.PerformClick())
-        Ui.Post(Sub() F14.Button1.PerformClick())
-        Ui.ChooseFile(query)
-        Ui.Post(Sub() F14.Button2.PerformClick())
-        Ui.ChooseFile(db)
-        Ui.Finish()
+        Pick(Sub() F14.Button1.PerformClick(), query)
+        Pick(Sub() F14.Button2.PerformClick(), db)
         Ui.Run(Sub() F14.Button3.PerformClick())
         Ui.Post(Sub() MyProject.Forms.Form4.Button1.PerformClick())
         Ui.ChooseFile(groups)

@@ -270,6 +270,7 @@ Public Class ResultsWindowTests
         ' Motif Start and Motif End take digits only; anything else is cleared.
         Ui.Post(Sub() Raise(grid, "OnCellEndEdit", New DataGridViewCellEventArgs(2, 0)))
         Assert.Equal("Please enter a valid number value.", Ui.Answer())
+        Ui.Finish()
         Assert.Equal("", Ui.Run(Function() CStr(grid.Item(2, 0).Value)))
         Ui.Post(Sub() MyProject.Forms.Form2.Button12.PerformClick())
         Assert.Equal("Motif Start field is empty at row: 1", Ui.Answer())
@@ -285,6 +286,7 @@ Public Class ResultsWindowTests
                End Sub)
         Ui.Post(Sub() MyProject.Forms.Form2.Button12.PerformClick())
         Assert.Equal("End position 5000 out of range for sequence: REC_1", Ui.Answer())
+        Ui.Finish()
         Assert.False(Ui.Run(Function() MyProject.Forms.Form2.Panel3.Visible))
         ShowTab(0)
         CloseResults()

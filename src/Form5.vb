@@ -4,5 +4,7 @@
 ''' </summary>
 Public Class Form5
     Private Sub LinkLabel1_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
+        ' The link data is the NCBI address; the default browser opens it.
+        Process.Start(e.Link.LinkData.ToString)
     End Sub
 End Class

@@ -445,7 +445,8 @@ Partial Public Class Form2
         ' The chart legend is dropped; the label panel with coloured swatches acts as the legend.
         chart.Legends.Clear()
         Dim ite As Integer = 0
-        For Each cont As Label In resultsp.Controls
+        ' A copy of the list: Mono's enumerator would go on over the swatches added below.
+        For Each cont As Label In New ArrayList(resultsp.Controls)
             Dim newlabel As Label = New Label
             newlabel.AutoSize = False
             newlabel.Text = "----"

@@ -352,7 +352,8 @@ Public Class Form7
         ' name label gets a coloured swatch to its left.
         Form6.Chart1.Legends.Clear()
         Dim j As Integer = 0
-        For Each label As Label In mypanel.Controls
+        ' A copy of the list: Mono's enumerator would go on over the swatches added below.
+        For Each label As Label In New ArrayList(mypanel.Controls)
             Dim new_col_label As New Label
             new_col_label.AutoSize = False
             new_col_label.Text = "----"

@@ -11,6 +11,7 @@ Namespace System.Windows.Forms.DataVisualization.Charting
 
     Public Class Chart
         Inherits Control
+        Implements Global.System.ComponentModel.ISupportInitialize
 
         ''' <summary>How near (in pixels) to a line the mouse must be for HitTest to find it.</summary>
         Private Const HitDistance As Double = 5
@@ -25,6 +26,13 @@ Namespace System.Windows.Forms.DataVisualization.Charting
             ChartAreas = New NamedCollection(Of ChartArea)(Me)
             Series = New NamedCollection(Of Series)(Me)
             Legends = New NamedCollection(Of Legend)(Me)
+        End Sub
+
+        ''' <summary>The designer brackets the settings of a chart with these; nothing waits for them.</summary>
+        Public Sub BeginInit() Implements Global.System.ComponentModel.ISupportInitialize.BeginInit
+        End Sub
+
+        Public Sub EndInit() Implements Global.System.ComponentModel.ISupportInitialize.EndInit
         End Sub
 
         ''' <summary>Only the first area is drawn; all series are drawn in it.</summary>

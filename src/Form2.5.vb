@@ -177,7 +177,7 @@ Partial Public Class Form2
                     Dim match_peak = oneline_regex.Match(oneline)
                     oneline = oneline.Replace(Chr(13) & Chr(10), Nothing)
                     If match_peak.Success Then
-                        oneline = oneline.Replace(Chr(62), Nothing)
+                        oneline = oneline.Replace(Chr(62), "")
                         id = oneline
                         ' Restarts the stored sequence for this query/id pair so that a second
                         ' alignment does not append to the first.

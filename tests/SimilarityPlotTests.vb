@@ -211,4 +211,132 @@ Public Class SimilarityPlotTests
         CloseForm7()
     End Sub
 
+    ''' <summary>
+    ''' Main menu with query.fasta, database.fasta and groups.txt → Blast window → Blast with the
+    ''' issue's parameters → results window, REC_1 chosen, Similarity Plot tab.
+    ''' </summary>
+    Private Shared Sub OpenResults()
+        OpenMenu()
+        Ui.Run(Sub() MyProject.Forms.Form8.RadioButton2.Checked = True)
+        Ui.Post(Sub() MyProject.Forms.Form8.Button4.PerformClick())
+        Ui.ChooseFile(Ui.Copy("query.fasta"))
+        Assert.True(Ui.WaitFor(Function() MyProject.Forms.Form8.Label21.Text = Path.Combine(Ui.Work, "query.fasta")))
+        Ui.Post(Sub() MyProject.Forms.Form8.Button5.PerformClick())
+        Ui.ChooseFile(Ui.Copy("database.fasta"))
+        Assert.True(Ui.WaitFor(Function() MyProject.Forms.Form8.Label22.Text = Path.Combine(Ui.Work, "database.fasta")))
+        Ui.Post(Sub() MyProject.Forms.Form8.Button8.PerformClick())
+        Ui.ChooseFile(Ui.Copy("groups.txt"))
+        Assert.StartsWith("Successfully loaded", Ui.Answer())
+        Assert.True(Ui.WaitFor(Function() MyProject.Forms.Form8.Label23.Text <> "-"))
+        Ui.Run(Sub()
+                   MyProject.Forms.Form8.RadioButton1.Checked = True
+                   MyProject.Forms.Form8.Button7.PerformClick()
+                   Dim f = MyProject.Forms.Form1
+                   f.TextBox1.Text = "200" : f.TextBox2.Text = "100" : f.TextBox3.Text = "10"
+                   f.TextBox4.Text = "5" : f.TextBox5.Text = "2" : f.TextBox6.Text = "-3"
+                   f.TextBox7.Text = "2" : f.TextBox8.Text = "11" : f.TextBox9.Text = "3"
+                   f.Button9.PerformClick()
+               End Sub)
+        Assert.StartsWith("Blast completed", Ui.Answer())
+        Assert.Equal("Total possible acceptors found: 1", Ui.Answer())
+        Ui.Run(Sub()
+                   MyProject.Forms.Form2.ListBox4.SelectedItem = "REC_1"
+                   MyProject.Forms.Form2.TabControl1.SelectedIndex = 1
+               End Sub)
+    End Sub
+
+    ''' <summary>The open plot window of the results window (its title is the query's label).</summary>
+    Private Shared Function PlotWindow() As Form
+        Return Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.Text.StartsWith("Query sequence (REC_1"))
+    End Function
+
+    Private Shared Function PlotChart() As Chart
+        Return CType(PlotWindow().Controls.OfType(Of SplitContainer).First.Panel1.Controls(0), Chart)
+    End Function
+
+    ''' <summary>Run Similarity Plot with only these donors checked; Form3 adds `same` more of the query's group; MUSCLE aligns.</summary>
+    Private Shared Sub RunResultsPlot(checkedids As String(), same As Integer)
+        Ui.Run(Sub()
+                   Dim l = MyProject.Forms.Form2.CheckedListBox1
+                   For i = 0 To l.Items.Count - 1
+                       l.SetItemChecked(i, checkedids.Contains(l.Items(i).ToString.Split(" "c)(0)))
+                   Next
+               End Sub)
+        Ui.Post(Sub() MyProject.Forms.Form2.Button3.PerformClick())
+        Assert.True(Ui.WaitFor(Function() MyProject.Forms.Form3.Visible))
+        Ui.Run(Sub() MyProject.Forms.Form3.NumericUpDown1.Value = same)
+        Ui.Post(Sub() MyProject.Forms.Form3.Button1.PerformClick())
+        Assert.StartsWith("Sequences have the same length", Ui.Answer("Yes"))
+        Assert.True(Ui.WaitFor(Function() MyProject.Forms.Form2.ComboBox4.Items.Count > 1))
+    End Sub
+
+    ''' <summary>Closes the plot windows and hides what the run opened.</summary>
+    Private Shared Sub CloseResults()
+        Ui.Run(Sub()
+                   While PlotWindow() IsNot Nothing
+                       PlotWindow().Close()
+                   End While
+                   MyProject.Forms.Form2.Hide()
+                   MyProject.Forms.Form1.Hide()
+                   MyProject.Forms.Form5.Hide()
+               End Sub)
+        OpenMenu()
+    End Sub
+
+    <Fact>
+    Public Sub Results_window_plots_REC_1_with_its_donors_and_more_of_its_group_aligned_by_MUSCLE()
+        Ui.Start()
+        OpenResults()
+        Assert.Equal({"GB_3 - GB", "GB_2 - GB", "GB_1 - GB", "GA_1 - GA", "GA_3 - GA"}.OrderBy(Function(s) s),
+                     Ui.Run(Function() MyProject.Forms.Form2.CheckedListBox1.Items.Cast(Of Object).Select(Function(o) o.ToString).OrderBy(Function(s) s).ToArray))
+        ' The green cross: an unknown ID, then GC_1.
+        Ui.Post(Sub() MyProject.Forms.Form2.Button6.PerformClick())
+        AnswerInput("Add sequence", "XX_9")
+        Assert.Equal("Sequence not found.", Ui.Answer())
+        Ui.Post(Sub() MyProject.Forms.Form2.Button6.PerformClick())
+        AnswerInput("Add sequence", "GC_1")
+        Assert.True(Ui.WaitFor(Function() MyProject.Forms.Form2.CheckedListBox1.Items.Contains("GC_1 - GC")))
+        ' Run Similarity Plot: Form3 tells of GA_2 (the GA sequence not in the list) and adds it.
+        Ui.Post(Sub() MyProject.Forms.Form2.Button3.PerformClick())
+        Assert.True(Ui.WaitFor(Function() MyProject.Forms.Form3.Visible))
+        Assert.Equal("There are 1 more sequences in the GA group.", Ui.Run(Function() MyProject.Forms.Form3.Label1.Text))
+        Ui.Run(Sub()
+                   MyProject.Forms.Form3.NumericUpDown1.Value = 1
+                   MyProject.Forms.Form3.Label4.BackColor = Color.DarkGreen
+               End Sub)
+        Ui.Post(Sub() MyProject.Forms.Form3.Button1.PerformClick())
+        Assert.StartsWith("Sequences have the same length", Ui.Answer("Yes"))
+        Assert.True(Ui.WaitFor(Function() MyProject.Forms.Form2.ComboBox4.Items.Count > 1))
+        Dim plot = Lines(AddressOf PlotChart)
+        Assert.Equal({"GA_1 - GA", "GA_2 - GA-same", "GA_3 - GA", "GB_1 - GB", "GB_2 - GB", "GB_3 - GB", "GC_1 - GC"}, plot.Keys.OrderBy(Function(k) k).ToArray)
+        ' The GA lines are close to REC_1 in its first half, the GB lines in its second.
+        Assert.True(Mean(plot("GA_2 - GA-same"), 0, 500) > Mean(plot("GB_1 - GB"), 0, 500) + 5)
+        Assert.True(Mean(plot("GB_1 - GB"), 700, 1200) > Mean(plot("GA_2 - GA-same"), 700, 1200) + 5)
+        ' Windows of 200 every 20: middles 100, 120 ... 1080.
+        Assert.StartsWith("100=", plot("GC_1 - GC"))
+        Assert.Equal(50, plot("GC_1 - GC").Split(" "c).Length)
+        ' Same group lines take Form3's colour; the legend panel holds a label and a swatch per line.
+        Assert.Equal(Color.DarkGreen, Ui.Run(Function() PlotChart().Series.Cast(Of Series).First(Function(s) s.LegendText = "GA_2 - GA-same").Color))
+        Assert.Equal(14, Ui.Run(Function() PlotWindow().Controls.OfType(Of SplitContainer).First.Panel2.Controls.Count))
+        ' MUSCLE's alignment is kept for the query: the results window shows it aligned.
+        Assert.Equal(1200, Ui.Run(Function() CStr(MyProject.Forms.Form2.muscleseqhash("REC_1-REC_1")).Length))
+        Assert.EndsWith("Alignment size: 1200", Ui.Run(Function() PlotWindow().Text))
+        ' One plot per query.
+        Ui.Run(Sub() MyProject.Forms.Form2.Button3.PerformClick())
+        Ui.Post(Sub() MyProject.Forms.Form3.Button1.PerformClick())
+        Assert.StartsWith("There is already a similarity plot for Query sequence (REC_1", Ui.Answer())
+        Ui.Run(Sub() MyProject.Forms.Form3.Label4.BackColor = Color.Black)
+        CloseResults()
+    End Sub
+
+    ''' <summary>Waits for an input box with this title, types the text and presses OK.</summary>
+    Private Shared Sub AnswerInput(title As String, text As String)
+        Assert.True(Ui.WaitFor(Function() Application.OpenForms.Cast(Of Form).Any(Function(f) f.Text = title AndAlso f.Visible)))
+        Ui.Run(Sub()
+                   Dim box = Application.OpenForms.Cast(Of Form).Last(Function(f) f.Text = title)
+                   box.Controls.OfType(Of TextBox).First.Text = text
+                   box.AcceptButton.PerformClick()
+               End Sub)
+    End Sub
+
 End Class

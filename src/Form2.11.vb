@@ -38,7 +38,9 @@ Partial Public Class Form2
 
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
         Handles Button4.Click
-        For Each f As Form In My.Application.OpenForms
+        ' A copy of the list: under Mono the save dialog below is a form too, and opening it changes
+        ' the list.
+        For Each f As Form In New ArrayList(My.Application.OpenForms)
             If f.Text = ComboBox4.Text Then
                 Dim svbtn As Control = Nothing
                 For Each ctrl In f.Controls

@@ -339,4 +339,131 @@ Public Class SimilarityPlotTests
                End Sub)
     End Sub
 
+    ''' <summary>The pointer moved to a spot of a control, pressed and released there, as WinForms raises it.</summary>
+    Private Shared Sub Click(c As Control, button As MouseButtons, x As Double, y As Double)
+        MouseMove(c, x, y)
+        Dim e As New MouseEventArgs(button, 1, CInt(x), CInt(y), 0)
+        For Each m In {"OnMouseDown", "OnClick", "OnMouseUp"}
+            GetType(Control).GetMethod(m, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(c, {e})
+        Next
+    End Sub
+
+    Private Shared Sub MouseMove(c As Control, x As Double, y As Double)
+        GetType(Control).GetMethod("OnMouseMove", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(c, {New MouseEventArgs(MouseButtons.None, 0, CInt(x), CInt(y), 0)})
+    End Sub
+
+    Private Shared Sub Key(c As Control, keys As Keys, down As Boolean)
+        GetType(Control).GetMethod(If(down, "OnKeyDown", "OnKeyUp"), BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(c, {New KeyEventArgs(keys)})
+    End Sub
+
+    ''' <summary>The pixel of a chart value.</summary>
+    Private Shared Function Px(x As Double) As Double
+        Return PlotChart().ChartAreas(0).AxisX.ValueToPixelPosition(x)
+    End Function
+
+    Private Shared Function Py(y As Double) As Double
+        Return PlotChart().ChartAreas(0).AxisY.ValueToPixelPosition(y)
+    End Function
+
+    ''' <summary>Waits for the colour dialog, picks this colour and presses OK.</summary>
+    Private Shared Sub AnswerColour(c As Color)
+        Dim found As Form = Nothing
+        Assert.True(Ui.WaitFor(Function()
+                                   found = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.Visible AndAlso TypeOf f.GetType.GetField("owner", BindingFlags.Instance Or BindingFlags.NonPublic)?.GetValue(f) Is ColorDialog)
+                                   Return found IsNot Nothing
+                               End Function))
+        Ui.Run(Sub()
+                   Dim dlg = CType(found.GetType.GetField("owner", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(found), ColorDialog)
+                   dlg.Color = c
+                   CType(GetType(ColorDialog).GetField("okButton", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(dlg), Button).PerformClick()
+               End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' A save of the plot window through its dialog: the file is written, and the save ends (the
+    ''' window's buttons come back). A repaint wakes the dialog's loop, which under Mono can wait
+    ''' for a message of its own after a programmatic answer.
+    ''' </summary>
+    Private Shared Sub SaveWindow(start As Action, name As String)
+        Ui.Post(start)
+        Ui.ChooseFile(Path.Combine(Ui.Work, name))
+        Assert.True(Ui.WaitFor(Function() File.Exists(Path.Combine(Ui.Work, name & ".png"))))
+        Assert.True(Ui.WaitFor(Function()
+                                   PlotWindow().Invalidate()
+                                   Return PlotWindow().Controls("svbtn").Visible
+                               End Function))
+    End Sub
+
+    <Fact>
+    Public Sub Plot_window_legend_clicks_positions_NCBI_selection_help_and_saved_images()
+        Ui.Start()
+        OpenResults()
+        RunResultsPlot({"GB_1", "GA_1"}, 0)
+        Dim gb1 As Integer = Ui.Run(Function() PlotChart().Series.Cast(Of Series).ToList.FindIndex(Function(s) s.LegendText = "GB_1 - GB"))
+        Dim swatch As Func(Of Label) = Function() CType(PlotWindow().Controls.OfType(Of SplitContainer).First.Panel2.Controls(CStr(gb1)), Label)
+        Dim colour As Func(Of Color) = Function() PlotChart().Series(gb1).Color
+        Dim first As Color = Ui.Run(colour)
+
+        ' Left click on a swatch hides the line, a second one shows it again.
+        Ui.Run(Sub() Click(swatch(), MouseButtons.Left, 5, 5))
+        Assert.Equal(Color.Transparent, Ui.Run(colour))
+        Ui.Run(Sub() Click(swatch(), MouseButtons.Left, 5, 5))
+        Assert.Equal(first, Ui.Run(colour))
+        ' Right click recolours the line, its swatch and the donor's bar in the results window.
+        Ui.Post(Sub() Click(swatch(), MouseButtons.Right, 5, 5))
+        AnswerColour(Color.Teal)
+        Assert.True(Ui.WaitFor(Function() colour().ToArgb = Color.Teal.ToArgb))
+        Assert.Equal(Color.Teal.ToArgb, Ui.Run(Function() swatch().BackColor.ToArgb))
+        Assert.Equal(Color.Teal.ToArgb, Ui.Run(Function() MyProject.Forms.Form2.Panel1.Controls.Cast(Of Control).First(Function(c) c.Text.Contains("GB_1 - GB")).BackColor.ToArgb))
+
+        ' A click marks a spot; a right click then tells its position and similarity.
+        Ui.Run(Sub() Click(PlotChart(), MouseButtons.Left, Px(300), Py(40)))
+        Ui.Post(Sub() Click(PlotChart(), MouseButtons.Right, Px(300), Py(40)))
+        Assert.Equal("Position: 300" & vbCrLf & "Similarity: 40%", Ui.Answer())
+        ' A click on a line names it.
+        Dim y900 As Double = Ui.Run(Function() PlotChart().Series(gb1).Points.First(Function(p) p.XValue = 900).YValues(0))
+        Ui.Post(Sub() Click(PlotChart(), MouseButtons.Left, Px(900), Py(y900)))
+        Assert.Equal("GB_1 - GB", Ui.Answer())
+        ' Middle click takes the marks away.
+        Ui.Run(Sub() Click(PlotChart(), MouseButtons.Middle, Px(300), Py(40)))
+        Assert.Equal(-1.0, Ui.Run(Function() PlotChart().ChartAreas(0).CursorX.Position))
+
+        ' Alt + click, move, click: a stretch of the query in a BLASTn address on NCBI (Form5).
+        Ui.Run(Sub()
+                   Key(PlotChart(), Keys.Menu Or Keys.Alt, True)
+                   Click(PlotChart(), MouseButtons.Left, Px(100), Py(40))
+                   MouseMove(PlotChart(), Px(400), Py(40))
+                   Click(PlotChart(), MouseButtons.Left, Px(400), Py(40))
+               End Sub)
+        Assert.True(Ui.Run(Function() MyProject.Forms.Form5.Visible))
+        Dim fromto = Ui.Run(Function() MyProject.Forms.Form5.Text).Replace("BLAST NOW From: ", "").Split({" to: "}, StringSplitOptions.None).Select(Function(v) CInt(v)).ToArray
+        Assert.InRange(fromto(0), 95, 105)
+        Assert.InRange(fromto(1), 395, 405)
+        Dim query As String = Ui.Run(Function() CStr(MyProject.Forms.Form2.muscleseqhash("REC_1-REC_1")))
+        Assert.Equal("http://blast.ncbi.nlm.nih.gov/Blast.cgi?PROGRAM=blastn&PAGE_TYPE=BlastSearch&LINK_LOC=blasthome&QUERY=" & query.Substring(fromto(0), fromto(1) - fromto(0)) & "&DATABASE=nr&EXPECT=1e-10&PROGRAM=blastn&PAGE=Nucleotides&CMD=web",
+                     Ui.Run(Function() CStr(MyProject.Forms.Form5.LinkLabel1.Links(0).LinkData)))
+        Assert.Equal("here", Ui.Run(Function() MyProject.Forms.Form5.LinkLabel1.Text.Substring(MyProject.Forms.Form5.LinkLabel1.Links(0).Start, 4)))
+        Assert.False(Ui.Run(Function() PlotWindow().Controls.ContainsKey("startlabel")))
+
+        ' Help.
+        Ui.Post(Sub() CType(PlotWindow().Controls("helpbtn"), Button).PerformClick())
+        Assert.StartsWith("• Left click on the plot area to mark a spot.", Ui.Answer())
+
+        ' Save Image, Ctrl+S, and Button4 with the plot chosen in ComboBox4 save the window; the
+        ' file is the chosen name with ".png" added.
+        SaveWindow(Sub() CType(PlotWindow().Controls("svbtn"), Button).PerformClick(), "plot1.png")
+        Assert.True(ColouredPixels(Path.Combine(Ui.Work, "plot1.png.png")) > 100)
+        SaveWindow(Sub() Key(PlotChart(), Keys.S Or Keys.Control, True), "plot2.png")
+        SaveWindow(Sub()
+                       MyProject.Forms.Form2.TabControl1.SelectedIndex = 2
+                       MyProject.Forms.Form2.ComboBox4.SelectedIndex = 1
+                       MyProject.Forms.Form2.Button4.PerformClick()
+                   End Sub, "plot3.png")
+
+        ' Closing the window takes it off ComboBox4.
+        Ui.Run(Sub() PlotWindow().Close())
+        Assert.Equal(1, Ui.Run(Function() MyProject.Forms.Form2.ComboBox4.Items.Count))
+        CloseResults()
+    End Sub
+
 End Class

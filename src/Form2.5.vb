@@ -177,7 +177,7 @@ Partial Public Class Form2
                     Dim match_peak = oneline_regex.Match(oneline)
                     oneline = oneline.Replace(Chr(13) & Chr(10), Nothing)
                     If match_peak.Success Then
-                        oneline = oneline.Replace(Chr(62), Nothing)
+                        oneline = oneline.Replace(Chr(62), "")
                         id = oneline
                         ' Restarts the stored sequence for this query/id pair so that a second
                         ' alignment does not append to the first.
@@ -445,7 +445,8 @@ Partial Public Class Form2
         ' The chart legend is dropped; the label panel with coloured swatches acts as the legend.
         chart.Legends.Clear()
         Dim ite As Integer = 0
-        For Each cont As Label In resultsp.Controls
+        ' A copy of the list: Mono's enumerator would go on over the swatches added below.
+        For Each cont As Label In New ArrayList(resultsp.Controls)
             Dim newlabel As Label = New Label
             newlabel.AutoSize = False
             newlabel.Text = "----"

@@ -1,34 +1,25 @@
-''' <summary>
-''' Mono's Control.DrawToBitmap paints the control alone and none of the controls inside it
-''' (Windows paints those as well), so a plot window or an annotation panel drawn to a bitmap came
-''' out empty. Called after DrawToBitmap, draw_child_controls paints the visible child controls
-''' over the bitmap as they show on screen: back to front, each inside its parent's client area.
-''' </summary>
 Module ChildControls
-    Sub draw_child_controls(ByVal parent As Control, ByVal bitmap As Bitmap)
-        ' Where the parent's client area starts in the bitmap (after a window's frame or a border).
-        Dim client As Point = parent.PointToScreen(Point.Empty)
-        Dim outer As Point = parent.Location
-        If parent.Parent IsNot Nothing Then outer = parent.Parent.PointToScreen(parent.Location)
-        draw_children(parent, bitmap, New Point(client.X - outer.X, client.Y - outer.Y))
-    End Sub
-
-    Private Sub draw_children(ByVal parent As Control, ByVal bitmap As Bitmap, ByVal origin As Point)
-        Dim g As Graphics = Graphics.FromImage(bitmap)
-        g.SetClip(New Rectangle(origin, parent.ClientSize))
-        ' Controls(0) is in front, so the loop runs from the back.
-        For i As Integer = parent.Controls.Count - 1 To 0 Step -1
-            Dim c As Control = parent.Controls(i)
-            If c.Visible And c.Width > 0 And c.Height > 0 Then
-                Dim childbmp As New Bitmap(c.Width, c.Height)
-                c.DrawToBitmap(childbmp, New Rectangle(0, 0, c.Width, c.Height))
-                Dim client As Point = c.PointToScreen(Point.Empty)
-                Dim outer As Point = parent.PointToScreen(c.Location)
-                draw_children(c, childbmp, New Point(client.X - outer.X, client.Y - outer.Y))
-                g.DrawImage(childbmp, origin.X + c.Left, origin.Y + c.Top)
+    ''' <summary>
+    ''' Mono's DrawToBitmap draws a control without its children, so each child is drawn on its own
+    ''' image and laid onto the control's image, back to front. A panel hidden for the capture
+    ''' (Panel4, Panel3) is shown while its children are drawn, so that a child hidden on its own
+    ''' (Label3, the cursor line) stays out of the image.
+    ''' </summary>
+    Sub drawtobitmap_with_children(ByVal ctrl As Control, ByVal bmp As Bitmap)
+        ctrl.DrawToBitmap(bmp, ctrl.ClientRectangle)
+        Dim hidden As Boolean = Not ctrl.Visible
+        If hidden Then ctrl.Visible = True
+        Dim g As Graphics = Graphics.FromImage(bmp)
+        For i = ctrl.Controls.Count - 1 To 0 Step -1
+            Dim child As Control = ctrl.Controls(i)
+            If child.Visible And child.Width > 0 And child.Height > 0 Then
+                Dim childbmp As New Bitmap(child.Width, child.Height)
+                drawtobitmap_with_children(child, childbmp)
+                g.DrawImage(childbmp, child.Left, child.Top, child.Width, child.Height)
                 childbmp.Dispose()
             End If
         Next
         g.Dispose()
+        If hidden Then ctrl.Visible = False
     End Sub
 End Module

@@ -68,7 +68,7 @@ Partial Public Class Form2
             Dim bm = New Bitmap(Panel3.Width - SystemInformation.VerticalScrollBarWidth, Panel3.Height - SystemInformation.VerticalScrollBarWidth)
 
             Panel3.DrawToBitmap(bm, Panel3.ClientRectangle)
-            draw_child_controls(Panel3, bm)
+            drawtobitmap_with_children(Panel3, bm)
 
 
             PictureBox4.BackgroundImage = bm

@@ -58,7 +58,7 @@ Partial Public Class Form2
 
                 Dim bitmap As New Bitmap(f.Width, f.Height)
                 f.DrawToBitmap(bitmap, New Rectangle(0, 0, f.Width, f.Height))
-                draw_child_controls(f, bitmap)
+                drawtobitmap_with_children(f, bitmap)
                 bmp5 = bitmap
                 ' Characters invalid in file names become "_". Example: "Plot: A/B" becomes "Plot_
                 ' A_B".

@@ -12,8 +12,7 @@ Public Class Form6
         Chart1.ChartAreas(0).CursorY.SetCursorPosition(-1)
         sender.Visible = False
         Dim bitmap As New Bitmap(Me.Width, Me.Height)
-        Me.DrawToBitmap(bitmap, New Rectangle(0, 0, Me.Width, Me.Height))
-        draw_child_controls(Me, bitmap)
+        drawtobitmap_with_children(Me, bitmap)
         sender.Visible = True
         SaveFileDialog1.FileName = Me.Text
         SaveFileDialog1.DefaultExt = "png"

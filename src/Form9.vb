@@ -422,7 +422,7 @@ Label1:
         'this part produces a bitmap of the picture produced by the pietureboxed above for saving it as a picture
         Dim newbitmap1 As New Bitmap(Panel1.Width - SystemInformation.VerticalScrollBarWidth, Panel1.Height - SystemInformation.VerticalScrollBarWidth)
         Panel1.DrawToBitmap(newbitmap1, Panel1.ClientRectangle)
-        draw_child_controls(Panel1, newbitmap1)
+        drawtobitmap_with_children(Panel1, newbitmap1)
         PictureBox1.BackgroundImage = newbitmap1
         PictureBox1.SizeMode = PictureBoxSizeMode.Normal
         PictureBox1.Width = maxright
@@ -537,7 +537,7 @@ Label1:
 
         Dim bmp1 As Bitmap = New Bitmap(Form6.Width, Form6.Height)
         Form6.DrawToBitmap(bmp1, New System.Drawing.Rectangle(0, 0, Form6.Width, Form6.Height))
-        draw_child_controls(Form6, bmp1)
+        drawtobitmap_with_children(Form6, bmp1)
         ' The capture is kept in bmp5 because the file is written later, in
         ' SaveFileDialog1_FileOk, which runs only if the user confirms.
         bmp5 = bmp1

@@ -150,7 +150,7 @@ Public Module Ui
     Public Function Answer(Optional button As String = "OK", Optional seconds As Integer = 120) As String
         Dim box As Form = OpenDialog("MessageBoxForm", seconds)
         If box Is Nothing Then Return Nothing
-        Return Run(Function()
+        Dim said As String = Run(Function()
                        Dim text As String = CStr(Field(box, "msgbox_text"))
                        For Each b As Button In CType(Field(box, "buttons"), Button())
                            If b IsNot Nothing AndAlso b.Text.Replace("&", "").StartsWith(button, StringComparison.OrdinalIgnoreCase) Then b.PerformClick() : Return text
@@ -158,6 +158,10 @@ Public Module Ui
                        box.Close()
                        Return text
                    End Function)
+        ' The step that showed the box goes on after the box's loop has ended: the test's next look
+        ' waits for that step to end or to show its next dialog.
+        WaitFor(Function() posted_done.IsSet OrElse Application.OpenForms.Cast(Of Form).Any(Function(f) f IsNot box AndAlso f.Visible AndAlso (f.GetType.Name = "MessageBoxForm" OrElse f.GetType.Name = "DialogForm")), 5)
+        Return said
     End Function
 
     ''' <summary>Waits for a file dialog and gives it path (Nothing: Cancel).</summary>

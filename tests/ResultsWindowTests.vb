@@ -132,11 +132,12 @@ Public Class ResultsWindowTests
     <Fact>
     Public Sub Exports_write_the_image_the_results_file_and_one_fasta_file_per_acceptor()
         LoadResults(0)
-        Dim dir = OutDir("exports")
+        ' The image has a folder of its own: Mono's file dialog deadlocks when it closes while it
+        ' makes thumbnails of the images of the folder it lists.
         Ui.Post(Sub() MyProject.Forms.Form2.Button2.PerformClick())
-        Ui.ChooseFile(IO.Path.Combine(dir, "Results.png"))
+        Ui.ChooseFile(IO.Path.Combine(OutDir("image"), "Results.png"))
         ' Saved as JPEG under the chosen name with ".jpeg" added; the bars and the legend are on it.
-        Dim image = IO.Path.Combine(dir, "Results.png.jpeg")
+        Dim image = IO.Path.Combine(Ui.Work, "image", "Results.png.jpeg")
         Assert.True(Ui.WaitFor(Function() IO.File.Exists(image)))
         Ui.Settle()
         Using bmp As New Drawing.Bitmap(image)
@@ -149,6 +150,7 @@ Public Class ResultsWindowTests
             Assert.True(bmp.Width > 1000 AndAlso dark > 100, bmp.Size.ToString & " " & dark)
         End Using
 
+        Dim dir = OutDir("exports")
         Dim results = IO.Path.Combine(dir, "results_copy.txt")
         Ui.Post(Sub() MyProject.Forms.Form2.Button7.PerformClick())
         Ui.ChooseFile(results)

@@ -70,18 +70,32 @@ Public Class SimilarityPlotTests
             .Where(Function(p) CDbl(p(0)) >= from And CDbl(p(0)) < [to]).Average(Function(p) CDbl(p(1)))
     End Function
 
-    ''' <summary>How many pixels of an image file are neither white, black nor grey.</summary>
+    ''' <summary>
+    ''' A new folder for one saved image: Mono's file dialog deadlocks when it closes while it makes
+    ''' thumbnails of the images of the folder it lists, so no dialog lists an image saved before.
+    ''' </summary>
+    Private Shared Function ImagePath(name As String) As String
+        Dim folder As String = Path.Combine(Ui.Work, "images", Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(folder)
+        Return Path.Combine(folder, name)
+    End Function
+
+    ''' <summary>How many pixels of an image are neither white, black nor grey.</summary>
     Private Shared Function ColouredPixels(file As String) As Integer
         Using b As New Bitmap(file)
-            Dim n As Integer = 0
-            For x = 0 To b.Width - 1 Step 2
-                For y = 0 To b.Height - 1 Step 2
-                    Dim c As Color = b.GetPixel(x, y)
-                    If Math.Max(Math.Abs(CInt(c.R) - c.G), Math.Abs(CInt(c.G) - c.B)) > 40 Then n += 1
-                Next
-            Next
-            Return n
+            Return ColouredPixels(b)
         End Using
+    End Function
+
+    Private Shared Function ColouredPixels(b As Bitmap) As Integer
+        Dim n As Integer = 0
+        For x = 0 To b.Width - 1 Step 2
+            For y = 0 To b.Height - 1 Step 2
+                Dim c As Color = b.GetPixel(x, y)
+                If Math.Max(Math.Abs(CInt(c.R) - c.G), Math.Abs(CInt(c.G) - c.B)) > 40 Then n += 1
+            Next
+        Next
+        Return n
     End Function
 
     ''' <summary>Hides the plot windows and Form9, closes Form7 with "Go back to main menu".</summary>
@@ -124,7 +138,7 @@ Public Class SimilarityPlotTests
         Assert.Equal(6, Ui.Run(Function() MyProject.Forms.Form6.SplitContainer1.Panel2.Controls.Count))
 
         ' Save Image writes the window with its lines.
-        Dim saved As String = Path.Combine(Ui.Work, "form6.png")
+        Dim saved As String = ImagePath("form6.png")
         Ui.Post(Sub() CType(MyProject.Forms.Form6.Controls("svbtn"), Button).PerformClick())
         Ui.ChooseFile(saved)
         Assert.True(Ui.WaitFor(Function() File.Exists(saved)))
@@ -142,13 +156,13 @@ Public Class SimilarityPlotTests
         Ui.Run(Sub() MyProject.Forms.Form9.Button11.PerformClick())
         Dim pinned = Ui.Run(Function() MyProject.Forms.Form6.Controls("respanel"))
         Assert.NotNull(pinned)
-        Ui.Run(Sub() CType(pinned.Controls(0), PictureBox).Image.Save(Path.Combine(Ui.Work, "pinned.png")))
-        Assert.True(ColouredPixels(Path.Combine(Ui.Work, "pinned.png")) > 10)
+        Assert.True(Ui.Run(Function() ColouredPixels(CType(CType(pinned.Controls(0), PictureBox).Image, Bitmap))) > 10)
 
         ' Save simplot image (Form9) writes the chosen name with ".png" added.
         Ui.Post(Sub() MyProject.Forms.Form9.Button1.PerformClick())
-        Ui.ChooseFile(Path.Combine(Ui.Work, "simplot9"))
-        Assert.True(Ui.WaitFor(Function() File.Exists(Path.Combine(Ui.Work, "simplot9.png.png")) OrElse File.Exists(Path.Combine(Ui.Work, "simplot9.png"))))
+        Dim simplot9 As String = ImagePath("simplot9")
+        Ui.ChooseFile(simplot9)
+        Assert.True(Ui.WaitFor(Function() File.Exists(simplot9 & ".png.png") OrElse File.Exists(simplot9 & ".png")))
         CloseForm7()
         Assert.True(Ui.Run(Function() MyProject.Forms.Form8.Visible))
     End Sub
@@ -384,15 +398,17 @@ Public Class SimilarityPlotTests
     ''' window's buttons come back). A repaint wakes the dialog's loop, which under Mono can wait
     ''' for a message of its own after a programmatic answer.
     ''' </summary>
-    Private Shared Sub SaveWindow(start As Action, name As String)
+    Private Shared Function SaveWindow(start As Action, name As String) As String
+        Dim saved As String = ImagePath(name)
         Ui.Post(start)
-        Ui.ChooseFile(Path.Combine(Ui.Work, name))
-        Assert.True(Ui.WaitFor(Function() File.Exists(Path.Combine(Ui.Work, name & ".png"))))
+        Ui.ChooseFile(saved)
+        Assert.True(Ui.WaitFor(Function() File.Exists(saved & ".png")))
         Assert.True(Ui.WaitFor(Function()
                                    PlotWindow().Invalidate()
                                    Return PlotWindow().Controls("svbtn").Visible
                                End Function))
-    End Sub
+        Return saved
+    End Function
 
     <Fact>
     Public Sub Plot_window_legend_clicks_positions_NCBI_selection_help_and_saved_images()
@@ -451,14 +467,27 @@ Public Class SimilarityPlotTests
 
         ' Save Image, Ctrl+S, and Button4 with the plot chosen in ComboBox4 save the window; the
         ' file is the chosen name with ".png" added.
-        SaveWindow(Sub() CType(PlotWindow().Controls("svbtn"), Button).PerformClick(), "plot1.png")
-        Assert.True(ColouredPixels(Path.Combine(Ui.Work, "plot1.png.png")) > 100)
+        Assert.True(ColouredPixels(SaveWindow(Sub() CType(PlotWindow().Controls("svbtn"), Button).PerformClick(), "plot1.png") & ".png") > 100)
         SaveWindow(Sub() Key(PlotChart(), Keys.S Or Keys.Control, True), "plot2.png")
         SaveWindow(Sub()
                        MyProject.Forms.Form2.TabControl1.SelectedIndex = 2
                        MyProject.Forms.Form2.ComboBox4.SelectedIndex = 1
                        MyProject.Forms.Form2.Button4.PerformClick()
                    End Sub, "plot3.png")
+
+        ' Annotation editor tab: the drawn annotation is pinned under the plot chosen in ComboBox4.
+        Ui.Run(Sub() GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(MyProject.Forms.Form2.TabControl1, {EventArgs.Empty}))
+        Ui.Post(Sub() MyProject.Forms.Form2.Button9.PerformClick())
+        Ui.ChooseFile(Ui.Copy("annotation.txt"))
+        Assert.True(Ui.WaitFor(Function() MyProject.Forms.Form2.DataGridView1.Rows.Count = 3))
+        Ui.Run(Sub()
+                   MyProject.Forms.Form2.Button12.PerformClick()
+                   MyProject.Forms.Form2.ComboBox4.SelectedIndex = 1
+                   MyProject.Forms.Form2.Button11.PerformClick()
+               End Sub)
+        Dim strip = Ui.Run(Function() CType(PlotWindow().Controls("respanel").Controls(0), PictureBox))
+        Assert.Equal(Ui.Run(Function() CInt(Px(0))), Ui.Run(Function() strip.Left))
+        Assert.True(Ui.Run(Function() ColouredPixels(CType(strip.Image, Bitmap))) > 10)
 
         ' Closing the window takes it off ComboBox4.
         Ui.Run(Sub() PlotWindow().Close())

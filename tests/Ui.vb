@@ -168,6 +168,11 @@ Public Module Ui
     Public Sub ChooseFile(filepath As String, Optional seconds As Integer = 60)
         Dim dlg As Form = OpenDialog("DialogForm", seconds)
         If dlg Is Nothing Then Throw New TimeoutException("no file dialog came up")
+        ' Mono's file view makes thumbnails of the images of its folder on a thread that holds a lock
+        ' while it waits for the UI thread, and closing the dialog takes that lock on the UI thread:
+        ' the thumbnails are stopped from here first, as they are when a user is slower than a test.
+        Dim view As Object = Field(Field(dlg, "owner"), "mwfFileView")
+        If view IsNot Nothing Then view.GetType.GetMethod("StopThumbnailCreation", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(view, Nothing)
         Run(Sub()
                 Dim owner As Object = Field(dlg, "owner")
                 If filepath Is Nothing Then CType(Field(owner, "cancelButton"), Button).PerformClick() : Return

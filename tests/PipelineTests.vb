@@ -30,7 +30,11 @@ Public Class PipelineTests
 
     Private Shared Sub GiveFiles(outdir As String)
         Dim query As String = Ui.Copy("query.fasta"), db As String = Ui.Copy("database.fasta"), groups As String = Ui.Copy("groups.txt")
-        Ui.Run(Sub() MyProject.Forms.Form15.Button1.PerformClick())
+        ' The start window, as Form8's Back shows it again after another test.
+        Ui.Run(Sub()
+                   MyProject.Forms.Form15.Show()
+                   MyProject.Forms.Form15.Button1.PerformClick()
+               End Sub)
         Pick(Sub() F14.Button1.PerformClick(), query)
         Pick(Sub() F14.Button2.PerformClick(), db)
         Ui.Run(Sub() F14.Button3.PerformClick())

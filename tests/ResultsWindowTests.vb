@@ -132,8 +132,8 @@ Public Class ResultsWindowTests
     <Fact>
     Public Sub Exports_write_the_image_the_results_file_and_one_fasta_file_per_acceptor()
         LoadResults(0)
-        ' The image has a folder of its own: Mono's file dialog deadlocks when it closes while it
-        ' makes thumbnails of the images of the folder it lists.
+        ' The image has a folder of its own and goes once read: Mono's file dialog deadlocks when it
+        ' closes while it makes thumbnails of the images of the folder it lists.
         Ui.Post(Sub() MyProject.Forms.Form2.Button2.PerformClick())
         Ui.ChooseFile(IO.Path.Combine(OutDir("image"), "Results.png"))
         ' Saved as JPEG under the chosen name with ".jpeg" added; the bars and the legend are on it.
@@ -149,6 +149,7 @@ Public Class ResultsWindowTests
             Next
             Assert.True(bmp.Width > 1000 AndAlso dark > 100, bmp.Size.ToString & " " & dark)
         End Using
+        IO.File.Delete(image)
 
         Dim dir = OutDir("exports")
         Dim results = IO.Path.Combine(dir, "results_copy.txt")
@@ -212,6 +213,8 @@ Public Class ResultsWindowTests
         Ui.Post(Sub() MyProject.Forms.Form2.Button23.PerformClick())
         Ui.ChooseFile(IO.Path.Combine(dir, "Annotation.png"))
         Assert.True(Ui.WaitFor(Function() IO.File.Exists(IO.Path.Combine(dir, "Annotation.png.jpeg"))))
+        Ui.Settle()
+        IO.File.Delete(IO.Path.Combine(dir, "Annotation.png.jpeg"))
 
         Ui.Run(Sub() MyProject.Forms.Form2.Button13.PerformClick())
         Assert.True(Ui.Run(Function() MyProject.Forms.Form2.DataGridView1.Visible AndAlso MyProject.Forms.Form2.Button12.Visible))

@@ -72,7 +72,8 @@ Public Class SimilarityPlotTests
 
     ''' <summary>
     ''' A new folder for one saved image: Mono's file dialog deadlocks when it closes while it makes
-    ''' thumbnails of the images of the folder it lists, so no dialog lists an image saved before.
+    ''' thumbnails of the images of the folder it lists, so no dialog lists an image saved before
+    ''' (ColouredPixels deletes the image it has read).
     ''' </summary>
     Private Shared Function ImagePath(name As String) As String
         Dim folder As String = Path.Combine(Ui.Work, "images", Guid.NewGuid.ToString("N"))
@@ -82,9 +83,13 @@ Public Class SimilarityPlotTests
 
     ''' <summary>How many pixels of an image are neither white, black nor grey.</summary>
     Private Shared Function ColouredPixels(file As String) As Integer
+        Ui.Settle()
+        Dim n As Integer
         Using b As New Bitmap(file)
-            Return ColouredPixels(b)
+            n = ColouredPixels(b)
         End Using
+        IO.File.Delete(file)
+        Return n
     End Function
 
     Private Shared Function ColouredPixels(b As Bitmap) As Integer
@@ -163,6 +168,7 @@ Public Class SimilarityPlotTests
         Dim simplot9 As String = ImagePath("simplot9")
         Ui.ChooseFile(simplot9)
         Assert.True(Ui.WaitFor(Function() File.Exists(simplot9 & ".png.png") OrElse File.Exists(simplot9 & ".png")))
+        Assert.True(ColouredPixels(Directory.GetFiles(Path.GetDirectoryName(simplot9)).Single) > 100)
         CloseForm7()
         Assert.True(Ui.Run(Function() MyProject.Forms.Form8.Visible))
     End Sub
@@ -398,7 +404,7 @@ Public Class SimilarityPlotTests
     ''' window's buttons come back). A repaint wakes the dialog's loop, which under Mono can wait
     ''' for a message of its own after a programmatic answer.
     ''' </summary>
-    Private Shared Function SaveWindow(start As Action, name As String) As String
+    Private Shared Function SaveWindow(start As Action, name As String) As Integer
         Dim saved As String = ImagePath(name)
         Ui.Post(start)
         Ui.ChooseFile(saved)
@@ -407,7 +413,7 @@ Public Class SimilarityPlotTests
                                    PlotWindow().Invalidate()
                                    Return PlotWindow().Controls("svbtn").Visible
                                End Function))
-        Return saved
+        Return ColouredPixels(saved & ".png")
     End Function
 
     <Fact>
@@ -467,7 +473,7 @@ Public Class SimilarityPlotTests
 
         ' Save Image, Ctrl+S, and Button4 with the plot chosen in ComboBox4 save the window; the
         ' file is the chosen name with ".png" added.
-        Assert.True(ColouredPixels(SaveWindow(Sub() CType(PlotWindow().Controls("svbtn"), Button).PerformClick(), "plot1.png") & ".png") > 100)
+        Assert.True(SaveWindow(Sub() CType(PlotWindow().Controls("svbtn"), Button).PerformClick(), "plot1.png") > 100)
         SaveWindow(Sub() Key(PlotChart(), Keys.S Or Keys.Control, True), "plot2.png")
         SaveWindow(Sub()
                        MyProject.Forms.Form2.TabControl1.SelectedIndex = 2

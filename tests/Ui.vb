@@ -172,7 +172,13 @@ Public Module Ui
         ' while it waits for the UI thread, and closing the dialog takes that lock on the UI thread:
         ' the thumbnails are stopped from here first, as they are when a user is slower than a test.
         Dim view As Object = Field(Field(dlg, "owner"), "mwfFileView")
-        If view IsNot Nothing Then view.GetType.GetMethod("StopThumbnailCreation", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(view, Nothing)
+        If view IsNot Nothing Then
+            Dim listed As Date = Now.AddSeconds(2)
+            While Field(view, "thumbCreator") Is Nothing And Now < listed
+                Thread.Sleep(50)
+            End While
+            view.GetType.GetMethod("StopThumbnailCreation", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(view, Nothing)
+        End If
         Run(Sub()
                 Dim owner As Object = Field(dlg, "owner")
                 If filepath Is Nothing Then CType(Field(owner, "cancelButton"), Button).PerformClick() : Return

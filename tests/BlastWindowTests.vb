@@ -36,14 +36,6 @@ Public Class BlastWindowTests
         Assert.True(t.Wait(60000))
     End Sub
 
-    ''' <summary>Shows the main menu as Manual Analysis does.</summary>
-    Private Shared Sub OpenMenu()
-        Ui.Run(Sub()
-                   If MyProject.Forms.Form15.Visible Then MyProject.Forms.Form15.Button2.PerformClick()
-                   MyProject.Forms.Form8.Show()
-               End Sub)
-    End Sub
-
     ''' <summary>A file of the working folder holding the given lines.</summary>
     Private Shared Function Write(name As String, ParamArray lines As String()) As String
         Ui.Start()
@@ -69,7 +61,7 @@ Public Class BlastWindowTests
     ''' another issue's window.
     ''' </summary>
     Private Shared Sub OpenBlastWindow(mode As Integer, groups As String)
-        OpenMenu()
+        Ui.OpenMenu()
         Dim done = Press(Function() MyProject.Forms.Form8.Button4)
         Choose(done, Ui.Copy("query.fasta"))
         Ended(done)
@@ -88,13 +80,7 @@ Public Class BlastWindowTests
     ''' </summary>
     Private Shared Function RunBlast(Optional threshold As String = "3") As String
         Dim mode As Integer = Ui.Run(Function() MyProject.Forms.Form1.themode)
-        Ui.Run(Sub()
-                   Dim f = MyProject.Forms.Form1
-                   f.TextBox1.Text = "200" : f.TextBox2.Text = "100" : f.TextBox3.Text = "10"
-                   f.TextBox4.Text = "5" : f.TextBox5.Text = "2" : f.TextBox6.Text = "-3"
-                   f.TextBox7.Text = "2" : f.TextBox8.Text = "11" : f.TextBox9.Text = threshold
-                   f.Button9.PerformClick()
-               End Sub)
+        Ui.Blast(threshold)
         Assert.StartsWith("Blast completed", Ui.Answer())
         Dim count As String = If(mode = 0, Ui.Answer(), Nothing)
         Assert.True(Ui.WaitFor(Function() Not MyProject.Forms.Form1.Panel4.Visible))
@@ -130,7 +116,7 @@ Public Class BlastWindowTests
 
     <Fact>
     Public Sub Main_menu_loads_the_input_files_through_Form1()
-        OpenMenu()
+        Ui.OpenMenu()
         Dim done = Press(Function() MyProject.Forms.Form8.Button4)
         Choose(done, Ui.Copy("query.fasta"))
         Ended(done)
@@ -192,7 +178,7 @@ Public Class BlastWindowTests
     Public Sub Long_run_shows_progress_and_stops_on_Cancel()
         Dim queries = File.ReadAllLines(Path.Combine(Ui.Data, "query.fasta"))
         Dim many = Enumerable.Range(1, 20).SelectMany(Function(k) queries.Select(Function(l) If(l.StartsWith(">"), l & "_" & k, l))).ToArray
-        OpenMenu()
+        Ui.OpenMenu()
         Dim done = Press(Function() MyProject.Forms.Form8.Button4)
         Choose(done, Write("many.fasta", many))
         Ended(done)
@@ -352,7 +338,7 @@ Public Class BlastWindowTests
 
     <Fact>
     Public Sub Groups_file_with_spaces_or_extra_tabs_is_refused()
-        OpenMenu()
+        Ui.OpenMenu()
         Assert.Equal("File contains unexpected spaces or tabs. Please check the input file format", ChooseGroups(Write("groups_space.txt", "GA_1" & vbTab & "GA", "GA_2 GA")))
         Assert.Equal("-", Ui.Run(Function() MyProject.Forms.Form8.Label23.Text))
         Assert.Equal("File contains unexpected spaces or tabs. Please check the input file format", ChooseGroups(Write("groups_tabs.txt", "GA_1" & vbTab & "GA" & vbTab & "x")))

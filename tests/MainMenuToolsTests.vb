@@ -14,13 +14,6 @@ Public Class MainMenuToolsTests
         form.GetType.GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(form, {Nothing, Nothing})
     End Sub
 
-    Private Shared Sub MainMenu()
-        Ui.Run(Sub()
-                   If MyProject.Forms.Form15.Visible Then MyProject.Forms.Form15.Button2.PerformClick()
-                   MyProject.Forms.Form8.Show()
-               End Sub)
-    End Sub
-
     ''' <summary>Answers every message box that comes until none comes for a few seconds.</summary>
     Private Shared Function AnswerAll() As List(Of String)
         Dim texts As New List(Of String)
@@ -61,7 +54,7 @@ Public Class MainMenuToolsTests
 
     <Fact>
     Public Sub Groups_file_of_the_recombination_mode_is_chosen_through_Form4()
-        MainMenu()
+        Ui.OpenMenu()
         Dim groups As String = Ui.Copy("groups.txt")
         Assert.Equal("Successfully loaded 12 IDs", LoadGroupsThroughForm4(groups))
         Assert.True(Ui.Run(Function()
@@ -77,7 +70,7 @@ Public Class MainMenuToolsTests
 
     <Fact>
     Public Sub Form4_refuses_a_groups_file_with_spaces_or_not_found()
-        MainMenu()
+        Ui.OpenMenu()
         Dim spaced As String = Path.Combine(Ui.Work, "spaced_groups.txt")
         File.WriteAllText(spaced, "QA_1" & vbTab & "G A" & vbLf)
         Assert.Equal("File contains unexpected spaces or tabs. Please check the input file format", LoadGroupsThroughForm4(spaced))
@@ -131,7 +124,7 @@ Public Class MainMenuToolsTests
 
     <Fact>
     Public Sub Sequence_clustering_shows_the_clusters_and_its_files_are_read_back()
-        MainMenu()
+        Ui.OpenMenu()
         Dim query As String = Ui.Copy("query.fasta")
         Dim annotation As String = Path.Combine(Ui.Work, "cluster_groups.txt")
         Ui.Post(Sub() MyProject.Forms.Form8.Button4.PerformClick())

@@ -12,13 +12,7 @@ Public Class ResultsWindowTests
     <Fact>
     Public Sub Recombination_run_shows_REC_1_with_GB_donors_and_the_major_donor_bar_and_Save_blast_keeps_them()
         OpenBlastWindow(0)
-        Ui.Run(Sub()
-                   Dim f = MyProject.Forms.Form1
-                   f.TextBox1.Text = "200" : f.TextBox2.Text = "100" : f.TextBox3.Text = "10"
-                   f.TextBox4.Text = "5" : f.TextBox5.Text = "2" : f.TextBox6.Text = "-3"
-                   f.TextBox7.Text = "2" : f.TextBox8.Text = "11" : f.TextBox9.Text = "3"
-                   f.Button9.PerformClick()
-               End Sub)
+        Ui.Blast()
         Assert.StartsWith("Blast completed", Ui.Answer())
         Assert.Equal("Total possible acceptors found: 1", Ui.Answer())
         Assert.Equal("REC_1", Ui.Run(Function() CStr(MyProject.Forms.Form2.ListBox4.SelectedItem)))

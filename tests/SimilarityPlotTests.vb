@@ -13,21 +13,13 @@ Imports WindowsApplication1.My
 ''' </summary>
 Public Class SimilarityPlotTests
 
-    ''' <summary>Shows the main menu as Manual Analysis does.</summary>
-    Private Shared Sub OpenMenu()
-        Ui.Run(Sub()
-                   If MyProject.Forms.Form15.Visible Then MyProject.Forms.Form15.Button2.PerformClick()
-                   MyProject.Forms.Form8.Show()
-               End Sub)
-    End Sub
-
     ''' <summary>
     ''' Main menu → Similarity Plot Analysis with this query file → Form7. Another test may have
     ''' left a hidden Form7 behind; it goes as "Go back to main menu" makes it go.
     ''' </summary>
     Private Shared Sub OpenForm7(queryfile As String)
         Ui.Run(Sub() MyProject.Forms.Form7.Dispose())
-        OpenMenu()
+        Ui.OpenMenu()
         Ui.Run(Sub() MyProject.Forms.Form8.RadioButton3.Checked = True)
         Ui.Post(Sub() MyProject.Forms.Form8.Button4.PerformClick())
         Ui.ChooseFile(queryfile)
@@ -236,7 +228,7 @@ Public Class SimilarityPlotTests
     ''' issue's parameters → results window, REC_1 chosen, Similarity Plot tab.
     ''' </summary>
     Private Shared Sub OpenResults()
-        OpenMenu()
+        Ui.OpenMenu()
         Ui.Run(Sub() MyProject.Forms.Form8.RadioButton2.Checked = True)
         Ui.Post(Sub() MyProject.Forms.Form8.Button4.PerformClick())
         Ui.ChooseFile(Ui.Copy("query.fasta"))
@@ -251,12 +243,8 @@ Public Class SimilarityPlotTests
         Ui.Run(Sub()
                    MyProject.Forms.Form8.RadioButton1.Checked = True
                    MyProject.Forms.Form8.Button7.PerformClick()
-                   Dim f = MyProject.Forms.Form1
-                   f.TextBox1.Text = "200" : f.TextBox2.Text = "100" : f.TextBox3.Text = "10"
-                   f.TextBox4.Text = "5" : f.TextBox5.Text = "2" : f.TextBox6.Text = "-3"
-                   f.TextBox7.Text = "2" : f.TextBox8.Text = "11" : f.TextBox9.Text = "3"
-                   f.Button9.PerformClick()
                End Sub)
+        Ui.Blast()
         Assert.StartsWith("Blast completed", Ui.Answer())
         Assert.Equal("Total possible acceptors found: 1", Ui.Answer())
         Ui.Run(Sub()
@@ -300,7 +288,7 @@ Public Class SimilarityPlotTests
                    MyProject.Forms.Form1.Hide()
                    MyProject.Forms.Form5.Hide()
                End Sub)
-        OpenMenu()
+        Ui.OpenMenu()
     End Sub
 
     <Fact>

@@ -1,5 +1,6 @@
 Imports System.Reflection
 Imports System.Threading
+Imports WindowsApplication1.My
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
@@ -192,6 +193,28 @@ Public Module Ui
             End Sub)
         ' A file dialog opened again before this one is gone returns at once without showing.
         WaitFor(Function() Not Application.OpenForms.Cast(Of Form).Any(Function(f) f.GetType.Name = "DialogForm"), 10)
+    End Sub
+
+    ''' <summary>Shows the main menu as Manual Analysis does.</summary>
+    Public Sub OpenMenu()
+        Run(Sub()
+                If MyProject.Forms.Form15.Visible Then MyProject.Forms.Form15.Button2.PerformClick()
+                MyProject.Forms.Form8.Show()
+            End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Blast on Form1 with the parameters of the runs the issues give (Window 200, Step 100,
+    ''' e-value 10, gap 5/2, penalty -3, reward 2, word size 11) and this threshold.
+    ''' </summary>
+    Public Sub Blast(Optional threshold As String = "3")
+        Run(Sub()
+                Dim f = MyProject.Forms.Form1
+                f.TextBox1.Text = "200" : f.TextBox2.Text = "100" : f.TextBox3.Text = "10"
+                f.TextBox4.Text = "5" : f.TextBox5.Text = "2" : f.TextBox6.Text = "-3"
+                f.TextBox7.Text = "2" : f.TextBox8.Text = "11" : f.TextBox9.Text = threshold
+                f.Button9.PerformClick()
+            End Sub)
     End Sub
 
     ''' <summary>Copies a file of tests/data into the working folder and gives its full path.</summary>

@@ -61,14 +61,7 @@ Public Class BlastWindowTests
     ''' another issue's window.
     ''' </summary>
     Private Shared Sub OpenBlastWindow(mode As Integer, groups As String)
-        Ui.OpenMenu()
-        Dim done = Press(Function() MyProject.Forms.Form8.Button4)
-        Choose(done, Ui.Copy("query.fasta"))
-        Ended(done)
-        done = Press(Function() MyProject.Forms.Form8.Button5)
-        Choose(done, Ui.Copy("database.fasta"))
-        Ended(done)
-        Assert.StartsWith("Successfully loaded", ChooseGroups(groups))
+        Assert.StartsWith("Successfully loaded", LoadInputs(groups))
         If mode = 0 Then Ui.Run(Sub() MyProject.Forms.Form8.RadioButton1.Checked = True)
         Ui.Run(Sub() MyProject.Forms.Form8.Button7.PerformClick())
         Assert.True(Ui.Run(Function() MyProject.Forms.Form1.Visible))
@@ -114,16 +107,23 @@ Public Class BlastWindowTests
         BackToStart()
     End Sub
 
-    <Fact>
-    Public Sub Main_menu_loads_the_input_files_through_Form1()
+    ''' <summary>The main menu with a query file (query.fasta), database.fasta and this groups file chosen; gives the groups file's message.</summary>
+    Private Shared Function LoadInputs(groups As String, Optional query As String = Nothing) As String
+        If query Is Nothing Then query = Ui.Copy("query.fasta")
         Ui.OpenMenu()
         Dim done = Press(Function() MyProject.Forms.Form8.Button4)
-        Choose(done, Ui.Copy("query.fasta"))
+        Choose(done, query)
         Ended(done)
         done = Press(Function() MyProject.Forms.Form8.Button5)
         Choose(done, Ui.Copy("database.fasta"))
         Ended(done)
-        Assert.Equal("Successfully loaded 12 IDs", ChooseGroups(Ui.Copy("groups.txt")))
+        Return ChooseGroups(groups)
+    End Function
+
+    <Fact>
+    Public Sub Main_menu_loads_the_input_files_through_Form1()
+        Assert.Equal("Successfully loaded 12 IDs", LoadInputs(Ui.Copy("groups.txt")))
+        Dim done As Task
         Assert.Equal(Path.Combine(Ui.Work, "query.fasta"), Ui.Run(Function() MyProject.Forms.Form8.Label21.Text))
         Assert.Equal(Path.Combine(Ui.Work, "database.fasta"), Ui.Run(Function() MyProject.Forms.Form1.Label22.Text))
         Assert.Equal(Path.Combine(Ui.Work, "groups.txt"), Ui.Run(Function() MyProject.Forms.Form8.Label23.Text))
@@ -178,21 +178,14 @@ Public Class BlastWindowTests
     Public Sub Long_run_shows_progress_and_stops_on_Cancel()
         Dim queries = File.ReadAllLines(Path.Combine(Ui.Data, "query.fasta"))
         Dim many = Enumerable.Range(1, 20).SelectMany(Function(k) queries.Select(Function(l) If(l.StartsWith(">"), l & "_" & k, l))).ToArray
-        Ui.OpenMenu()
-        Dim done = Press(Function() MyProject.Forms.Form8.Button4)
-        Choose(done, Write("many.fasta", many))
-        Ended(done)
-        done = Press(Function() MyProject.Forms.Form8.Button5)
-        Choose(done, Ui.Copy("database.fasta"))
-        Ended(done)
-        Assert.StartsWith("Successfully loaded", ChooseGroups(Ui.Copy("db_groups.txt")))
+        Assert.StartsWith("Successfully loaded", LoadInputs(Ui.Copy("db_groups.txt"), Write("many.fasta", many)))
         Ui.Run(Sub() MyProject.Forms.Form8.Button7.PerformClick())
         Ui.Run(Sub()
                    MyProject.Forms.Form1.TextBox2.Text = "5"
                    MyProject.Forms.Form1.Button9.PerformClick()
                End Sub)
         Assert.True(Ui.WaitFor(Function() MyProject.Forms.Form1.Label34.Text.StartsWith("Blast In Progress (")))
-        done = Press(Function() MyProject.Forms.Form1.Button4)
+        Dim done = Press(Function() MyProject.Forms.Form1.Button4)
         Assert.Equal("Process has been canceled", Ui.Answer())
         Ended(done)
         Assert.False(Ui.Run(Function() MyProject.Forms.Form1.Panel4.Visible OrElse MyProject.Forms.Form2.Visible))

@@ -28,7 +28,11 @@ Public Class PipelineTests
         Throw New TimeoutException("no file dialog came up")
     End Sub
 
-    Private Shared Sub GiveFiles(outdir As String)
+    ''' <summary>The three input files and a new output folder of this name given to Form14; START is enabled. Gives the folder.</summary>
+    Private Shared Function GiveFiles(name As String) As String
+        Ui.Start()
+        Dim outdir As String = Path.Combine(Ui.Work, name)
+        Directory.CreateDirectory(outdir)
         Dim query As String = Ui.Copy("query.fasta"), db As String = Ui.Copy("database.fasta"), groups As String = Ui.Copy("groups.txt")
         ' The start window, as Form8's Back shows it again after another test.
         Ui.Run(Sub()
@@ -45,15 +49,13 @@ Public Class PipelineTests
         Ui.ChooseFile(outdir)
         Ui.Finish()
         Ui.Run(Sub() F14.Activate())
-    End Sub
+        Assert.True(Ui.WaitFor(Function() F14.Button5.Enabled, 10))
+        Return outdir
+    End Function
 
     <Fact>
     Public Sub Pipeline_saves_the_results_before_and_after_clustering()
-        Ui.Start()
-        Dim outdir As String = Path.Combine(Ui.Work, "pipeline_out")
-        Directory.CreateDirectory(outdir)
-        GiveFiles(outdir)
-        Assert.True(Ui.WaitFor(Function() F14.Button5.Enabled, 10))
+        Dim outdir As String = GiveFiles("pipeline_out")
         Ui.Run(Sub() F14.Button5.PerformClick())
         Dim said As New List(Of String)
         Dim until As Date = Now.AddMinutes(5)
@@ -82,11 +84,7 @@ Public Class PipelineTests
 
     <Fact>
     Public Sub Failed_clustering_stops_the_pipeline_after_the_first_results()
-        Ui.Start()
-        Dim outdir As String = Path.Combine(Ui.Work, "pipeline_failed")
-        Directory.CreateDirectory(outdir)
-        GiveFiles(outdir)
-        Assert.True(Ui.WaitFor(Function() F14.Button5.Enabled, 10))
+        Dim outdir As String = GiveFiles("pipeline_failed")
         ' Without the stubs folder on PATH, usearch is not found and no centroids are written.
         Dim path_before As String = Environment.GetEnvironmentVariable("PATH")
         Environment.SetEnvironmentVariable("PATH", String.Join(":", path_before.Split(":"c).Where(Function(p) Not p.EndsWith("stubs"))))

@@ -125,6 +125,10 @@ Partial Public Class Form1
         End While
         parsecsvfinal.Close()
 
+        ' A results window left open by an earlier fill goes: a fresh one, in the mode that Form8
+        ' gave both forms, shows these results.
+        If Form2.Visible Then Form2.Dispose()
+        Form2.mode = themode
         ' Form2 is made visible before show_results is called on it.
         Form2.Visible = True
         ComboBox3.Items.Clear()

@@ -243,14 +243,32 @@ Public Class BlastWindowTests
         Ended(done)
         Assert.Equal({"REC_1"}, Acceptors())
 
-        ' New Project asks, closes the windows and deletes the working files.
+        ' New Project lies inside the window, asks, closes the windows and deletes the working files.
         Ui.Run(Sub() MyProject.Forms.Form1.TabControl1.SelectedIndex = 2)
+        Assert.True(Ui.Run(Function()
+                               Dim f = MyProject.Forms.Form1
+                               Return f.ClientRectangle.Contains(f.RectangleToClient(f.Button11.RectangleToScreen(f.Button11.ClientRectangle)))
+                           End Function))
         done = Press(Function() MyProject.Forms.Form1.Button11)
         Assert.Equal("Are you sure you want to cancel this project?", Ui.Answer("Yes"))
         Ended(done)
         Assert.False(File.Exists(Path.Combine(Ui.Work, "final_results")))
         Assert.True(Ui.Run(Function() MyProject.Forms.Form8.Visible))
         BackToStart()
+    End Sub
+
+    ''' <summary>
+    ''' A second run while the results window is open shows only its own results: at threshold 90
+    ''' no acceptor is left of the first run's REC_1 and its donors.
+    ''' </summary>
+    <Fact>
+    Public Sub Second_run_shows_only_its_own_results_in_the_open_results_window()
+        OpenBlastWindow(0, Ui.Copy("groups.txt"))
+        Assert.Equal("Total possible acceptors found: 1", RunBlast())
+        Assert.Equal("Total possible acceptors found: 0", RunBlast("90"))
+        Assert.Empty(Acceptors())
+        Assert.Equal(0, Ui.Run(Function() MyProject.Forms.Form2.ListBox3.Items.Count))
+        CloseBlastWindow()
     End Sub
 
     <Fact>

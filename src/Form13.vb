@@ -100,7 +100,7 @@ Public Class Form13
     Private Sub CheckBox1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox1.CheckedChanged
         If CheckBox1.Checked = True Then
             query_before = Form8.Label21.Text
-            Form8.Label21.Text = Directory.GetCurrentDirectory() & "\centroids_oneline"
+            Form8.Label21.Text = Path.Combine(Directory.GetCurrentDirectory(), "centroids_oneline")
         Else
             Form8.Label21.Text = query_before
         End If
@@ -110,7 +110,7 @@ Public Class Form13
     Private Sub CheckBox2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox2.CheckedChanged
         If CheckBox2.Checked = True Then
             database_before = Form8.Label22.Text
-            Form8.Label22.Text = Directory.GetCurrentDirectory() & "\centroids_oneline"
+            Form8.Label22.Text = Path.Combine(Directory.GetCurrentDirectory(), "centroids_oneline")
         Else
             Form8.Label22.Text = database_before
         End If

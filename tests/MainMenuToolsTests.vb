@@ -167,7 +167,21 @@ Public Class MainMenuToolsTests
         ' The annotation file is a groups file: Form4 loads it, with the clusters as groups.
         Assert.Equal("Successfully loaded 3 IDs", LoadGroupsThroughForm4(annotation))
         Assert.Equal(Ui.Run(Function() MyProject.Forms.Form1.genbankexp_hash("QA_1")), Ui.Run(Function() MyProject.Forms.Form1.genbankexp_hash("REC_1")))
-        Ui.Run(Sub() MyProject.Forms.Form13.Button3.PerformClick())
+        ' The centroids as the Database file: makeblastdb and blastn open them, and the run ends
+        ' with its results.
+        Ui.Run(Sub()
+                   MyProject.Forms.Form13.CheckBox1.Checked = False
+                   MyProject.Forms.Form13.CheckBox2.Checked = True
+                   MyProject.Forms.Form8.Button7.PerformClick()
+               End Sub)
+        Ui.Blast()
+        Assert.StartsWith("Blast completed", Ui.Answer())
+        AnswerAll()
+        Assert.True(Ui.Run(Function() MyProject.Forms.Form2.Visible))
+        Ui.Run(Sub()
+                   MyProject.Forms.Form1.Close()
+                   MyProject.Forms.Form13.Button3.PerformClick()
+               End Sub)
         ClearMainMenu()
     End Sub
 

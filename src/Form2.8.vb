@@ -180,11 +180,9 @@ Partial Public Class Form2
 
                         Dim accessionns As String = bitmatch.Groups(1).ToString
                         Dim bitscorrre As String = bitmatch.Groups(2).ToString
-                        bitscorrre = bitscorrre.Replace(".", ",")
 
-                        ' A later hit for the same key overwrites an earlier one, so the stored
-                        ' score comes from the last line, not the highest one.
-                        bitscorehash(accessionns) = bitscorrre
+                        ' Each segment keeps its highest score (Val reads the dot whatever the culture).
+                        If Val(bitscorrre) > Val(bitscorehash(accessionns)) Then bitscorehash(accessionns) = bitscorrre
 
 
                     End If
@@ -198,7 +196,7 @@ Partial Public Class Form2
             Dim validornot As Boolean = True
             For Each key1 In bitscorehash.Keys
                 For Each key2 In bitscorehash.Keys
-                    If (key1 <> key2) And (CDbl(bitscorehash(key1)) < CDbl(bitscorehash(key2))) Then
+                    If (key1 <> key2) And (Val(bitscorehash(key1)) < Val(bitscorehash(key2))) Then
                         validornot = False
                     End If
                 Next

@@ -371,7 +371,7 @@ Partial Public Class Form2
         Panel13.Visible = False
         Button12.Enabled = True
         Button12.Visible = True
-        Label7.Visible = True
+        Label17.Visible = True
         ComboBox3.Visible = True
         Label19.Visible = True
         TextBox3.Visible = True

@@ -85,8 +85,6 @@ Label1:
         ' end 5 and size 4.
         For sequence_number = 0 To Form7.CheckedListBox1.CheckedItems.Count - 1 'find the longest sub so that we will know how long we need to draw
             Dim sequence As String = Form7.Seqhash(Form7.CheckedListBox1.CheckedItems(sequence_number))
-            ' The Seqhash length bounds the walk over the muscled string, so both must have the
-            ' same length for each checked entry.
             Dim seqlength As Integer = Len(Form7.Seqhash(Form7.CheckedListBox1.CheckedItems(sequence_number)))
 
             ' In VB a Dim without an initializer inside a loop keeps its value from the previous
@@ -96,7 +94,7 @@ Label1:
             Dim end_point_global As Integer
             For position = 0 To seqlength - 1
                 ' now after we have found the longest sub we will find where it starts
-                Dim first_letter As String = Form7.muscled(Form7.CheckedListBox1.CheckedItems(sequence_number)).Substring(position, 1)
+                Dim first_letter As String = Form7.Seqhash(Form7.CheckedListBox1.CheckedItems(sequence_number)).Substring(position, 1)
                 If Not first_letter = "-" Then
                     start_point_global = position
                     Exit For
@@ -104,7 +102,7 @@ Label1:
             Next
             ' now after we have found the longest sub we will find where it Ends
             For position_from_end = 0 To seqlength - 1
-                Dim last_letter As String = Form7.muscled(Form7.CheckedListBox1.CheckedItems(sequence_number)).Substring(seqlength - 1 - position_from_end, 1)
+                Dim last_letter As String = Form7.Seqhash(Form7.CheckedListBox1.CheckedItems(sequence_number)).Substring(seqlength - 1 - position_from_end, 1)
                 If Not last_letter = "-" Then
                     end_point_global = seqlength - 1 - position_from_end
                     Exit For
@@ -230,7 +228,7 @@ Label1:
                     If motifname = Nothing Then Exit For 'we reach the blank (new) row at the buttom thus no more data
                     Dim experimental_sequence As String = Me.DataGridView1.Item(5, rowincounter).Value
                     If experimental_sequence = Nothing Then Exit For ' the experimental seq is mandatory so we will exit the function at this point if empty
-                    Dim sequence As String = Form7.muscled(experimental_sequence)
+                    Dim sequence As String = Form7.Seqhash(experimental_sequence)
                     ' Maps the 0-based residue positions to alignment columns by counting the
                     ' non-gap letters in the reference sequence's alignment. Example: "A-CG-T"
                     ' with start 1 and end 3 gives columns 2 and 5.

@@ -93,7 +93,7 @@ Public Class ResultsWindowTests
     End Sub
 
     <Fact>
-    Public Sub Smart_filters_keep_the_largest_and_the_best_bitscore_donors()
+    Public Sub Smart_filter_keeps_the_largest_donors()
         LoadResults(0)
         Dim before = Bars()
         Ui.Run(Sub() MyProject.Forms.Form2.CheckBox1.Checked = True)
@@ -107,19 +107,39 @@ Public Class ResultsWindowTests
         Assert.Contains(kept, Function(k) k.Item1 = widest.Item1)
         Ui.Run(Sub() MyProject.Forms.Form2.CheckBox1.Checked = False)
         Assert.Equal(before.Length, Bars().Length)
+        CloseResults()
+    End Sub
 
-        ' The best bitscore filter blasts each donor fragment against the acceptor and keeps the
-        ' fragments of the highest score, and those that overlap no other fragment.
+    ''' <summary>
+    ''' The best bitscore filter blasts each donor's segment against the acceptor and keeps the
+    ''' donor of the highest score among those that overlap: GC_1 over the whole of REC_1 scores
+    ''' 841 bits in its best HSP (24.7 in the next), GB_3 over its first half 484 and GC_3 over
+    ''' 500-700 89.7, read as a number whatever the culture.
+    ''' </summary>
+    <Fact>
+    Public Sub Best_bitscore_filter_keeps_the_donor_whose_best_HSP_scores_highest()
+        Ui.Start()
+        Dim rows = IO.File.ReadAllLines(IO.Path.Combine(Ui.Data, "results.txt"))
+        Dim fields = rows(1).Split(vbTab(0))
+        Dim window = Function(donor As String, start As Integer)
+                         fields(1) = "REC_1---" & start & "-->" & (start + 200)
+                         fields(2) = donor.Substring(0, 2)
+                         fields(3) = donor
+                         Return String.Join(vbTab, fields)
+                     End Function
+        Dim lines As New List(Of String) From {rows(0)}
+        lines.AddRange(Enumerable.Range(0, 11).Select(Function(k) window("GC_1", k * 100)))
+        lines.AddRange(Enumerable.Range(0, 5).Select(Function(k) window("GB_3", k * 100)))
+        lines.Add(window("GC_3", 500))
+        lines.AddRange({"<WINDOW_STEP>", "200" & vbTab & "100", "<MAJOR_DONORS>"})
+        Dim file = IO.Path.Combine(OutDir("bitscore"), "results_two_donors.txt")
+        IO.File.WriteAllLines(file, lines)
+        LoadResults(0, file)
+        Assert.Equal(3, Bars().Length)
         Ui.Run(Sub() MyProject.Forms.Form2.CheckBox4.Checked = True)
-        Dim scores = IO.File.ReadAllLines(IO.Path.Combine(Ui.Work, "plotresults")).Select(Function(l) l.Split(vbTab(0))).ToArray
-        Assert.NotEmpty(scores)
-        Dim best = scores.OrderByDescending(Function(f) Val(f(7))).First()(0)
-        Dim m = Text.RegularExpressions.Regex.Match(best, "^(\S+)---(\S+)-->(\S+)")
-        kept = Bars()
-        Assert.Contains(kept, Function(k) k.Item1.Contains(m.Groups(1).Value & " - ") AndAlso k.Item1.Contains("Coverage: " & m.Groups(2).Value & " - " & m.Groups(3).Value))
-        Assert.All(kept, Sub(k) Assert.Contains(before, Function(b) b.Item1 = k.Item1))
+        Assert.Equal({"Possible donor: GC_1"}, Bars().Select(Function(b) b.Item1.Substring(0, 20)))
         Ui.Run(Sub() MyProject.Forms.Form2.CheckBox4.Checked = False)
-        Assert.Equal(before.Length, Bars().Length)
+        Assert.Equal(3, Bars().Length)
         CloseResults()
     End Sub
 
@@ -210,8 +230,9 @@ Public Class ResultsWindowTests
         Ui.Settle()
         IO.File.Delete(IO.Path.Combine(dir, "Annotation.png.jpeg"))
 
+        ' Show Data brings back the grid and the search row with its "Column to search:" caption.
         Ui.Run(Sub() MyProject.Forms.Form2.Button13.PerformClick())
-        Assert.True(Ui.Run(Function() MyProject.Forms.Form2.DataGridView1.Visible AndAlso MyProject.Forms.Form2.Button12.Visible))
+        Assert.True(Ui.Run(Function() MyProject.Forms.Form2.DataGridView1.Visible AndAlso MyProject.Forms.Form2.Button12.Visible AndAlso MyProject.Forms.Form2.Label17.Visible))
         Ui.Run(Sub()
                    MyProject.Forms.Form2.ComboBox3.SelectedIndex = 4
                    MyProject.Forms.Form2.TextBox3.Text = "Region_2"

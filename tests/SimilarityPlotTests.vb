@@ -15,10 +15,15 @@ Public Class SimilarityPlotTests
 
     ''' <summary>
     ''' Main menu → Similarity Plot Analysis with this query file → Form7. Another test may have
-    ''' left a hidden Form7 behind; it goes as "Go back to main menu" makes it go.
+    ''' left a hidden Form7 and Form9 behind; they go as "Go back to main menu" makes Form7 go.
     ''' </summary>
     Private Shared Sub OpenForm7(queryfile As String)
-        Ui.Run(Sub() MyProject.Forms.Form7.Dispose())
+        Ui.Run(Sub()
+                   For Each f In Application.OpenForms.OfType(Of WindowsApplication1.Form9).ToList
+                       f.Dispose()
+                   Next
+                   MyProject.Forms.Form7.Dispose()
+               End Sub)
         Ui.OpenMenu()
         Ui.Run(Sub() MyProject.Forms.Form8.RadioButton3.Checked = True)
         Ui.Post(Sub() MyProject.Forms.Form8.Button4.PerformClick())
@@ -193,6 +198,21 @@ Public Class SimilarityPlotTests
         Ui.Run(Sub() MyProject.Forms.Form9.RadioButton5.Checked = True)
         ' Ignore Gaps leaves out every column with a gap: 8 of 9.
         Assert.Equal("5=100 15=88.89 25=100", PlotSimplot("10", "10", True)("GAP"))
+        CloseForm7()
+    End Sub
+
+    ''' <summary>Form9's Preview after "No" draws its rows on the sequences as they were plotted.</summary>
+    <Fact>
+    Public Sub Annotation_preview_draws_the_rows_of_sequences_plotted_without_MUSCLE()
+        Ui.Start()
+        OpenForm7(Ui.Copy("simplot.fasta"))
+        PlotSimplot("10", "10")
+        Ui.Run(Sub()
+                   MyProject.Forms.Form7.Button5.PerformClick()
+                   MyProject.Forms.Form9.DataGridView1.Rows.Add("Q", "A1", "1", "10", "Region_1", "Q")
+                   MyProject.Forms.Form9.Button12.PerformClick()
+               End Sub)
+        Assert.Equal(1000, Ui.Run(Function() MyProject.Forms.Form9.Panel1.Controls("headlabel").Width))
         CloseForm7()
     End Sub
 

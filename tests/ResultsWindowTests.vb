@@ -132,7 +132,7 @@ Public Class ResultsWindowTests
         lines.AddRange(Enumerable.Range(0, 5).Select(Function(k) window("GB_3", k * 100)))
         lines.Add(window("GC_3", 500))
         lines.AddRange({"<WINDOW_STEP>", "200" & vbTab & "100", "<MAJOR_DONORS>"})
-        Dim file = IO.Path.Combine(OutDir("bitscore"), "results_two_donors.txt")
+        Dim file = IO.Path.Combine(OutDir("bitscore"), "results_three_donors.txt")
         IO.File.WriteAllLines(file, lines)
         LoadResults(0, file)
         Assert.Equal(3, Bars().Length)

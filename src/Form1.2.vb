@@ -115,7 +115,7 @@ Partial Public Class Form1
                                         acceptor_mdonor_ft_hash(csvinputfinal(0).ToString) = acceptor_mdonor_ft_hash(csvinputfinal(0).ToString) & csvinputfinal(kk).ToString & vbTab
                                     Next
                                 End If
-                            Else
+                            ElseIf Not inwarnings Then
                                 DataGridView1.Rows.Add(csvinputfinal)
                             End If
                             'handling major donor detection for ambiguous cases (END)

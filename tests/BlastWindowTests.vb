@@ -344,6 +344,22 @@ Public Class BlastWindowTests
         Assert.Equal("Total possible acceptors found: 1", RunBlast())
         Assert.Equal({"REC_1"}, Acceptors())
         Assert.Equal("GC", Ui.Run(Function() CStr(MyProject.Forms.Form1.genbankexp_hash_uniq_query_evol_groups1("QC_1"))))
+        ' Saved, the warning has a section of its own; loaded again, it is no row of the grid.
+        Dim rows As Integer = Ui.Run(Function() MyProject.Forms.Form1.DataGridView1.Rows.Count)
+        Dim saved As String = Path.Combine(Ui.Work, "saved_warnings_" & Now.Ticks & ".txt")
+        Ui.Run(Sub() MyProject.Forms.Form1.TabControl1.SelectedIndex = 2)
+        Dim done = Press(Function() MyProject.Forms.Form1.Button10)
+        Choose(done, saved)
+        Assert.Equal("File saved", Ui.Answer())
+        Ended(done)
+        Assert.Contains("QC_1" & vbTab & "GC", File.ReadAllLines(saved).SkipWhile(Function(l) l <> "<WARNINGS>"))
+        Ui.Run(Sub() MyProject.Forms.Form1.TabControl1.SelectedIndex = 0)
+        done = Press(Function() MyProject.Forms.Form1.Button13)
+        Choose(done, saved)
+        Assert.Equal("Total possible acceptors found: 1", Ui.Answer())
+        Ended(done)
+        Assert.Equal(rows, Ui.Run(Function() MyProject.Forms.Form1.DataGridView1.Rows.Count))
+        Assert.Equal("GC", Ui.Run(Function() CStr(MyProject.Forms.Form1.genbankexp_hash_uniq_query_evol_groups1("QC_1"))))
         CloseBlastWindow()
     End Sub
 

@@ -485,10 +485,10 @@ Partial Public Class Form1
         SaveFileDialog1.DefaultExt = "txt"
         SaveFileDialog1.Filter = "Text files (*.txt)|*.txt"
 
-        SaveFileDialog1.ShowDialog()
+        If SaveFileDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
         Dim engfilename As String = SaveFileDialog1.FileName
-        ' Saving is skipped only when FileName is empty; the dialog result itself is not
-        ' consulted.
+        ' Saving is skipped on Cancel, though the dialog keeps the name of an earlier save, and
+        ' when FileName is empty.
         If engfilename <> Nothing Then
             savedgv(engfilename, DataGridView1)
         End If

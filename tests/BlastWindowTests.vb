@@ -207,6 +207,11 @@ Public Class BlastWindowTests
         Assert.Equal(26, lines(0).Split(vbTab).Length)
         Assert.Contains("<WINDOW_STEP>", lines)
         Assert.StartsWith("REC_1" & vbTab & "GB_", lines(Array.IndexOf(lines, "<MAJOR_DONORS>") + 1))
+        ' Cancel in the save dialog saves nothing, though a name was given before.
+        done = Press(Function() MyProject.Forms.Form1.Button10)
+        Choose(done, Nothing)
+        Assert.Null(Ui.Answer("OK", 3))
+        Ended(done)
 
         ' Load Results reads it back and opens the results window again.
         Ui.Run(Sub()

@@ -585,7 +585,7 @@ Partial Public Class Form1
 
             End If
 
-        Loop Until anostring = Nothing
+        Loop Until anostring Is Nothing
         afile2.Close()
 
     End Sub

@@ -369,8 +369,9 @@ Public Class BlastWindowTests
     End Sub
 
     <Fact>
-    Public Sub Groups_file_with_spaces_or_extra_tabs_is_refused()
+    Public Sub Groups_file_is_read_past_a_blank_line_and_refused_with_spaces_or_extra_tabs()
         Ui.OpenMenu()
+        Assert.Equal("Successfully loaded 2 IDs", ChooseGroups(Write("groups_blank.txt", "GA_1" & vbTab & "GA", "", "GA_2" & vbTab & "GA")))
         Assert.Equal("File contains unexpected spaces or tabs. Please check the input file format", ChooseGroups(Write("groups_space.txt", "GA_1" & vbTab & "GA", "GA_2 GA")))
         Assert.Equal("-", Ui.Run(Function() MyProject.Forms.Form8.Label23.Text))
         Assert.Equal("File contains unexpected spaces or tabs. Please check the input file format", ChooseGroups(Write("groups_tabs.txt", "GA_1" & vbTab & "GA" & vbTab & "x")))

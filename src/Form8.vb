@@ -234,7 +234,10 @@ Public Class Form8
 
             If radio_answer = "2" Then MsgBox("blastn, makeblastdb, muscle or usearch missing. Application will now exit.", MsgBoxStyle.Critical)
             If radio_answer = "0" Then
-                Dim autocopy_dir As String = CStr(0)
+                ' The tools are looked for in the working directory, so they are copied there, from
+                ' a setup folder there; without one there is nothing to copy.
+                Dim autocopy_dir As String = Directory.GetCurrentDirectory()
+                If My.Computer.FileSystem.FileExists(autocopy_dir & "\Setup\extra") = False Then Return
                 'COPY SETUP FOLDER OVER SYSTEM FOLDER AND OVERWRITE
                 My.Computer.FileSystem.CopyFile(autocopy_dir & "\Setup\extra", autocopy_dir & "\muscle.exe", True)
                 My.Computer.FileSystem.CopyFile(autocopy_dir & "\Setup\extra", autocopy_dir & "\blastn.exe", True)

@@ -245,10 +245,9 @@ Public Class MainMenuToolsTests
         ' Moved away and back within one step of the UI thread, so no other mouse move sees it missing.
         Ui.Run(Sub()
                    File.Move(muscle, muscle & ".away")
+                   ' With no setup folder to copy the tools from, the mouse move only sets the marks.
                    Try
                        Handler(MyProject.Forms.Form8, "Form8_MouseMove")
-                   Catch ex As TargetInvocationException
-                       ' The copy from a setup folder that follows the marks fails here.
                    Finally
                        File.Move(muscle & ".away", muscle)
                    End Try

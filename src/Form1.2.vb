@@ -459,7 +459,7 @@ Partial Public Class Form1
             canceled = True
             BackgroundWorker1.CancelAsync()
             BackgroundWorker1.Dispose()
-            proc.Kill()
+            If proc IsNot Nothing AndAlso Not proc.HasExited Then proc.Kill()
             Panel4.Visible = False
         Else
             Panel4.Visible = False
@@ -615,7 +615,7 @@ Partial Public Class Form1
             canceled = True
             BackgroundWorker1.CancelAsync()
             BackgroundWorker1.Dispose()
-            proc.Kill()
+            If proc IsNot Nothing AndAlso Not proc.HasExited Then proc.Kill()
             Panel4.Visible = False
         Else
             Panel4.Visible = False

@@ -100,9 +100,9 @@ Partial Public Class Form1
                             tocheck2 = ans
 
                             ofile8.WriteLine(anostring5)
-                            ' This check looks at the whole stored value of every key. The check
-                            ' further down looks for a substring in this key's value only.
-                            If Not resulthash.ContainsValue(ans & " " & myorg) Then
+                            ' This check looks for the whole tab-separated entry in this key's value.
+                            ' The check further down looks for a substring of it.
+                            If Not (resulthash(key1) & vbTab).Contains(vbTab & ans & " " & myorg & vbTab) Then
                                 resulthash(key1) = resulthash(key1) & vbTab & ans & " " & myorg
                                 list12.Add(myorg)
                             End If

@@ -431,11 +431,13 @@ Public Class Form8
                 Form2.DataGridView1.Rows.Add(data)
             Catch
                 MsgBox("File is not supproted", MsgBoxStyle.Critical)
+                csvParser.Close()
                 Form2.DataGridView1.Rows.Clear()
                 Form2.DataGridView1.Visible = True
                 Return
             End Try
         End While
+        csvParser.Close()
         Label1.Text = choosenFile
         If Label1.Text <> "-" Then
             ToolTip1.SetToolTip(Label1, Label1.Text)
@@ -748,9 +750,8 @@ Public Class Form8
         Else
             Form13.Panel1.Visible = False
         End If
-        ' When clusters.uc has no C records, ListBox1 is empty and setting index 0 throws
-        ' ArgumentOutOfRangeException.
-        Form13.ListBox1.SelectedIndex = 0
+        ' When clusters.uc has no C records, ListBox1 is empty and no centroid is selected.
+        If Form13.ListBox1.Items.Count > 0 Then Form13.ListBox1.SelectedIndex = 0
     End Sub
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
     End Sub

@@ -59,6 +59,7 @@ Partial Public Class Form2
                 Dim bitmap As New Bitmap(f.Width, f.Height)
                 f.DrawToBitmap(bitmap, New Rectangle(0, 0, f.Width, f.Height))
                 drawtobitmap_with_children(f, bitmap)
+                If bmp5 IsNot Nothing Then bmp5.Dispose()
                 bmp5 = bitmap
                 ' Characters invalid in file names become "_". Example: "Plot: A/B" becomes "Plot_
                 ' A_B".
@@ -322,7 +323,7 @@ Partial Public Class Form2
     Private Sub SaveFileDialog2_FileOk(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles SaveFileDialog2.FileOk
         ' Path.Combine returns its second argument when that argument is rooted, so the temp
         ' folder is used only for a relative FileName.
-        Dim filePath As String = Path.Combine(My.Computer.FileSystem.SpecialDirectories.Temp, SaveFileDialog2.FileName & ".png")
+        Dim filePath As String = Path.Combine(My.Computer.FileSystem.SpecialDirectories.Temp, SaveFileDialog2.FileName)
         bmp5.Save(filePath, System.Drawing.Imaging.ImageFormat.Png)
     End Sub
 

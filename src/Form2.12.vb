@@ -85,7 +85,7 @@ Partial Public Class Form2
         Form1.SaveFileDialog1.Title = "Results file name"
         Form1.SaveFileDialog1.DefaultExt = "txt"
         Form1.SaveFileDialog1.Filter = "Text files (*.txt)|*.txt"
-        Form1.SaveFileDialog1.ShowDialog()
+        If Form1.SaveFileDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
         Dim outfile = Form1.SaveFileDialog1.FileName
 
         ' An empty file name means no file was chosen, and nothing is exported.

@@ -171,6 +171,12 @@ Public Class ResultsWindowTests
         Ui.ChooseFile(results)
         Assert.Equal("File saved", Ui.Answer())
         Assert.Contains("<MAJOR_DONORS>", IO.File.ReadAllLines(results))
+        ' Cancel in the next Save blast saves nothing, though the dialog still holds that name.
+        IO.File.WriteAllText(results, "kept")
+        Ui.Post(Sub() MyProject.Forms.Form2.Button7.PerformClick())
+        Ui.ChooseFile(Nothing)
+        Assert.Null(Ui.Answer(seconds:=3))
+        Assert.Equal("kept", IO.File.ReadAllText(results))
 
         Ui.Post(Sub() MyProject.Forms.Form2.Button14.PerformClick())
         Assert.StartsWith("Whould you like to include the evolutionary group", Ui.Answer("No"))

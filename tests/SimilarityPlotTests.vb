@@ -416,12 +416,13 @@ Public Class SimilarityPlotTests
         Dim saved As String = ImagePath(name)
         Ui.Post(start)
         Ui.ChooseFile(saved)
-        Assert.True(Ui.WaitFor(Function() File.Exists(saved & ".png")))
+        Assert.True(Ui.WaitFor(Function() File.Exists(saved)))
         Assert.True(Ui.WaitFor(Function()
                                    PlotWindow().Invalidate()
                                    Return PlotWindow().Controls("svbtn").Visible
                                End Function))
-        Return ColouredPixels(saved & ".png")
+        Assert.False(File.Exists(saved & ".png"))
+        Return ColouredPixels(saved)
     End Function
 
     <Fact>
@@ -479,8 +480,8 @@ Public Class SimilarityPlotTests
         Ui.Post(Sub() CType(PlotWindow().Controls("helpbtn"), Button).PerformClick())
         Assert.StartsWith("• Left click on the plot area to mark a spot.", Ui.Answer())
 
-        ' Save Image, Ctrl+S, and Button4 with the plot chosen in ComboBox4 save the window; the
-        ' file is the chosen name with ".png" added.
+        ' Save Image, Ctrl+S, and Button4 with the plot chosen in ComboBox4 save the window under
+        ' the chosen name.
         Assert.True(SaveWindow(Sub() CType(PlotWindow().Controls("svbtn"), Button).PerformClick(), "plot1.png") > 100)
         SaveWindow(Sub() Key(PlotChart(), Keys.S Or Keys.Control, True), "plot2.png")
         SaveWindow(Sub()

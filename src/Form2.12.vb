@@ -348,7 +348,7 @@ k2:
                     ' and this check stops at it so it is neither merged nor reported.
                     If ListBox7.Items(y4) = Nothing Then
                         Exit For
-                    ElseIf x1 <= x2 And y2 >= y1 Then
+                    ElseIf x1 <= x2 And x2 <= y1 And y2 >= y1 Then
                         state = True
                         y1 = y2
                         x4 = y4
@@ -365,6 +365,7 @@ k2:
                     ElseIf x1 >= x2 And y2 >= x1 Then
                         state = True
                         x1 = x2
+                        If y2 > y1 Then y1 = y2
                         x4 = y4
                         Exit For
                     ElseIf x1 = y2 Then
@@ -426,13 +427,16 @@ k2:
             Dim max_position_as_string = fromstoshash1(key1).ToString()
             list3.Add(CInt(max_position_as_string))
             ' Keyed by the rounded percentage, so the sorted list3 values can be turned back into
-            ' "26% G" lines.
-            percentage_hash(CInt(max_position_as_string)) = "% " & key1
+            ' "26% G" lines; groups of the same percentage share the key's list.
+            If percentage_hash(CInt(max_position_as_string)) Is Nothing Then percentage_hash(CInt(max_position_as_string)) = New List(Of String)
+            percentage_hash(CInt(max_position_as_string)).Add("% " & key1)
         Next
         list3.Sort()
         ListBox8.Sorted = False
-        For Each Integer1 In list3
-            ListBox8.Items.Add(Integer1.ToString & percentage_hash(Integer1))
+        For Each Integer1 In list3.Distinct()
+            For Each group_line In percentage_hash(Integer1)
+                ListBox8.Items.Add(Integer1.ToString & group_line)
+            Next
         Next
         ' c3 holds the original count, because the loop below appends copies of the items in
         ' reverse order after the originals.

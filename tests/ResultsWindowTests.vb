@@ -214,6 +214,31 @@ Public Class ResultsWindowTests
         Assert.Equal("GB", Ui.Run(Function() CStr(MyProject.Forms.Form1.genbankexp_hash("REC_1"))))
     End Sub
 
+    ''' <summary>
+    ''' A group's coverage is the length of its spans, merged where they overlap: GB over 0-200 and
+    ''' 600-800, GC over 200-600 and, inside it, 300-500. Both cover 400 of the 1200 positions, and
+    ''' both are listed.
+    ''' </summary>
+    <Fact>
+    Public Sub Genotyping_box_counts_the_spans_of_a_group_without_their_gaps_and_lists_groups_of_equal_coverage()
+        Ui.Start()
+        Dim rows = IO.File.ReadAllLines(IO.Path.Combine(Ui.Data, "results.txt"))
+        Dim fields = rows(1).Split(vbTab(0))
+        Dim window = Function(donor As String, start As Integer)
+                         fields(1) = "REC_1---" & start & "-->" & (start + 200)
+                         fields(2) = donor.Substring(0, 2)
+                         fields(3) = donor
+                         Return String.Join(vbTab, fields)
+                     End Function
+        Dim lines As New List(Of String) From {rows(0), window("GB_1", 600), window("GB_2", 0), window("GC_1", 200), window("GC_1", 300), window("GC_1", 400), window("GC_2", 300)}
+        lines.AddRange({"<WINDOW_STEP>", "200" & vbTab & "100", "<MAJOR_DONORS>"})
+        Dim file = IO.Path.Combine(OutDir("genotyping_spans"), "results_two_groups.txt")
+        IO.File.WriteAllLines(file, lines)
+        LoadResults(1, file)
+        Assert.Equal({"33% GB", "33% GC"}, Ui.Run(Function() MyProject.Forms.Form2.ListBox8.Items.Cast(Of String).OrderBy(Function(t) t).ToArray))
+        CloseResults()
+    End Sub
+
     <Fact>
     Public Sub Annotation_editor_loads_draws_searches_and_saves_the_drawn_annotation()
         LoadResults(0)

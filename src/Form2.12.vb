@@ -555,7 +555,7 @@ k2:
                         Else
                             outStream4.WriteLine(">" + displayname_q + "_" & genbankexp_hash(displayname_q) & "_Q" & vbNewLine & Form1.Seqhash(displayname_q))
                             If major_donor <> Nothing Then
-                                outStream4.WriteLine(">" + major_donor + "_" + genbankexp_hash(displayname_d).ToString + "_MD" + vbNewLine & Form1.dbhash(major_donor))
+                                outStream4.WriteLine(">" + major_donor + "_" + genbankexp_hash(major_donor).ToString + "_MD" + vbNewLine & Form1.dbhash(major_donor))
                             End If
                             outStream4.WriteLine(">" + displayname_d + "_" + genbankexp_hash(displayname_d).ToString + "_D" + vbNewLine & Form1.dbhash(displayname_d))
                         End If

@@ -193,6 +193,33 @@ Public Class ResultsWindowTests
         CloseResults()
     End Sub
 
+    ''' <summary>
+    ''' Export with the evolutionary groups after a run in which GB_2 and GB_3 belong to a group GD
+    ''' of their own: the major donor GB_1 is headed with its own group, each donor with its own.
+    ''' </summary>
+    <Fact>
+    Public Sub Export_with_groups_heads_the_major_donor_with_its_own_group()
+        Ui.Start()
+        Dim dir = OutDir("taxonomy")
+        Dim groups = IO.Path.Combine(dir, "groups_gd.txt")
+        IO.File.WriteAllLines(groups, IO.File.ReadAllLines(IO.Path.Combine(Ui.Data, "groups.txt")).Select(Function(l) If(l.StartsWith("GB_1"), l, l.Replace(vbTab & "GB", vbTab & "GD"))))
+        OpenBlastWindow(0, groups:=groups)
+        Ui.Blast()
+        Assert.StartsWith("Blast completed", Ui.Answer())
+        Assert.Equal("Total possible acceptors found: 1", Ui.Answer())
+        Assert.Equal("GB_1", Ui.Run(Function() CStr(MyProject.Forms.Form1.major_donor_hash1("REC_1"))))
+        Ui.Post(Sub() MyProject.Forms.Form2.Button14.PerformClick())
+        Ui.Answer("Yes")
+        Ui.ChooseFile(dir)
+        Dim fasta = IO.Path.Combine(dir, "REC_1.fasta")
+        Assert.True(Ui.WaitFor(Function() IO.File.Exists(fasta)))
+        Ui.Settle()
+        Dim heads = IO.File.ReadAllLines(fasta).Where(Function(l) l.StartsWith(">")).ToArray
+        Assert.Equal({">REC_1_GA_Q", ">GB_1_GB_MD"}, heads.Take(2))
+        Assert.All(heads.Skip(2), Sub(h) Assert.Matches("^>GB_[23]_GD_D$", h))
+        CloseResults()
+    End Sub
+
     <Fact>
     Public Sub Genotyping_box_shows_group_coverage_and_saves_a_groups_file_that_Form1_reads_back()
         LoadResults(1)
@@ -360,11 +387,12 @@ Public Class ResultsWindowTests
     End Sub
 
     ''' <summary>
-    ''' The main menu with query, database and groups file chosen, then its run button, which opens
-    ''' Form1 in the given mode (0 recombination, 1 genotyping). A Results window left from an
-    ''' earlier test is closed first, as a user closes it.
+    ''' The main menu with query, database and groups file chosen (those of tests/data unless a query
+    ''' or groups file is given), then its run button, which opens Form1 in the given mode (0
+    ''' recombination, 1 genotyping). A Results window left from an earlier test is closed first, as
+    ''' a user closes it.
     ''' </summary>
-    Private Shared Sub OpenBlastWindow(mode As Integer)
+    Private Shared Sub OpenBlastWindow(mode As Integer, Optional query As String = Nothing, Optional groups As String = Nothing)
         Ui.WaitFor(Function() MyProject.Forms.Form15.Visible OrElse MyProject.Forms.Form8.Visible, 10)
         Ui.Run(Sub()
                    For Each f In Application.OpenForms.OfType(Of WindowsApplication1.Form2).ToList
@@ -375,7 +403,7 @@ Public Class ResultsWindowTests
                End Sub)
         Ui.Run(Sub() MyProject.Forms.Form8.RadioButton2.Checked = True)
         ' Form1 picks every input file with one dialog: each pick is over before the next starts.
-        Dim query = Ui.Copy("query.fasta")
+        If query Is Nothing Then query = Ui.Copy("query.fasta")
         Ui.Post(Sub() MyProject.Forms.Form8.Button4.PerformClick())
         Ui.ChooseFile(query)
         Assert.True(Ui.WaitFor(Function() MyProject.Forms.Form8.Label21.Text = query))
@@ -386,15 +414,15 @@ Public Class ResultsWindowTests
         Assert.True(Ui.WaitFor(Function() MyProject.Forms.Form8.Label22.Text = database))
         Threading.Thread.Sleep(500)
         Ui.Post(Sub() MyProject.Forms.Form8.Button8.PerformClick())
-        Ui.ChooseFile(Ui.Copy(If(mode = 0, "groups.txt", "db_groups.txt")))
+        Ui.ChooseFile(If(groups, Ui.Copy(If(mode = 0, "groups.txt", "db_groups.txt"))))
         Assert.StartsWith("Successfully loaded", Ui.Answer())
         If mode = 0 Then Ui.Run(Sub() MyProject.Forms.Form8.RadioButton1.Checked = True)
         Ui.Run(Sub() MyProject.Forms.Form8.Button7.PerformClick())
     End Sub
 
     ''' <summary>Form1's Load Results with a results file of tests/data; Form2 shows it.</summary>
-    Private Shared Sub LoadResults(mode As Integer, Optional file As String = Nothing)
-        OpenBlastWindow(mode)
+    Private Shared Sub LoadResults(mode As Integer, Optional file As String = Nothing, Optional query As String = Nothing)
+        OpenBlastWindow(mode, query)
         If file Is Nothing Then file = "results.txt"
         Dim path As String = If(IO.Path.IsPathRooted(file), file, Ui.Copy(file))
         Ui.Post(Sub() MyProject.Forms.Form1.Button13.PerformClick())

@@ -286,8 +286,8 @@ Partial Public Class Form2
         SaveFileDialog1.ShowDialog()
 
         ' newlabel3 stays Nothing unless Panel3 has a control named "newlabel3" or one with empty
-        ' text.
-        newlabel3.Visible = True
+        ' text; then nothing was hidden.
+        If newlabel3 IsNot Nothing Then newlabel3.Visible = True
     End Sub
 
     Private Sub genotyping()

@@ -90,18 +90,18 @@ Partial Public Class Form2
                             ' Walks the gapped row and counts only non-gap characters, turning
                             ' ungapped positions into alignment columns. Columns 2 and 3 hold the
                             ' start and the end position, not a width. For frag "A-CGTA", start 2
-                            ' and end 4 give flank_5 = 2 and flank_3 = 4. A gap right after the
-                            ' start column moves flank_5 onto that gap, since the count still
-                            ' equals the start. If the end is 0 or less the raw grid values stay
-                            ' in flank_5 and flank_3; if it exceeds the ungapped length, Substring
-                            ' throws and the Catch shows the message.
+                            ' and end 4 give flank_5 = 2 and flank_3 = 4. flank_5 is taken on the
+                            ' start residue's own column only, not on the gaps after it, where the
+                            ' count still equals the start. If the end is 0 or less the raw grid
+                            ' values stay in flank_5 and flank_3; if it exceeds the ungapped
+                            ' length, Substring throws and the Catch shows the message.
                             Do While tracker < motifwidth
                                 If frag.Substring(genomicpos, 1).ToString = "-" Then
 
                                 Else
                                     tracker += 1
                                 End If
-                                If tracker = MotifStart Then
+                                If tracker = MotifStart And frag.Substring(genomicpos, 1) <> "-" Then
                                     flank_5 = genomicpos
                                 End If
                                 If tracker = motifwidth Then

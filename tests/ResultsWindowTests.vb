@@ -287,6 +287,16 @@ Public Class ResultsWindowTests
         Assert.True(Ui.WaitFor(Function() IO.File.Exists(IO.Path.Combine(dir, "Annotation.png.jpeg"))))
         Ui.Settle()
         IO.File.Delete(IO.Path.Combine(dir, "Annotation.png.jpeg"))
+        ' The smart filter rebuilds the drawing's copy of the plot; back on this tab by the keyboard
+        ' (no click on the tab strip), Save image saves that copy and ends.
+        ShowTab(0)
+        Ui.Run(Sub() MyProject.Forms.Form2.CheckBox1.Checked = True)
+        Ui.Run(Sub() MyProject.Forms.Form2.TabControl1.SelectedIndex = 2)
+        Ui.Post(Sub() MyProject.Forms.Form2.Button23.PerformClick())
+        Ui.ChooseFile(IO.Path.Combine(dir, "Filtered.png"))
+        Assert.True(Ui.WaitFor(Function() IO.Directory.GetFiles(dir, "Filtered.png*").Any))
+        Ui.Settle()
+        Ui.Finish()
 
         ' Show Data brings back the grid and the search row with its "Column to search:" caption.
         Ui.Run(Sub() MyProject.Forms.Form2.Button13.PerformClick())
@@ -300,6 +310,30 @@ Public Class ResultsWindowTests
         Ui.Run(Sub() MyProject.Forms.Form2.TextBox3.Text = "Region_9")
         Ui.Post(Sub() MyProject.Forms.Form2.Button10.PerformClick())
         Assert.Equal("Region_9 not found in Comments field", Ui.Answer())
+        ShowTab(0)
+        CloseResults()
+    End Sub
+
+    ''' <summary>
+    ''' A reference with gap columns (a query file of aligned sequences): REC_1 with ten gaps after
+    ''' its position 600, so Region_2 (600-700) spans columns 599 to 709 of 1210.
+    ''' </summary>
+    <Fact>
+    Public Sub Annotation_bar_on_a_gapped_reference_starts_at_the_column_of_its_first_position()
+        Ui.Start()
+        Dim seqs = IO.File.ReadAllLines(IO.Path.Combine(Ui.Data, "query.fasta"))
+        seqs(1) = seqs(1).Insert(600, New String("-"c, 10))
+        Dim query = IO.Path.Combine(OutDir("gapped"), "query_gapped.fasta")
+        IO.File.WriteAllLines(query, seqs)
+        LoadResults(0, query:=query)
+        ShowTab(2)
+        Ui.Post(Sub() MyProject.Forms.Form2.Button9.PerformClick())
+        Ui.ChooseFile(Ui.Copy("annotation.txt"))
+        Assert.True(Ui.WaitFor(Function() MyProject.Forms.Form2.DataGridView1.Rows.Count = 3))
+        Ui.Run(Sub() MyProject.Forms.Form2.Button12.PerformClick())
+        Dim region = Ui.Run(Function() MyProject.Forms.Form2.Panel3.Controls.Cast(Of Control).Single(Function(c) c.Text = "Region_2").Bounds)
+        Assert.InRange(region.Left, 494, 496)
+        Assert.InRange(region.Width, 90, 92)
         ShowTab(0)
         CloseResults()
     End Sub

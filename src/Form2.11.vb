@@ -79,9 +79,12 @@ Partial Public Class Form2
 
     Private Sub BackgroundWorker2_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) _
         Handles BackgroundWorker2.DoWork
-        RichTextBox1.Dock = DockStyle.Fill
-        RichTextBox1.Clear()
-        RichTextBox1.Visible = True
+        ' The text box belongs to the window's thread, so it is changed there through Invoke.
+        Me.Invoke(Sub()
+                      RichTextBox1.Dock = DockStyle.Fill
+                      RichTextBox1.Clear()
+                      RichTextBox1.Visible = True
+                  End Sub)
         Dim prog0 As New Process
         Dim prog0start As New ProcessStartInfo
         prog0start.FileName = "muscle.exe"
@@ -97,14 +100,16 @@ Partial Public Class Form2
         Dim output As StreamReader = prog0.StandardOutput
         Dim erroutput As StreamReader = prog0.StandardError
         ' ReadToEnd blocks until the program closes its output, so the text is complete before
-        ' bgw2 is cleared.
-        RichTextBox1.Text += output.ReadToEnd()
-        RichTextBox1.Text += erroutput.ReadToEnd()
+        ' bgw2 is cleared. The error stream is read at the same time, so that neither pipe fills
+        ' up and stops the aligner.
+        Dim errtext = erroutput.ReadToEndAsync()
+        Dim outtext As String = output.ReadToEnd()
+        Me.Invoke(Sub() RichTextBox1.Text += outtext & errtext.Result)
         output.Close()
         erroutput.Close()
         prog0.Close()
         bgw2 = False
-        RichTextBox1.Visible = False
+        Me.Invoke(Sub() RichTextBox1.Visible = False)
     End Sub
 
     Private Sub CheckBox1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) _

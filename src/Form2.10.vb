@@ -102,6 +102,8 @@ Partial Public Class Form2
                     For Each c In f.Controls
                         If c.Name = "respanel" Then
                             f.Controls.Remove(c)
+                            ' Disposing the strip leaves its picture's bitmap, so that goes too.
+                            c.Controls(0).Image.Dispose()
                             c.Dispose()
                         End If
                     Next

@@ -200,7 +200,7 @@ Partial Public Class Form2
             Dim lowesttop As Integer = 30
             For i As Integer = 0 To heightlist2.Count - 1
                 For i2 As Integer = 0 To Panel1.Controls.Count - 1
-                    If (Panel1.Controls(i2).Name <> "Label0" Or Panel1.Controls(i2).Name <> "Label3") And Panel1.Controls(i2).Top = heightlist2(i) Then
+                    If (Panel1.Controls(i2).Name <> "Label0" And Panel1.Controls(i2).Name <> "Label3") And Panel1.Controls(i2).Top = heightlist2(i) Then
                         ' Each distinct top becomes its own evenly spaced row. Example: tops 25,
                         ' 60, 60, 95 become 40, 70, 70, 100. Controls at top 20 or above keep
                         ' their place.
@@ -237,6 +237,7 @@ Partial Public Class Form2
         ' the form's area is captured. That is why the form is focused first. Output past the
         ' bitmap's size, which is 8 px shorter than the form, is clipped.
         newGraphic.CopyFromScreen(New Point(senderf.Location.X, senderf.Location.Y), New Point(0, 0), size_of_screen)
+        newGraphic.Dispose()
         Return RegionBmp
     End Function
     Private Sub check_the_datagrid()

@@ -132,11 +132,14 @@ Partial Public Class Form2
 
     Private Sub Button22_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         ListBox4.Select()
+        ' The fixed folder is made when it is missing, and characters invalid in file names become
+        ' "_", so each query's file is written inside it.
+        Directory.CreateDirectory("C:\files\")
         Dim s3 As Integer
         s3 = ListBox4.Items.Count - 1
         For e3 As Integer = 0 To s3
             ListBox4.SelectedIndex = e3
-            Dim outStream As New StreamWriter("C:\files\" & ListBox4.SelectedItem.ToString() + ".txt", False, Encoding.ASCII)
+            Dim outStream As New StreamWriter("C:\files\" & String.Join("_", ListBox4.SelectedItem.ToString().Split(Path.GetInvalidFileNameChars())) + ".txt", False, Encoding.ASCII)
             outStream.WriteLine(ListBox4.SelectedItem.ToString())
             Dim b4 As Integer
             b4 = CheckedListBox1.Items.Count - 1

@@ -59,6 +59,7 @@ Partial Public Class Form2
                 Dim bitmap As New Bitmap(f.Width, f.Height)
                 f.DrawToBitmap(bitmap, New Rectangle(0, 0, f.Width, f.Height))
                 drawtobitmap_with_children(f, bitmap)
+                If bmp5 IsNot Nothing Then bmp5.Dispose()
                 bmp5 = bitmap
                 ' Characters invalid in file names become "_". Example: "Plot: A/B" becomes "Plot_
                 ' A_B".
@@ -78,9 +79,12 @@ Partial Public Class Form2
 
     Private Sub BackgroundWorker2_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) _
         Handles BackgroundWorker2.DoWork
-        RichTextBox1.Dock = DockStyle.Fill
-        RichTextBox1.Clear()
-        RichTextBox1.Visible = True
+        ' The text box belongs to the window's thread, so it is changed there through Invoke.
+        Me.Invoke(Sub()
+                      RichTextBox1.Dock = DockStyle.Fill
+                      RichTextBox1.Clear()
+                      RichTextBox1.Visible = True
+                  End Sub)
         Dim prog0 As New Process
         Dim prog0start As New ProcessStartInfo
         prog0start.FileName = "muscle.exe"
@@ -96,14 +100,16 @@ Partial Public Class Form2
         Dim output As StreamReader = prog0.StandardOutput
         Dim erroutput As StreamReader = prog0.StandardError
         ' ReadToEnd blocks until the program closes its output, so the text is complete before
-        ' bgw2 is cleared.
-        RichTextBox1.Text += output.ReadToEnd()
-        RichTextBox1.Text += erroutput.ReadToEnd()
+        ' bgw2 is cleared. The error stream is read at the same time, so that neither pipe fills
+        ' up and stops the aligner.
+        Dim errtext = erroutput.ReadToEndAsync()
+        Dim outtext As String = output.ReadToEnd()
+        Me.Invoke(Sub() RichTextBox1.Text += outtext & errtext.Result)
         output.Close()
         erroutput.Close()
         prog0.Close()
         bgw2 = False
-        RichTextBox1.Visible = False
+        Me.Invoke(Sub() RichTextBox1.Visible = False)
     End Sub
 
     Private Sub CheckBox1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) _
@@ -194,7 +200,7 @@ Partial Public Class Form2
             Dim lowesttop As Integer = 30
             For i As Integer = 0 To heightlist2.Count - 1
                 For i2 As Integer = 0 To Panel1.Controls.Count - 1
-                    If (Panel1.Controls(i2).Name <> "Label0" Or Panel1.Controls(i2).Name <> "Label3") And Panel1.Controls(i2).Top = heightlist2(i) Then
+                    If (Panel1.Controls(i2).Name <> "Label0" And Panel1.Controls(i2).Name <> "Label3") And Panel1.Controls(i2).Top = heightlist2(i) Then
                         ' Each distinct top becomes its own evenly spaced row. Example: tops 25,
                         ' 60, 60, 95 become 40, 70, 70, 100. Controls at top 20 or above keep
                         ' their place.
@@ -231,6 +237,7 @@ Partial Public Class Form2
         ' the form's area is captured. That is why the form is focused first. Output past the
         ' bitmap's size, which is 8 px shorter than the form, is clipped.
         newGraphic.CopyFromScreen(New Point(senderf.Location.X, senderf.Location.Y), New Point(0, 0), size_of_screen)
+        newGraphic.Dispose()
         Return RegionBmp
     End Function
     Private Sub check_the_datagrid()
@@ -322,7 +329,7 @@ Partial Public Class Form2
     Private Sub SaveFileDialog2_FileOk(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles SaveFileDialog2.FileOk
         ' Path.Combine returns its second argument when that argument is rooted, so the temp
         ' folder is used only for a relative FileName.
-        Dim filePath As String = Path.Combine(My.Computer.FileSystem.SpecialDirectories.Temp, SaveFileDialog2.FileName & ".png")
+        Dim filePath As String = Path.Combine(My.Computer.FileSystem.SpecialDirectories.Temp, SaveFileDialog2.FileName)
         bmp5.Save(filePath, System.Drawing.Imaging.ImageFormat.Png)
     End Sub
 

@@ -85,7 +85,7 @@ Partial Public Class Form2
         Form1.SaveFileDialog1.Title = "Results file name"
         Form1.SaveFileDialog1.DefaultExt = "txt"
         Form1.SaveFileDialog1.Filter = "Text files (*.txt)|*.txt"
-        Form1.SaveFileDialog1.ShowDialog()
+        If Form1.SaveFileDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
         Dim outfile = Form1.SaveFileDialog1.FileName
 
         ' An empty file name means no file was chosen, and nothing is exported.
@@ -132,11 +132,14 @@ Partial Public Class Form2
 
     Private Sub Button22_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         ListBox4.Select()
+        ' The fixed folder is made when it is missing, and characters invalid in file names become
+        ' "_", so each query's file is written inside it.
+        Directory.CreateDirectory("C:\files\")
         Dim s3 As Integer
         s3 = ListBox4.Items.Count - 1
         For e3 As Integer = 0 To s3
             ListBox4.SelectedIndex = e3
-            Dim outStream As New StreamWriter("C:\files\" & ListBox4.SelectedItem.ToString() + ".txt", False, Encoding.ASCII)
+            Dim outStream As New StreamWriter("C:\files\" & String.Join("_", ListBox4.SelectedItem.ToString().Split(Path.GetInvalidFileNameChars())) + ".txt", False, Encoding.ASCII)
             outStream.WriteLine(ListBox4.SelectedItem.ToString())
             Dim b4 As Integer
             b4 = CheckedListBox1.Items.Count - 1
@@ -286,8 +289,8 @@ Partial Public Class Form2
         SaveFileDialog1.ShowDialog()
 
         ' newlabel3 stays Nothing unless Panel3 has a control named "newlabel3" or one with empty
-        ' text.
-        newlabel3.Visible = True
+        ' text; then nothing was hidden.
+        If newlabel3 IsNot Nothing Then newlabel3.Visible = True
     End Sub
 
     Private Sub genotyping()
@@ -348,7 +351,7 @@ k2:
                     ' and this check stops at it so it is neither merged nor reported.
                     If ListBox7.Items(y4) = Nothing Then
                         Exit For
-                    ElseIf x1 <= x2 And y2 >= y1 Then
+                    ElseIf x1 <= x2 And x2 <= y1 And y2 >= y1 Then
                         state = True
                         y1 = y2
                         x4 = y4
@@ -365,6 +368,7 @@ k2:
                     ElseIf x1 >= x2 And y2 >= x1 Then
                         state = True
                         x1 = x2
+                        If y2 > y1 Then y1 = y2
                         x4 = y4
                         Exit For
                     ElseIf x1 = y2 Then
@@ -426,13 +430,16 @@ k2:
             Dim max_position_as_string = fromstoshash1(key1).ToString()
             list3.Add(CInt(max_position_as_string))
             ' Keyed by the rounded percentage, so the sorted list3 values can be turned back into
-            ' "26% G" lines.
-            percentage_hash(CInt(max_position_as_string)) = "% " & key1
+            ' "26% G" lines; groups of the same percentage share the key's list.
+            If percentage_hash(CInt(max_position_as_string)) Is Nothing Then percentage_hash(CInt(max_position_as_string)) = New List(Of String)
+            percentage_hash(CInt(max_position_as_string)).Add("% " & key1)
         Next
         list3.Sort()
         ListBox8.Sorted = False
-        For Each Integer1 In list3
-            ListBox8.Items.Add(Integer1.ToString & percentage_hash(Integer1))
+        For Each Integer1 In list3.Distinct()
+            For Each group_line In percentage_hash(Integer1)
+                ListBox8.Items.Add(Integer1.ToString & group_line)
+            Next
         Next
         ' c3 holds the original count, because the loop below appends copies of the items in
         ' reverse order after the originals.
@@ -551,7 +558,7 @@ k2:
                         Else
                             outStream4.WriteLine(">" + displayname_q + "_" & genbankexp_hash(displayname_q) & "_Q" & vbNewLine & Form1.Seqhash(displayname_q))
                             If major_donor <> Nothing Then
-                                outStream4.WriteLine(">" + major_donor + "_" + genbankexp_hash(displayname_d).ToString + "_MD" + vbNewLine & Form1.dbhash(major_donor))
+                                outStream4.WriteLine(">" + major_donor + "_" + genbankexp_hash(major_donor).ToString + "_MD" + vbNewLine & Form1.dbhash(major_donor))
                             End If
                             outStream4.WriteLine(">" + displayname_d + "_" + genbankexp_hash(displayname_d).ToString + "_D" + vbNewLine & Form1.dbhash(displayname_d))
                         End If

@@ -171,6 +171,12 @@ Public Class ResultsWindowTests
         Ui.ChooseFile(results)
         Assert.Equal("File saved", Ui.Answer())
         Assert.Contains("<MAJOR_DONORS>", IO.File.ReadAllLines(results))
+        ' Cancel in the next Save blast saves nothing, though the dialog still holds that name.
+        IO.File.WriteAllText(results, "kept")
+        Ui.Post(Sub() MyProject.Forms.Form2.Button7.PerformClick())
+        Ui.ChooseFile(Nothing)
+        Assert.Null(Ui.Answer(seconds:=3))
+        Assert.Equal("kept", IO.File.ReadAllText(results))
 
         Ui.Post(Sub() MyProject.Forms.Form2.Button14.PerformClick())
         Assert.StartsWith("Whould you like to include the evolutionary group", Ui.Answer("No"))
@@ -184,6 +190,33 @@ Public Class ResultsWindowTests
         Assert.All(heads.Skip(1), Sub(h) Assert.Matches("^>GB_\d_(MD|D)$", h))
         Assert.True(heads.Length > 2)
         Assert.Single(IO.Directory.GetFiles(dir, "*.fasta"))
+        CloseResults()
+    End Sub
+
+    ''' <summary>
+    ''' Export with the evolutionary groups after a run in which GB_2 and GB_3 belong to a group GD
+    ''' of their own: the major donor GB_1 is headed with its own group, each donor with its own.
+    ''' </summary>
+    <Fact>
+    Public Sub Export_with_groups_heads_the_major_donor_with_its_own_group()
+        Ui.Start()
+        Dim dir = OutDir("taxonomy")
+        Dim groups = IO.Path.Combine(dir, "groups_gd.txt")
+        IO.File.WriteAllLines(groups, IO.File.ReadAllLines(IO.Path.Combine(Ui.Data, "groups.txt")).Select(Function(l) If(l.StartsWith("GB_1"), l, l.Replace(vbTab & "GB", vbTab & "GD"))))
+        OpenBlastWindow(0, groups:=groups)
+        Ui.Blast()
+        Assert.StartsWith("Blast completed", Ui.Answer())
+        Assert.Equal("Total possible acceptors found: 1", Ui.Answer())
+        Assert.Equal("GB_1", Ui.Run(Function() CStr(MyProject.Forms.Form1.major_donor_hash1("REC_1"))))
+        Ui.Post(Sub() MyProject.Forms.Form2.Button14.PerformClick())
+        Ui.Answer("Yes")
+        Ui.ChooseFile(dir)
+        Dim fasta = IO.Path.Combine(dir, "REC_1.fasta")
+        Assert.True(Ui.WaitFor(Function() IO.File.Exists(fasta)))
+        Ui.Settle()
+        Dim heads = IO.File.ReadAllLines(fasta).Where(Function(l) l.StartsWith(">")).ToArray
+        Assert.Equal({">REC_1_GA_Q", ">GB_1_GB_MD"}, heads.Take(2))
+        Assert.All(heads.Skip(2), Sub(h) Assert.Matches("^>GB_[23]_GD_D$", h))
         CloseResults()
     End Sub
 
@@ -208,6 +241,31 @@ Public Class ResultsWindowTests
         Assert.Equal("GB", Ui.Run(Function() CStr(MyProject.Forms.Form1.genbankexp_hash("REC_1"))))
     End Sub
 
+    ''' <summary>
+    ''' A group's coverage is the length of its spans, merged where they overlap: GB over 0-200 and
+    ''' 600-800, GC over 200-600 and, inside it, 300-500. Both cover 400 of the 1200 positions, and
+    ''' both are listed.
+    ''' </summary>
+    <Fact>
+    Public Sub Genotyping_box_counts_the_spans_of_a_group_without_their_gaps_and_lists_groups_of_equal_coverage()
+        Ui.Start()
+        Dim rows = IO.File.ReadAllLines(IO.Path.Combine(Ui.Data, "results.txt"))
+        Dim fields = rows(1).Split(vbTab(0))
+        Dim window = Function(donor As String, start As Integer)
+                         fields(1) = "REC_1---" & start & "-->" & (start + 200)
+                         fields(2) = donor.Substring(0, 2)
+                         fields(3) = donor
+                         Return String.Join(vbTab, fields)
+                     End Function
+        Dim lines As New List(Of String) From {rows(0), window("GB_1", 600), window("GB_2", 0), window("GC_1", 200), window("GC_1", 300), window("GC_1", 400), window("GC_2", 300)}
+        lines.AddRange({"<WINDOW_STEP>", "200" & vbTab & "100", "<MAJOR_DONORS>"})
+        Dim file = IO.Path.Combine(OutDir("genotyping_spans"), "results_two_groups.txt")
+        IO.File.WriteAllLines(file, lines)
+        LoadResults(1, file)
+        Assert.Equal({"33% GB", "33% GC"}, Ui.Run(Function() MyProject.Forms.Form2.ListBox8.Items.Cast(Of String).OrderBy(Function(t) t).ToArray))
+        CloseResults()
+    End Sub
+
     <Fact>
     Public Sub Annotation_editor_loads_draws_searches_and_saves_the_drawn_annotation()
         LoadResults(0)
@@ -229,6 +287,16 @@ Public Class ResultsWindowTests
         Assert.True(Ui.WaitFor(Function() IO.File.Exists(IO.Path.Combine(dir, "Annotation.png.jpeg"))))
         Ui.Settle()
         IO.File.Delete(IO.Path.Combine(dir, "Annotation.png.jpeg"))
+        ' The smart filter rebuilds the drawing's copy of the plot; back on this tab by the keyboard
+        ' (no click on the tab strip), Save image saves that copy and ends.
+        ShowTab(0)
+        Ui.Run(Sub() MyProject.Forms.Form2.CheckBox1.Checked = True)
+        Ui.Run(Sub() MyProject.Forms.Form2.TabControl1.SelectedIndex = 2)
+        Ui.Post(Sub() MyProject.Forms.Form2.Button23.PerformClick())
+        Ui.ChooseFile(IO.Path.Combine(dir, "Filtered.png"))
+        Assert.True(Ui.WaitFor(Function() IO.Directory.GetFiles(dir, "Filtered.png*").Any))
+        Ui.Settle()
+        Ui.Finish()
 
         ' Show Data brings back the grid and the search row with its "Column to search:" caption.
         Ui.Run(Sub() MyProject.Forms.Form2.Button13.PerformClick())
@@ -242,6 +310,30 @@ Public Class ResultsWindowTests
         Ui.Run(Sub() MyProject.Forms.Form2.TextBox3.Text = "Region_9")
         Ui.Post(Sub() MyProject.Forms.Form2.Button10.PerformClick())
         Assert.Equal("Region_9 not found in Comments field", Ui.Answer())
+        ShowTab(0)
+        CloseResults()
+    End Sub
+
+    ''' <summary>
+    ''' A reference with gap columns (a query file of aligned sequences): REC_1 with ten gaps after
+    ''' its position 600, so Region_2 (600-700) spans columns 599 to 709 of 1210.
+    ''' </summary>
+    <Fact>
+    Public Sub Annotation_bar_on_a_gapped_reference_starts_at_the_column_of_its_first_position()
+        Ui.Start()
+        Dim seqs = IO.File.ReadAllLines(IO.Path.Combine(Ui.Data, "query.fasta"))
+        seqs(1) = seqs(1).Insert(600, New String("-"c, 10))
+        Dim query = IO.Path.Combine(OutDir("gapped"), "query_gapped.fasta")
+        IO.File.WriteAllLines(query, seqs)
+        LoadResults(0, query:=query)
+        ShowTab(2)
+        Ui.Post(Sub() MyProject.Forms.Form2.Button9.PerformClick())
+        Ui.ChooseFile(Ui.Copy("annotation.txt"))
+        Assert.True(Ui.WaitFor(Function() MyProject.Forms.Form2.DataGridView1.Rows.Count = 3))
+        Ui.Run(Sub() MyProject.Forms.Form2.Button12.PerformClick())
+        Dim region = Ui.Run(Function() MyProject.Forms.Form2.Panel3.Controls.Cast(Of Control).Single(Function(c) c.Text = "Region_2").Bounds)
+        Assert.InRange(region.Left, 494, 496)
+        Assert.InRange(region.Width, 90, 92)
         ShowTab(0)
         CloseResults()
     End Sub
@@ -329,11 +421,12 @@ Public Class ResultsWindowTests
     End Sub
 
     ''' <summary>
-    ''' The main menu with query, database and groups file chosen, then its run button, which opens
-    ''' Form1 in the given mode (0 recombination, 1 genotyping). A Results window left from an
-    ''' earlier test is closed first, as a user closes it.
+    ''' The main menu with query, database and groups file chosen (those of tests/data unless a query
+    ''' or groups file is given), then its run button, which opens Form1 in the given mode (0
+    ''' recombination, 1 genotyping). A Results window left from an earlier test is closed first, as
+    ''' a user closes it.
     ''' </summary>
-    Private Shared Sub OpenBlastWindow(mode As Integer)
+    Private Shared Sub OpenBlastWindow(mode As Integer, Optional query As String = Nothing, Optional groups As String = Nothing)
         Ui.WaitFor(Function() MyProject.Forms.Form15.Visible OrElse MyProject.Forms.Form8.Visible, 10)
         Ui.Run(Sub()
                    For Each f In Application.OpenForms.OfType(Of WindowsApplication1.Form2).ToList
@@ -344,7 +437,7 @@ Public Class ResultsWindowTests
                End Sub)
         Ui.Run(Sub() MyProject.Forms.Form8.RadioButton2.Checked = True)
         ' Form1 picks every input file with one dialog: each pick is over before the next starts.
-        Dim query = Ui.Copy("query.fasta")
+        If query Is Nothing Then query = Ui.Copy("query.fasta")
         Ui.Post(Sub() MyProject.Forms.Form8.Button4.PerformClick())
         Ui.ChooseFile(query)
         Assert.True(Ui.WaitFor(Function() MyProject.Forms.Form8.Label21.Text = query))
@@ -355,15 +448,15 @@ Public Class ResultsWindowTests
         Assert.True(Ui.WaitFor(Function() MyProject.Forms.Form8.Label22.Text = database))
         Threading.Thread.Sleep(500)
         Ui.Post(Sub() MyProject.Forms.Form8.Button8.PerformClick())
-        Ui.ChooseFile(Ui.Copy(If(mode = 0, "groups.txt", "db_groups.txt")))
+        Ui.ChooseFile(If(groups, Ui.Copy(If(mode = 0, "groups.txt", "db_groups.txt"))))
         Assert.StartsWith("Successfully loaded", Ui.Answer())
         If mode = 0 Then Ui.Run(Sub() MyProject.Forms.Form8.RadioButton1.Checked = True)
         Ui.Run(Sub() MyProject.Forms.Form8.Button7.PerformClick())
     End Sub
 
     ''' <summary>Form1's Load Results with a results file of tests/data; Form2 shows it.</summary>
-    Private Shared Sub LoadResults(mode As Integer, Optional file As String = Nothing)
-        OpenBlastWindow(mode)
+    Private Shared Sub LoadResults(mode As Integer, Optional file As String = Nothing, Optional query As String = Nothing)
+        OpenBlastWindow(mode, query)
         If file Is Nothing Then file = "results.txt"
         Dim path As String = If(IO.Path.IsPathRooted(file), file, Ui.Copy(file))
         Ui.Post(Sub() MyProject.Forms.Form1.Button13.PerformClick())

@@ -528,10 +528,9 @@ Partial Public Class Form2
     Private Sub SaveFileDialog1_FileOk(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles SaveFileDialog1.FileOk
 
         ' SaveFileDialog1.FileName is a full path, so Path.Combine returns it unchanged. The image
-        ' is written as JPEG under the chosen name with ".jpeg" appended, so "Results.png" becomes
-        ' "Results.png.jpeg".
-        Dim path As String = System.IO.Path.Combine(My.Computer.FileSystem.SpecialDirectories.Temp, SaveFileDialog1.FileName & ".jpeg")
-        PictureBox3.Image.Save(path, System.Drawing.Imaging.ImageFormat.Jpeg)
+        ' is written as PNG under the chosen name.
+        Dim path As String = System.IO.Path.Combine(My.Computer.FileSystem.SpecialDirectories.Temp, SaveFileDialog1.FileName)
+        PictureBox3.Image.Save(path, System.Drawing.Imaging.ImageFormat.Png)
 
 
     End Sub

@@ -150,10 +150,11 @@ Public Class ResultsWindowTests
         ' closes while it makes thumbnails of the images of the folder it lists.
         Ui.Post(Sub() MyProject.Forms.Form2.Button2.PerformClick())
         Ui.ChooseFile(IO.Path.Combine(OutDir("image"), "Results.png"))
-        ' Saved as JPEG under the chosen name with ".jpeg" added; the bars and the legend are on it.
-        Dim image = IO.Path.Combine(Ui.Work, "image", "Results.png.jpeg")
+        ' Saved as PNG under the chosen name; the bars and the legend are on it.
+        Dim image = IO.Path.Combine(Ui.Work, "image", "Results.png")
         Assert.True(Ui.WaitFor(Function() IO.File.Exists(image)))
         Ui.Settle()
+        Assert.Equal({&H89, &H50, &H4E, &H47}, IO.File.ReadAllBytes(image).Take(4).Select(Function(b) CInt(b)))
         Using bmp As New Drawing.Bitmap(image)
             Dim dark = 0
             For x = 0 To bmp.Width - 1 Step 3
@@ -226,9 +227,9 @@ Public Class ResultsWindowTests
         Dim dir = OutDir("annotation")
         Ui.Post(Sub() MyProject.Forms.Form2.Button23.PerformClick())
         Ui.ChooseFile(IO.Path.Combine(dir, "Annotation.png"))
-        Assert.True(Ui.WaitFor(Function() IO.File.Exists(IO.Path.Combine(dir, "Annotation.png.jpeg"))))
+        Assert.True(Ui.WaitFor(Function() IO.File.Exists(IO.Path.Combine(dir, "Annotation.png"))))
         Ui.Settle()
-        IO.File.Delete(IO.Path.Combine(dir, "Annotation.png.jpeg"))
+        IO.File.Delete(IO.Path.Combine(dir, "Annotation.png"))
 
         ' Show Data brings back the grid and the search row with its "Column to search:" caption.
         Ui.Run(Sub() MyProject.Forms.Form2.Button13.PerformClick())

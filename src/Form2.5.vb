@@ -37,6 +37,13 @@ Partial Public Class Form2
         Dim buton2 As Button
         Dim ad As DataTable
 
+        ' Window and step must be whole numbers of at least 1: an empty box cannot be read, and a
+        ' step below 1 never moves the window on.
+        If Val(TextBox6.Text) < 1 Or Val(TextBox5.Text) < 1 Then
+            MsgBox("Please enter a valid number")
+            Exit Sub
+        End If
+
         ' Only the first control named Label0 is examined; the loop exits whether or not its text
         ' matched.
         For z = 0 To Panel1.Controls.Count - 1 'briskei to query
@@ -90,6 +97,7 @@ Partial Public Class Form2
 
         ' Only the first sequence whose length differs from the query triggers the prompt, and
         ' Exit For keeps it to one alignment run.
+        difflengths = False
         For Each consequence In sequencelist
             If Not Len(consequence) = x1 Then
                 difflengths = True
@@ -125,9 +133,8 @@ Partial Public Class Form2
             End If
         Next
 
-        ' difflengths is a field and is reset only on the path below, so a prior True carries
-        ' over. Setting it True after aligning makes the block below swap in the aligned
-        ' sequences.
+        ' difflengths starts False for every plot. Setting it True after aligning makes the block
+        ' below swap in the aligned sequences.
         If difflengths = False Then 'vlepei an einai idiou mikous
             Dim muscle As Integer = MessageBox.Show("Sequences have the same length. It is assumed that they are aligned. If not, would you like to align them with muscle?", "Sequence alignment", MessageBoxButtons.YesNo)
             If muscle = vbNo Then
@@ -356,8 +363,8 @@ Partial Public Class Form2
             step1 = CInt(TextBox5.Text)
             ' Window starts run 0, step, 2×step… while start + window is below the sequence
             ' length. For example, length 100, window 20 and step 10 give 8 points at positions 10
-            ' to 80, and the last 10 bases are never plotted. Step must be at least 1 or this loop
-            ' never ends. Both boxes must hold integers, because CInt throws on empty text.
+            ' to 80, and the last 10 bases are never plotted. Both boxes hold whole numbers of at
+            ' least 1, as checked at the start.
             While start1 + window < Len(sequencelist.Item(i1))
                 Dim ggs As String = sequencelist.Item(i1).Substring(start1, window)
                 Dim ggsq As String = query_seq.Substring(start1, window)

@@ -245,17 +245,18 @@ Public Class SimilarityPlotTests
 
     ''' <summary>
     ''' Main menu with query.fasta, database.fasta and groups.txt → Blast window → Blast with the
-    ''' issue's parameters → results window, REC_1 chosen, Similarity Plot tab.
+    ''' issue's parameters → results window, REC_1 chosen, Similarity Plot tab. A database file of
+    ''' the working folder may take the place of database.fasta.
     ''' </summary>
-    Private Shared Sub OpenResults()
+    Private Shared Sub OpenResults(Optional database As String = "database.fasta")
         Ui.OpenMenu()
         Ui.Run(Sub() MyProject.Forms.Form8.RadioButton2.Checked = True)
         Ui.Post(Sub() MyProject.Forms.Form8.Button4.PerformClick())
         Ui.ChooseFile(Ui.Copy("query.fasta"))
         Assert.True(Ui.WaitFor(Function() MyProject.Forms.Form8.Label21.Text = Path.Combine(Ui.Work, "query.fasta")))
         Ui.Post(Sub() MyProject.Forms.Form8.Button5.PerformClick())
-        Ui.ChooseFile(Ui.Copy("database.fasta"))
-        Assert.True(Ui.WaitFor(Function() MyProject.Forms.Form8.Label22.Text = Path.Combine(Ui.Work, "database.fasta")))
+        Ui.ChooseFile(If(database = "database.fasta", Ui.Copy(database), Path.Combine(Ui.Work, database)))
+        Assert.True(Ui.WaitFor(Function() MyProject.Forms.Form8.Label22.Text = Path.Combine(Ui.Work, database)))
         Ui.Post(Sub() MyProject.Forms.Form8.Button8.PerformClick())
         Ui.ChooseFile(Ui.Copy("groups.txt"))
         Assert.StartsWith("Successfully loaded", Ui.Answer())
@@ -354,6 +355,48 @@ Public Class SimilarityPlotTests
         Ui.Post(Sub() MyProject.Forms.Form3.Button1.PerformClick())
         Assert.StartsWith("There is already a similarity plot for Query sequence (REC_1", Ui.Answer())
         Ui.Run(Sub() MyProject.Forms.Form3.Label4.BackColor = Color.Black)
+        CloseResults()
+    End Sub
+
+    ''' <summary>
+    ''' Run Similarity Plot of GB_1 (as long as REC_1), with GC_2 of the database three bases short:
+    ''' an empty Window box and a Step of 0 are refused before anything is plotted; after "No" to
+    ''' aligning GC_2, a plot of GB_1 asks again whether to align, and plots it.
+    ''' </summary>
+    <Fact>
+    Public Sub Results_window_plot_refuses_an_empty_window_or_a_zero_step_and_asks_again_after_a_declined_alignment()
+        Ui.Start()
+        File.WriteAllText(Path.Combine(Ui.Work, "database_short.fasta"), System.Text.RegularExpressions.Regex.Replace(File.ReadAllText(Path.Combine(Ui.Data, "database.fasta")), "(>GC_2\r?\n)...", "$1"))
+        OpenResults("database_short.fasta")
+        Ui.Post(Sub() MyProject.Forms.Form2.Button6.PerformClick())
+        AnswerInput("Add sequence", "GC_2")
+        Assert.True(Ui.WaitFor(Function() MyProject.Forms.Form2.CheckedListBox1.Items.Contains("GC_2 - GC")))
+        Dim plot = Sub(id As String, stepsize As String, window As String)
+                       Ui.Run(Sub()
+                                  Dim l = MyProject.Forms.Form2.CheckedListBox1
+                                  For i = 0 To l.Items.Count - 1
+                                      l.SetItemChecked(i, l.Items(i).ToString.StartsWith(id & " "))
+                                  Next
+                                  MyProject.Forms.Form2.TextBox5.Text = stepsize
+                                  MyProject.Forms.Form2.TextBox6.Text = window
+                              End Sub)
+                       Ui.Post(Sub() MyProject.Forms.Form2.Button3.PerformClick())
+                       Assert.True(Ui.WaitFor(Function() MyProject.Forms.Form3.Visible))
+                       Ui.Post(Sub() MyProject.Forms.Form3.Button1.PerformClick())
+                   End Sub
+        plot("GB_1", "20", "")
+        Assert.Equal("Please enter a valid number", Ui.Answer())
+        plot("GB_1", "0", "200")
+        Assert.Equal("Please enter a valid number", Ui.Answer())
+        Ui.Finish()
+        Assert.Equal(1, Ui.Run(Function() MyProject.Forms.Form2.ComboBox4.Items.Count))
+        plot("GC_2", "20", "200")
+        Assert.StartsWith("Sequences have different lengths", Ui.Answer("No"))
+        Assert.Equal("Please ensure that your input file contains aligned sequences", Ui.Answer())
+        plot("GB_1", "20", "200")
+        Assert.StartsWith("Sequences have the same length", Ui.Answer("No", seconds:=20))
+        Assert.True(Ui.WaitFor(Function() MyProject.Forms.Form2.ComboBox4.Items.Count > 1))
+        Assert.Equal({"GB_1 - GB"}, Lines(AddressOf PlotChart).Keys.ToArray)
         CloseResults()
     End Sub
 

@@ -400,10 +400,11 @@ Partial Public Class Form2
     End Sub
 
     Private Sub TextBox1_TextChanged(sender As System.Object, e As System.EventArgs) Handles TextBox1.TextChanged
-        ' Aligned mode is used only when the acceptor has an entry in acceptorshash.
+        ' Aligned mode is used only when the acceptor has an entry in acceptorshash. The second
+        ' pass ("ready", see below) keeps the flag that the first pass set.
         If acceptorshash(TextBox1.Text) <> Nothing Then
             muscledbool = True
-        Else
+        ElseIf TextBox1.Text <> "ready" Then
             muscledbool = False
 
         End If
@@ -484,7 +485,7 @@ Partial Public Class Form2
                     If seq.Substring(position, 1).ToString <> "-" Then
                         counter += 1
                     End If
-                    If counter = 1 Then
+                    If counter = 1 And seq.Substring(position, 1) <> "-" Then
                         first = position
 
                     End If
@@ -518,6 +519,7 @@ Partial Public Class Form2
                 x += 30
 
                 Dim lab1 As New System.Windows.Forms.Label
+                Dim colorised As Boolean = False
                 lab1.Name = "Label" & x
                 lab1.AutoSize = False
 
@@ -537,6 +539,7 @@ Partial Public Class Form2
                     lab1.ForeColor = colorhash(key & "-" & lab1.Text)
                 Else
                     colorise(lab1)
+                    colorised = True
                     colorhash(key & "-" & lab1.Text) = lab1.BackColor
                 End If
 
@@ -553,11 +556,11 @@ Partial Public Class Form2
 
 
                 ' A further span of the same donor as the previous entry moves up onto that
-                ' donor's row, gives back the palette slot and row offset just taken, and copies
-                ' its colour.
+                ' donor's row, gives back the row offset and any palette slot just taken, and
+                ' copies its colour.
                 If donor = value Then
                     lab1.Top -= 30
-                    colorcount -= 1
+                    If colorised Then colorcount -= 1
                     x -= 30
                     lab1.BackColor = newlabel.BackColor
                     lab1.ForeColor = newlabel.ForeColor

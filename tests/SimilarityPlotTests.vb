@@ -355,6 +355,13 @@ Public Class SimilarityPlotTests
         Ui.Post(Sub() MyProject.Forms.Form3.Button1.PerformClick())
         Assert.StartsWith("There is already a similarity plot for Query sequence (REC_1", Ui.Answer())
         Ui.Run(Sub() MyProject.Forms.Form3.Label4.BackColor = Color.Black)
+        ' The best bitscore filter draws REC_1 again: the acceptor view still shows it aligned.
+        Ui.Run(Sub() MyProject.Forms.Form2.CheckBox4.Checked = True)
+        Assert.Equal("-", Ui.Run(Function()
+                                     MouseMove(MyProject.Forms.Form2.Panel1, 500, 100)
+                                     Return MyProject.Forms.Form2.Label30.Text
+                                 End Function))
+        Ui.Run(Sub() MyProject.Forms.Form2.CheckBox4.Checked = False)
         CloseResults()
     End Sub
 

@@ -312,10 +312,11 @@ Partial Public Class Form2
                 Panel13.Controls.Add(kox)
 
                 ' A new segment that overlaps an earlier one with a different Left is merged: the
-                ' earlier label is stretched to the new right edge and the new one is dropped.
+                ' earlier label is stretched to the new right edge, if that lies further right, and
+                ' the new one is dropped.
                 For Each Ld As Label In Panel13.Controls
                     If kox.Bounds.IntersectsWith(Ld.Bounds) = True And Ld.Left <> kox.Left Then
-                        Ld.Width = kox.Right - Ld.Left
+                        Ld.Width = Math.Max(kox.Right, Ld.Right) - Ld.Left
                         Panel13.Controls.Remove(kox)
                         kox.Dispose()
                     End If
@@ -454,6 +455,7 @@ Partial Public Class Form2
         Dim ss As System.Drawing.Bitmap = New Bitmap(Panel1.Width, Panel1.Height)
         drawtobitmap_with_children(Panel1, ss)
 
+        If PictureBox2.BackgroundImage IsNot Nothing Then PictureBox2.BackgroundImage.Dispose()
         PictureBox2.BackgroundImage = ss
         PictureBox2.SizeMode = PictureBoxSizeMode.AutoSize
         PictureBox2.Left = 0
@@ -483,6 +485,7 @@ Partial Public Class Form2
 
         Dim ssq As System.Drawing.Bitmap = New Bitmap(Panel4.Width, Panel4.Height)
         drawtobitmap_with_children(Panel4, ssq)
+        If PictureBox1.BackgroundImage IsNot Nothing Then PictureBox1.BackgroundImage.Dispose()
         PictureBox1.BackgroundImage = ssq
         PictureBox1.SizeMode = PictureBoxSizeMode.AutoSize
         PictureBox1.Width = Panel4.Width
@@ -505,6 +508,7 @@ Partial Public Class Form2
         Dim lwin As Bitmap = New Bitmap(Panel5.Width, Panel5.Height)
         drawtobitmap_with_children(Panel5, lwin)
         ' This image is what FileOk saves.
+        If PictureBox3.Image IsNot Nothing Then PictureBox3.Image.Dispose()
         PictureBox3.Image = lwin
         PictureBox3.Size = Panel5.Size
 

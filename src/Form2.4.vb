@@ -170,14 +170,13 @@ Partial Public Class Form2
 
         sameseqs = 0
         For Each key In Form1.dbhash.Keys
-            ' Option Compare Text makes these comparisons case-insensitive, while Contains below
-            ' is case-sensitive.
+            ' Option Compare Text makes these comparisons case-insensitive.
             If key <> seqid Then
                 If genbankexp_hash(key) = genbankexp_hash(seqid) Then 'this finds other seqs with the GI from the same genbank entry
 
                     For Each ky In CheckedListBox1.Items
-                        ' Substring test: key "12" also matches an item "1234".
-                        If ky.ToString.Contains(key) Then
+                        ' The item's id (its text before " - ") must equal the key.
+                        If plot_id.Match(ky.ToString).Groups(1).ToString = key Then
 
                             ' Jumps to Next, so a key already listed is not counted.
                             GoTo whatif ' here to skip the rest if it already exists in the select list

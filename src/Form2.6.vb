@@ -86,6 +86,7 @@ Partial Public Class Form2
         sender.top = 0
         sender.DrawToBitmap(bmpCapture, sender.displayrectangle)
         bmpCapture.Save(filename, System.Drawing.Imaging.ImageFormat.Jpeg)
+        bmpCapture.Dispose()
 
     End Sub
     Sub ProdChart_Click(sender As Object, e As System.Windows.Forms.MouseEventArgs)

@@ -109,7 +109,8 @@ Partial Public Class Form2
                                         middle = middle.Replace("-", "")
                                         seqendatb = middle.Length + before.Length
                                     Else
-                                        seqstartatb = a
+                                        ' Column a is position a + 1, as in the alignment branch.
+                                        seqstartatb = a + 1
                                         seqendatb = b
                                     End If
 
@@ -117,7 +118,7 @@ Partial Public Class Form2
                                     Form5.LinkLabel1.Text = "Click here to perform a BLASTn on NCBI using the following sequence as query:" & vbCrLf & vbCrLf & "Accession Number: " & accession & vbCrLf & vbCrLf & "Alignment Sequence part: " & a & " - " & b & vbCrLf & "Sequence part: " & seqstartatb & " - " & seqendatb
 
                                     Form5.LinkLabel1.Links.Clear()
-                                    textstr = Seqforchart.Substring(a, b - a)
+                                    textstr = Seqforchart.Substring(a, b - a).Replace("-", "")
                                     ' "Click " is 6 characters, so the link covers only the word
                                     ' "here".
                                     Form5.LinkLabel1.Links.Add(6, 4, "http://blast.ncbi.nlm.nih.gov/Blast.cgi?PROGRAM=blastn&PAGE_TYPE=BlastSearch&LINK_LOC=blasthome&QUERY=" & textstr & "&DATABASE=nr&EXPECT=1e-10&PROGRAM=blastn&PAGE=Nucleotides&CMD=web")

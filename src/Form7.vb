@@ -55,6 +55,12 @@ Public Class Form7
             MsgBox("Please select a query sequence")
             Exit Sub
         End If
+        ' Val reads an empty or non-numeric box as 0. A step below 1 never moves the window on, and
+        ' a window below 1 holds no column.
+        If Val(TextBox6.Text) < 1 Or Val(TextBox5.Text) < 1 Then
+            MsgBox("Please enter a valid number")
+            Exit Sub
+        End If
         CheckedListBox1.Visible = False
         Form6.Visible = False
         ' Disposing the default instance makes the next reference to Form6 create a new form, so
@@ -275,8 +281,8 @@ Public Class Form7
             seqlabel.Text = total_sel_shortnames(i)
             pidentity_datatable.Rows.Clear()
             Dim seqstart As Integer = 0
-            Dim windowsize As Integer = TextBox6.Text
-            Dim stepsize As Integer = TextBox5.Text
+            Dim windowsize As Integer = Val(TextBox6.Text)
+            Dim stepsize As Integer = Val(TextBox5.Text)
             ' Windows start at 0 and move by stepsize, and a window must end before the sequence
             ' end. Example: length 1000, window 200, step 20 gives starts 0 to 780 (40 points),
             ' plotted at x = 100 to 880. A window ending exactly at 1000 is not drawn.

@@ -227,6 +227,18 @@ Public Class SimilarityPlotTests
     End Sub
 
     <Fact>
+    Public Sub A_step_of_0_or_an_empty_window_asks_for_a_valid_number_and_plots_nothing()
+        Ui.Start()
+        OpenForm7(Ui.Copy("simplot.fasta"))
+        StartForm7Plot("Q", "0", "10")
+        Assert.Equal("Please enter a valid number", Ui.Answer())
+        StartForm7Plot("Q", "10", "")
+        Assert.Equal("Please enter a valid number", Ui.Answer())
+        Assert.False(Ui.Run(Function() MyProject.Forms.Form6.Visible))
+        CloseForm7()
+    End Sub
+
+    <Fact>
     Public Sub Sequences_of_different_lengths_are_aligned_with_MUSCLE_before_plotting()
         Ui.Start()
         OpenForm7(Ui.Copy("unaligned.fasta"))

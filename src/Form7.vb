@@ -69,6 +69,7 @@ Public Class Form7
         ' Resetting colorcount makes each plot assign colours from the start of the palette again.
         colorcount = 0
         muscled.Clear()
+        muscledbool = False
         ' Seqhash points at the same Hashtable as Form1.Seqhash, so when the alignment output is
         ' read below it overwrites Form1's stored sequences with the aligned ones. Later plots and
         ' the BLAST lookup then start from the aligned text.
@@ -118,6 +119,7 @@ Public Class Form7
         ' One prompt covers all sequences, because of Exit For. No cancels the plot. Yes writes
         ' every checked sequence as FASTA to for_muscle in the working directory and runs muscle
         ' on it.
+        difflengths = False
         For Each sequence As String In total_sel_seqs
             If Not Len(sequence) = querylen Then
                 difflengths = True
@@ -162,6 +164,7 @@ Public Class Form7
                 muscle_command = "muscle.exe -in for_muscle -out muscle_aln"
                 Dim muscle_cmd As String = "echo Muscle alignment In Progress, please wait &" & muscle_command.ToString
                 Form1.RunCommandCom(muscle_command.ToString, "", False, False)
+                muscledbool = True
                 muscle = True
                 muscled.Clear()
                 difflengths = True
@@ -583,7 +586,10 @@ Public Class Form7
                     End If
                 End If
             End If
-        Catch
+        Catch ex As Exception
+            ' A failed selection is told and its band taken away.
+            MsgBox("The selected region could not be used: " & ex.Message)
+            chartKeyUp(sender, Nothing)
         End Try
 
     End Sub

@@ -255,6 +255,57 @@ Public Class SimilarityPlotTests
         CloseForm7()
     End Sub
 
+    <Fact>
+    Public Sub After_No_to_MUSCLE_for_different_lengths_a_plot_of_equal_lengths_asks_and_draws_its_lines()
+        Ui.Start()
+        Dim mixed As String = Path.Combine(Ui.Work, "mixed.fasta")
+        File.WriteAllText(mixed, File.ReadAllText(Path.Combine(Ui.Data, "simplot.fasta")) & String.Join(vbLf, File.ReadAllLines(Path.Combine(Ui.Data, "unaligned.fasta")).Skip(2)) & vbLf)
+        OpenForm7(mixed)
+        StartForm7Plot("Q", "10", "10")
+        Assert.StartsWith("Sequences have different lengths", Ui.Answer("No"))
+        Assert.Equal("Please ensure that your input file contains aligned sequences", Ui.Answer())
+        Ui.Run(Sub() MyProject.Forms.Form7.CheckedListBox1.SetItemChecked(MyProject.Forms.Form7.CheckedListBox1.Items.IndexOf("DEL"), False))
+        Assert.Equal("5=90 15=100 25=100", PlotSimplot("10", "10")("ONE"))
+        CloseForm7()
+    End Sub
+
+    ''' <summary>Alt, a click at column a, a move and a click at column b on Form6's plot: Form5's title and text.</summary>
+    Private Shared Function SelectOnForm6(a As Integer, b As Integer) As String
+        Return Ui.Run(Function()
+                          Dim c = MyProject.Forms.Form6.Chart1
+                          Dim px = Function(x As Double) c.ChartAreas(0).AxisX.ValueToPixelPosition(x)
+                          Dim y As Double = c.ChartAreas(0).AxisY.ValueToPixelPosition(50)
+                          Key(c, Keys.Menu Or Keys.Alt, True)
+                          Click(c, MouseButtons.Left, px(a), y)
+                          MouseMove(c, px(b), y)
+                          Click(c, MouseButtons.Left, px(b), y)
+                          Return MyProject.Forms.Form5.Text & vbLf & MyProject.Forms.Form5.LinkLabel1.Text
+                      End Function)
+    End Function
+
+    ''' <summary>
+    ''' A stretch chosen with Alt: after MUSCLE its query positions leave out the gaps and count from
+    ''' 1 (the aligned Q has none: columns 5 to 30 are bases 6 to 30); on a later plot without MUSCLE
+    ''' they are the columns.
+    ''' </summary>
+    <Fact>
+    Public Sub Alt_selection_gives_the_query_positions_after_MUSCLE_and_after_a_plot_without_it()
+        Ui.Start()
+        OpenForm7(Ui.Copy("simplot.fasta"))
+        StartForm7Plot("Q", "10", "10")
+        Assert.StartsWith("Sequences have the same length", Ui.Answer("Yes"))
+        Assert.True(Ui.WaitFor(Function() MyProject.Forms.Form6.Visible AndAlso MyProject.Forms.Form6.Chart1.Series.Count = 3))
+        Dim told As String = SelectOnForm6(5, 30)
+        Assert.StartsWith("BLAST NOW From: 5 to: 30", told)
+        Assert.Contains("Alignment Sequence part: 5 - 30" & vbCrLf & "Sequence part: 6 - 30", told)
+        PlotSimplot("10", "10")
+        told = SelectOnForm6(10, 20)
+        Assert.StartsWith("BLAST NOW From: 10 to: 20", told)
+        Assert.Contains("Alignment Sequence part: 10 - 20" & vbCrLf & "Sequence part: 10 - 20", told)
+        Ui.Run(Sub() MyProject.Forms.Form5.Hide())
+        CloseForm7()
+    End Sub
+
     ''' <summary>
     ''' Main menu with query.fasta, database.fasta and groups.txt → Blast window → Blast with the
     ''' issue's parameters → results window, REC_1 chosen, Similarity Plot tab.

@@ -620,7 +620,7 @@ Public Class Form7
             If ColorDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 Dim index As Integer = sender.name
                 ' sender.name is the series index set when the swatch was made.
-                Form6.Chart1.Series(sender.name).Color = ColorDialog1.Color
+                Form6.Chart1.Series(index).Color = ColorDialog1.Color
                 sender.backcolor = ColorDialog1.Color
                 sender.forecolor = ColorDialog1.Color
                 ' When an annotation panel is present, Form9's handlers are rerun so it picks up
@@ -641,11 +641,11 @@ Public Class Form7
             ' keeps the colour so it can be restored, which is why a right-click recolour updates
             ' both.
             Dim index As Integer = sender.name
-            If Form6.Chart1.Series(sender.name).Color = Color.Transparent Then
-                Form6.Chart1.Series(sender.name).Color = sender.forecolor
+            If Form6.Chart1.Series(index).Color = Color.Transparent Then
+                Form6.Chart1.Series(index).Color = sender.forecolor
                 sender.backcolor = sender.forecolor
             Else
-                Form6.Chart1.Series(sender.name).Color = Color.Transparent
+                Form6.Chart1.Series(index).Color = Color.Transparent
                 sender.backcolor = Color.Transparent
             End If
         End If

@@ -597,11 +597,13 @@ Label1:
             ' first, so column 3 holds a number.
             If row.Index = Me.DataGridView1.Rows.Count - 1 Then Exit For
             Dim end_position As Integer = row.Cells(3).Value
-            Dim sequence_value As String = row.Cells(5).Value.ToString
+            Dim sequence_value As String = CStr(row.Cells(5).Value)
             Dim sequence As String = Nothing
 
             If sequence_value <> Nothing Then 'if this is not true at this point it should give error
                 If Form1.Seqhash.ContainsKey(sequence_value) Then sequence = CStr(Form1.Seqhash(sequence_value))
+            Else
+                passed_the_check = False : MsgBox("Sequence to use as reference point field is empty at row: " & row.Index + 1) : Exit Sub
             End If
             ' Compares against the residue count without gaps, so "AC-GT" allows an end of 4 and
             ' rejects 5.

@@ -207,9 +207,15 @@ Public Class SimilarityPlotTests
         Ui.Start()
         OpenForm7(Ui.Copy("simplot.fasta"))
         PlotSimplot("10", "10")
+        ' A row without its reference sequence is refused with a message.
         Ui.Run(Sub()
                    MyProject.Forms.Form7.Button5.PerformClick()
-                   MyProject.Forms.Form9.DataGridView1.Rows.Add("Q", "A1", "1", "10", "Region_1", "Q")
+                   MyProject.Forms.Form9.DataGridView1.Rows.Add("Q", "A1", "1", "10", "Region_1")
+               End Sub)
+        Ui.Post(Sub() MyProject.Forms.Form9.Button12.PerformClick())
+        Assert.Equal("Sequence to use as reference point field is empty at row: 1", Ui.Answer())
+        Ui.Run(Sub()
+                   MyProject.Forms.Form9.DataGridView1.Item(5, 0).Value = "Q"
                    MyProject.Forms.Form9.Button12.PerformClick()
                End Sub)
         Assert.Equal(1000, Ui.Run(Function() MyProject.Forms.Form9.Panel1.Controls("headlabel").Width))

@@ -389,6 +389,7 @@ Label1:
         For Each ctrl In Form6.Controls
             If ctrl.name = "respanel" Then
                 Form6.Controls.Remove(ctrl)
+                ctrl.Dispose()
             End If
         Next
         Dim maxright As Integer = 0
@@ -421,6 +422,7 @@ Label1:
         Dim newbitmap1 As New Bitmap(Panel1.Width - SystemInformation.VerticalScrollBarWidth, Panel1.Height - SystemInformation.VerticalScrollBarWidth)
         Panel1.DrawToBitmap(newbitmap1, Panel1.ClientRectangle)
         drawtobitmap_with_children(Panel1, newbitmap1)
+        If PictureBox1.BackgroundImage IsNot Nothing Then PictureBox1.BackgroundImage.Dispose()
         PictureBox1.BackgroundImage = newbitmap1
         PictureBox1.SizeMode = PictureBoxSizeMode.Normal
         PictureBox1.Width = maxright
@@ -455,6 +457,7 @@ Label1:
         respicture.Height = 200
         AddHandler respicture.MouseMove, AddressOf resultsformResize
         AddHandler respicture.MouseWheel, AddressOf respanel_zoom
+        RemoveHandler Form6.Chart1.MouseMove, AddressOf resultsformResize
         AddHandler Form6.Chart1.MouseMove, AddressOf resultsformResize
         Dim position As Integer = Form6.Chart1.ChartAreas(0).AxisX.Maximum
         ' The picture spans the chart's X axis in pixels from 0 to its maximum, and its height
@@ -538,6 +541,7 @@ Label1:
         drawtobitmap_with_children(Form6, bmp1)
         ' The capture is kept in bmp5 because the file is written later, in
         ' SaveFileDialog1_FileOk, which runs only if the user confirms.
+        If bmp5 IsNot Nothing Then bmp5.Dispose()
         bmp5 = bmp1
 
         SaveFileDialog1.FileName = "Simplot"
@@ -559,9 +563,8 @@ Label1:
     End Function
     Private Sub SaveFileDialog1_FileOk(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles SaveFileDialog1.FileOk
         ' Path.Combine returns its second argument when that argument is rooted, so the chosen
-        ' full path is used as given, with ".png" appended even when the name already ends in
-        ' .png.
-        Dim tp As String = IO.Path.Combine(My.Computer.FileSystem.SpecialDirectories.Temp, SaveFileDialog1.FileName & ".png")
+        ' full path is used as given.
+        Dim tp As String = IO.Path.Combine(My.Computer.FileSystem.SpecialDirectories.Temp, SaveFileDialog1.FileName)
         bmp5.Save(tp, Imaging.ImageFormat.Png)
     End Sub
     ''' <summary>
@@ -605,9 +608,9 @@ Label1:
             Else
                 passed_the_check = False : MsgBox("Sequence to use as reference point field is empty at row: " & row.Index + 1) : Exit Sub
             End If
-            ' Compares against the residue count without gaps, so "AC-GT" allows an end of 4 and
-            ' rejects 5.
-            If Len(sequence.Replace("-", "")) < end_position Then passed_the_check = False : MsgBox("End position " & end_position & " out of range for sequence: " & sequence_value) : Exit Sub
+            ' Compares against the residue count without gaps. Positions count from 0, so "AC-GT"
+            ' allows an end of 3 and rejects 4.
+            If Len(sequence.Replace("-", "")) <= end_position Then passed_the_check = False : MsgBox("End position " & end_position & " out of range for sequence: " & sequence_value) : Exit Sub
         Next
     End Sub
 

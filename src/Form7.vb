@@ -55,6 +55,12 @@ Public Class Form7
             MsgBox("Please select a query sequence")
             Exit Sub
         End If
+        ' Val reads an empty or non-numeric box as 0. A step below 1 never moves the window on, and
+        ' a window below 1 holds no column.
+        If Val(TextBox6.Text) < 1 Or Val(TextBox5.Text) < 1 Then
+            MsgBox("Please enter a valid number")
+            Exit Sub
+        End If
         CheckedListBox1.Visible = False
         Form6.Visible = False
         ' Disposing the default instance makes the next reference to Form6 create a new form, so
@@ -63,6 +69,7 @@ Public Class Form7
         ' Resetting colorcount makes each plot assign colours from the start of the palette again.
         colorcount = 0
         muscled.Clear()
+        muscledbool = False
         ' Seqhash points at the same Hashtable as Form1.Seqhash, so when the alignment output is
         ' read below it overwrites Form1's stored sequences with the aligned ones. Later plots and
         ' the BLAST lookup then start from the aligned text.
@@ -112,6 +119,7 @@ Public Class Form7
         ' One prompt covers all sequences, because of Exit For. No cancels the plot. Yes writes
         ' every checked sequence as FASTA to for_muscle in the working directory and runs muscle
         ' on it.
+        difflengths = False
         For Each sequence As String In total_sel_seqs
             If Not Len(sequence) = querylen Then
                 difflengths = True
@@ -156,6 +164,7 @@ Public Class Form7
                 muscle_command = "muscle.exe -in for_muscle -out muscle_aln"
                 Dim muscle_cmd As String = "echo Muscle alignment In Progress, please wait &" & muscle_command.ToString
                 Form1.RunCommandCom(muscle_command.ToString, "", False, False)
+                muscledbool = True
                 muscle = True
                 muscled.Clear()
                 difflengths = True
@@ -275,8 +284,8 @@ Public Class Form7
             seqlabel.Text = total_sel_shortnames(i)
             pidentity_datatable.Rows.Clear()
             Dim seqstart As Integer = 0
-            Dim windowsize As Integer = TextBox6.Text
-            Dim stepsize As Integer = TextBox5.Text
+            Dim windowsize As Integer = Val(TextBox6.Text)
+            Dim stepsize As Integer = Val(TextBox5.Text)
             ' Windows start at 0 and move by stepsize, and a window must end before the sequence
             ' end. Example: length 1000, window 200, step 20 gives starts 0 to 780 (40 points),
             ' plotted at x = 100 to 880. A window ending exactly at 1000 is not drawn.
@@ -577,7 +586,10 @@ Public Class Form7
                     End If
                 End If
             End If
-        Catch
+        Catch ex As Exception
+            ' A failed selection is told and its band taken away.
+            MsgBox("The selected region could not be used: " & ex.Message)
+            chartKeyUp(sender, Nothing)
         End Try
 
     End Sub
@@ -608,7 +620,7 @@ Public Class Form7
             If ColorDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 Dim index As Integer = sender.name
                 ' sender.name is the series index set when the swatch was made.
-                Form6.Chart1.Series(sender.name).Color = ColorDialog1.Color
+                Form6.Chart1.Series(index).Color = ColorDialog1.Color
                 sender.backcolor = ColorDialog1.Color
                 sender.forecolor = ColorDialog1.Color
                 ' When an annotation panel is present, Form9's handlers are rerun so it picks up
@@ -629,11 +641,11 @@ Public Class Form7
             ' keeps the colour so it can be restored, which is why a right-click recolour updates
             ' both.
             Dim index As Integer = sender.name
-            If Form6.Chart1.Series(sender.name).Color = Color.Transparent Then
-                Form6.Chart1.Series(sender.name).Color = sender.forecolor
+            If Form6.Chart1.Series(index).Color = Color.Transparent Then
+                Form6.Chart1.Series(index).Color = sender.forecolor
                 sender.backcolor = sender.forecolor
             Else
-                Form6.Chart1.Series(sender.name).Color = Color.Transparent
+                Form6.Chart1.Series(index).Color = Color.Transparent
                 sender.backcolor = Color.Transparent
             End If
         End If

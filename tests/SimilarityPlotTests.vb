@@ -138,6 +138,12 @@ Public Class SimilarityPlotTests
         Assert.Equal("REC_1", Ui.Run(Function() MyProject.Forms.Form6.Text))
         ' The legend: a name label and a "----" swatch of the line's colour per line.
         Assert.Equal(6, Ui.Run(Function() MyProject.Forms.Form6.SplitContainer1.Panel2.Controls.Count))
+        ' A left click on a line's swatch hides that line, a second one shows it again.
+        Dim swatch As Func(Of Label) = Function() CType(MyProject.Forms.Form6.SplitContainer1.Panel2.Controls("1"), Label)
+        Ui.Run(Sub() Click(swatch(), MouseButtons.Left, 5, 5))
+        Assert.Equal(Color.Transparent, Ui.Run(Function() MyProject.Forms.Form6.Chart1.Series(1).Color))
+        Ui.Run(Sub() Click(swatch(), MouseButtons.Left, 5, 5))
+        Assert.Equal(Ui.Run(Function() swatch().ForeColor), Ui.Run(Function() MyProject.Forms.Form6.Chart1.Series(1).Color))
 
         ' Save Image writes the window with its lines.
         Dim saved As String = ImagePath("form6.png")
@@ -160,11 +166,11 @@ Public Class SimilarityPlotTests
         Assert.NotNull(pinned)
         Assert.True(Ui.Run(Function() ColouredPixels(CType(CType(pinned.Controls(0), PictureBox).Image, Bitmap))) > 10)
 
-        ' Save simplot image (Form9) writes the chosen name with ".png" added.
+        ' Save simplot image (Form9) writes the chosen name (the dialog adds ".png").
         Ui.Post(Sub() MyProject.Forms.Form9.Button1.PerformClick())
         Dim simplot9 As String = ImagePath("simplot9")
         Ui.ChooseFile(simplot9)
-        Assert.True(Ui.WaitFor(Function() File.Exists(simplot9 & ".png.png") OrElse File.Exists(simplot9 & ".png")))
+        Assert.True(Ui.WaitFor(Function() File.Exists(simplot9 & ".png")))
         Assert.True(ColouredPixels(Directory.GetFiles(Path.GetDirectoryName(simplot9)).Single) > 100)
         CloseForm7()
         Assert.True(Ui.Run(Function() MyProject.Forms.Form8.Visible))

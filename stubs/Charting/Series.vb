@@ -42,8 +42,6 @@ Namespace System.Windows.Forms.DataVisualization.Charting
 
     ''' <summary>
     ''' The ChartAreas, Series and Legends collections: indexed by position or by name.
-    ''' A name of digits only that no element has is taken as a position (the program passes
-    ''' a label's Name such as "3" to find series 3).
     ''' </summary>
     Public Class NamedCollection(Of T As {ChartNamedElement, New})
         Inherits Collection(Of T)
@@ -59,12 +57,6 @@ Namespace System.Windows.Forms.DataVisualization.Charting
                 For Each element As T In Me
                     If element.Name = name Then Return element
                 Next
-                Dim position As Integer
-                ' NumberStyles.None accepts digits only: no sign, no spaces.
-                If Integer.TryParse(name, NumberStyles.None, CultureInfo.InvariantCulture, position) AndAlso
-                   position < Count Then
-                    Return Me(position)
-                End If
                 Throw New ArgumentException("No chart element is named '" & name & "'.", NameOf(name))
             End Get
         End Property

@@ -561,16 +561,17 @@ Public Class Form7
                                     seqpart = seqpart.Replace("-", "")
                                     end_part = seqpart.Length + seqpart_bef.Length
                                 Else
-                                    start_part = sel_start
+                                    ' Column sel_start is position sel_start + 1, as after alignment.
+                                    start_part = sel_start + 1
                                     end_part = sel_end
                                 End If
 
                                 Form5.LinkLabel1.Text = "Click here to perform a BLASTn on NCBI using the following sequence as query:" & vbCrLf & vbCrLf & "Accession Number: " & idname & vbCrLf & vbCrLf & "Alignment Sequence part: " & sel_start & " - " & sel_end & vbCrLf & "Sequence part: " & start_part & " - " & end_part
                                 Form5.LinkLabel1.Links.Clear()
-                                ' The link query is the alignment slice, gap characters included.
+                                ' The link query is the alignment slice without its gap characters.
                                 ' Links.Add(6, 4, ...) makes characters 6 to 9 of the label text,
                                 ' the word "here", the clickable part.
-                                Dim blastseq As String = completeseq.Substring(sel_start, sel_end - sel_start)
+                                Dim blastseq As String = completeseq.Substring(sel_start, sel_end - sel_start).Replace("-", "")
                                 Form5.LinkLabel1.Links.Add(6, 4, "http://blast.ncbi.nlm.nih.gov/Blast.cgi?PROGRAM=blastn&PAGE_TYPE=BlastSearch&LINK_LOC=blasthome&QUERY=" & blastseq & "&DATABASE=nr&EXPECT=1e-10&PROGRAM=blastn&PAGE=Nucleotides&CMD=web")
                                 Form5.Text = "BLAST NOW From: " & sel_start & " to: " & sel_end
                                 Form5.Visible = True

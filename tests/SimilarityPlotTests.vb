@@ -298,7 +298,7 @@ Public Class SimilarityPlotTests
     ''' <summary>
     ''' A stretch chosen with Alt: after MUSCLE its query positions leave out the gaps and count from
     ''' 1 (the aligned Q has none: columns 5 to 30 are bases 6 to 30); on a later plot without MUSCLE
-    ''' they are the columns.
+    ''' they are the columns, counted from 1 as well.
     ''' </summary>
     <Fact>
     Public Sub Alt_selection_gives_the_query_positions_after_MUSCLE_and_after_a_plot_without_it()
@@ -313,7 +313,7 @@ Public Class SimilarityPlotTests
         PlotSimplot("10", "10")
         told = SelectOnForm6(10, 20)
         Assert.StartsWith("BLAST NOW From: 10 to: 20", told)
-        Assert.Contains("Alignment Sequence part: 10 - 20" & vbCrLf & "Sequence part: 10 - 20", told)
+        Assert.Contains("Alignment Sequence part: 10 - 20" & vbCrLf & "Sequence part: 11 - 20", told)
         Ui.Run(Sub() MyProject.Forms.Form5.Hide())
         CloseForm7()
     End Sub

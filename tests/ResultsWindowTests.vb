@@ -119,22 +119,11 @@ Public Class ResultsWindowTests
     <Fact>
     Public Sub Best_bitscore_filter_keeps_the_donor_whose_best_HSP_scores_highest()
         Ui.Start()
-        Dim rows = IO.File.ReadAllLines(IO.Path.Combine(Ui.Data, "results.txt"))
-        Dim fields = rows(1).Split(vbTab(0))
-        Dim window = Function(donor As String, start As Integer)
-                         fields(1) = "REC_1---" & start & "-->" & (start + 200)
-                         fields(2) = donor.Substring(0, 2)
-                         fields(3) = donor
-                         Return String.Join(vbTab, fields)
-                     End Function
-        Dim lines As New List(Of String) From {rows(0)}
-        lines.AddRange(Enumerable.Range(0, 11).Select(Function(k) window("GC_1", k * 100)))
-        lines.AddRange(Enumerable.Range(0, 5).Select(Function(k) window("GB_3", k * 100)))
-        lines.Add(window("GC_3", 500))
-        lines.AddRange({"<WINDOW_STEP>", "200" & vbTab & "100", "<MAJOR_DONORS>"})
-        Dim file = IO.Path.Combine(OutDir("bitscore"), "results_three_donors.txt")
-        IO.File.WriteAllLines(file, lines)
-        LoadResults(0, file)
+        Dim windows As New List(Of String)
+        windows.AddRange(Enumerable.Range(0, 11).Select(Function(k) Window("GC_1", k * 100)))
+        windows.AddRange(Enumerable.Range(0, 5).Select(Function(k) Window("GB_3", k * 100)))
+        windows.Add(Window("GC_3", 500))
+        LoadResults(0, WriteResults(OutDir("bitscore"), "results_three_donors.txt", windows))
         Assert.Equal(3, Bars().Length)
         Ui.Run(Sub() MyProject.Forms.Form2.CheckBox4.Checked = True)
         Assert.Equal({"Possible donor: GC_1"}, Bars().Select(Function(b) b.Item1.Substring(0, 20)))
@@ -250,19 +239,8 @@ Public Class ResultsWindowTests
     <Fact>
     Public Sub Genotyping_box_counts_the_spans_of_a_group_without_their_gaps_and_lists_groups_of_equal_coverage()
         Ui.Start()
-        Dim rows = IO.File.ReadAllLines(IO.Path.Combine(Ui.Data, "results.txt"))
-        Dim fields = rows(1).Split(vbTab(0))
-        Dim window = Function(donor As String, start As Integer)
-                         fields(1) = "REC_1---" & start & "-->" & (start + 200)
-                         fields(2) = donor.Substring(0, 2)
-                         fields(3) = donor
-                         Return String.Join(vbTab, fields)
-                     End Function
-        Dim lines As New List(Of String) From {rows(0), window("GB_1", 600), window("GB_2", 0), window("GC_1", 200), window("GC_1", 300), window("GC_1", 400), window("GC_2", 300)}
-        lines.AddRange({"<WINDOW_STEP>", "200" & vbTab & "100", "<MAJOR_DONORS>"})
-        Dim file = IO.Path.Combine(OutDir("genotyping_spans"), "results_two_groups.txt")
-        IO.File.WriteAllLines(file, lines)
-        LoadResults(1, file)
+        Dim windows = {Window("GB_1", 600), Window("GB_2", 0), Window("GC_1", 200), Window("GC_1", 300), Window("GC_1", 400), Window("GC_2", 300)}
+        LoadResults(1, WriteResults(OutDir("genotyping_spans"), "results_two_groups.txt", windows))
         Assert.Equal({"33% GB", "33% GC"}, Ui.Run(Function() MyProject.Forms.Form2.ListBox8.Items.Cast(Of String).OrderBy(Function(t) t).ToArray))
         CloseResults()
     End Sub
@@ -514,6 +492,25 @@ Public Class ResultsWindowTests
 
     Private Shared Function DonorBars() As Label()
         Return Ui.Run(Function() MyProject.Forms.Form2.Panel1.Controls.OfType(Of Label).Where(Function(c) c.Text.StartsWith("Possible donor: ")).ToArray)
+    End Function
+
+    ''' <summary>A row of REC_1's window start..start+200 with this donor, as results.txt's first row.</summary>
+    Private Shared Function Window(donor As String, start As Integer) As String
+        Dim fields = IO.File.ReadAllLines(IO.Path.Combine(Ui.Data, "results.txt"))(1).Split(vbTab(0))
+        fields(1) = "REC_1---" & start & "-->" & (start + 200)
+        fields(2) = donor.Substring(0, 2)
+        fields(3) = donor
+        Return String.Join(vbTab, fields)
+    End Function
+
+    ''' <summary>A results file in folder holding results.txt's header, these rows and empty sections.</summary>
+    Private Shared Function WriteResults(folder As String, name As String, windows As IEnumerable(Of String)) As String
+        Dim file = IO.Path.Combine(folder, name)
+        Dim lines As New List(Of String) From {IO.File.ReadAllLines(IO.Path.Combine(Ui.Data, "results.txt"))(0)}
+        lines.AddRange(windows)
+        lines.AddRange({"<WINDOW_STEP>", "200" & vbTab & "100", "<MAJOR_DONORS>"})
+        IO.File.WriteAllLines(file, lines)
+        Return file
     End Function
 
     Private Shared Function OutDir(name As String) As String

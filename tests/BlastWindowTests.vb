@@ -32,6 +32,17 @@ Public Class BlastWindowTests
         dialog.Wait()
     End Sub
 
+    ''' <summary>Save on the Results tab (Button10) to a new file of the working folder; gives its path.</summary>
+    Private Shared Function SaveResults(name As String) As String
+        Dim saved As String = Path.Combine(Ui.Work, name & "_" & Now.Ticks & ".txt")
+        Ui.Run(Sub() MyProject.Forms.Form1.TabControl1.SelectedIndex = 2)
+        Dim done = Press(Function() MyProject.Forms.Form1.Button10)
+        Choose(done, saved)
+        Assert.Equal("File saved", Ui.Answer())
+        Ended(done)
+        Return saved
+    End Function
+
     Private Shared Sub Ended(t As Task)
         Assert.True(t.Wait(60000))
     End Sub
@@ -196,19 +207,14 @@ Public Class BlastWindowTests
     Public Sub Results_tab_saves_loads_searches_and_starts_a_new_project()
         OpenBlastWindow(0, Ui.Copy("groups.txt"))
         RunBlast()
-        Dim saved As String = Path.Combine(Ui.Work, "saved_results_" & Now.Ticks & ".txt")
-        Ui.Run(Sub() MyProject.Forms.Form1.TabControl1.SelectedIndex = 2)
-        Dim done = Press(Function() MyProject.Forms.Form1.Button10)
-        Choose(done, saved)
-        Assert.Equal("File saved", Ui.Answer())
-        Ended(done)
+        Dim saved As String = SaveResults("saved_results")
         Dim rows As Integer = Ui.Run(Function() MyProject.Forms.Form1.DataGridView1.Rows.Count)
         Dim lines = File.ReadAllLines(saved)
         Assert.Equal(26, lines(0).Split(vbTab).Length)
         Assert.Contains("<WINDOW_STEP>", lines)
         Assert.StartsWith("REC_1" & vbTab & "GB_", lines(Array.IndexOf(lines, "<MAJOR_DONORS>") + 1))
         ' Cancel in the save dialog saves nothing, though a name was given before.
-        done = Press(Function() MyProject.Forms.Form1.Button10)
+        Dim done = Press(Function() MyProject.Forms.Form1.Button10)
         Choose(done, Nothing)
         Assert.Null(Ui.Answer("OK", 3))
         Ended(done)
@@ -351,15 +357,10 @@ Public Class BlastWindowTests
         Assert.Equal("GC", Ui.Run(Function() CStr(MyProject.Forms.Form1.genbankexp_hash_uniq_query_evol_groups1("QC_1"))))
         ' Saved, the warning has a section of its own; loaded again, it is no row of the grid.
         Dim rows As Integer = Ui.Run(Function() MyProject.Forms.Form1.DataGridView1.Rows.Count)
-        Dim saved As String = Path.Combine(Ui.Work, "saved_warnings_" & Now.Ticks & ".txt")
-        Ui.Run(Sub() MyProject.Forms.Form1.TabControl1.SelectedIndex = 2)
-        Dim done = Press(Function() MyProject.Forms.Form1.Button10)
-        Choose(done, saved)
-        Assert.Equal("File saved", Ui.Answer())
-        Ended(done)
+        Dim saved As String = SaveResults("saved_warnings")
         Assert.Contains("QC_1" & vbTab & "GC", File.ReadAllLines(saved).SkipWhile(Function(l) l <> "<WARNINGS>"))
         Ui.Run(Sub() MyProject.Forms.Form1.TabControl1.SelectedIndex = 0)
-        done = Press(Function() MyProject.Forms.Form1.Button13)
+        Dim done = Press(Function() MyProject.Forms.Form1.Button13)
         Choose(done, saved)
         Assert.Equal("Total possible acceptors found: 1", Ui.Answer())
         Ended(done)

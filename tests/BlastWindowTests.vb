@@ -122,6 +122,8 @@ Public Class BlastWindowTests
     Private Shared Function LoadInputs(groups As String, Optional query As String = Nothing) As String
         If query Is Nothing Then query = Ui.Copy("query.fasta")
         Ui.OpenMenu()
+        ' Another test may have left the similarity plot mode on, which hides the database button.
+        Ui.Run(Sub() MyProject.Forms.Form8.RadioButton2.Checked = True)
         Dim done = Press(Function() MyProject.Forms.Form8.Button4)
         Choose(done, query)
         Ended(done)

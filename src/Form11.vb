@@ -1,6 +1,6 @@
 ''' <summary>
-''' Group filter of the Possible Acceptors list. Form2.12 fills ListBox1 with the group names and
-''' disables Form2 while this window is open.
+''' Group filter of the Possible Acceptors list. Form2 (Form2.GenotypingExport.vb) fills ListBox1
+''' with the group names and disables itself while this window is open.
 ''' </summary>
 Public Class Form11
 

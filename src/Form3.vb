@@ -10,7 +10,8 @@ Public Class Form3
         End If
     End Sub
     ''' <summary>
-    ''' Form2.4 also calls this directly, with Nothing, when there are no more sequences to add.
+    ''' Form2's plot legend (Form2.PlotLegend.vb) also calls this directly, with Nothing, when there
+    ''' are no more sequences to add.
     ''' </summary>
     Public Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Me.Visible = False

@@ -1,6 +1,6 @@
 ''' <summary>
 ''' Shows the chosen region of a plot. The "here" link of LinkLabel1 holds an NCBI BLASTn address
-''' (set by Form2.7 and Form7).
+''' (set by Form2's chart clicks and Form7).
 ''' </summary>
 Public Class Form5
     Private Sub LinkLabel1_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked

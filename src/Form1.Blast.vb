@@ -204,10 +204,10 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Runs a whole command line (Form2.5, Form2.8, Form7) through the command interpreter, which
-    ''' handles its quotes and its ">" redirection: cmd.exe on Windows, /bin/sh here. It returns
-    ''' when the command has ended, whatever wait says, since every caller reads the files the
-    ''' command writes right after.
+    ''' Runs a whole command line (Form2's similarity plot and smart filter, Form7) through the
+    ''' command interpreter, which handles its quotes and its ">" redirection: cmd.exe on Windows,
+    ''' /bin/sh here. It returns when the command has ended, whatever wait says, since every caller
+    ''' reads the files the command writes right after.
     ''' </summary>
     Public Sub RunCommandCom(ByVal command As String, ByVal arguments As String, ByVal permanent As Boolean, ByVal wait As Boolean)
         Dim p As New Process()

@@ -48,7 +48,7 @@ Partial Public Class Form1
     Private createhash As Boolean
     Private proceed As Boolean
     Private somethingfoundat As Integer = (-1)
-    Private datagridviewcolumn1 As Integer
+    Private datagridviewcolumn As Integer
 
     Private proc As System.Diagnostics.Process
     Private timestart As Date

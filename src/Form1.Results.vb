@@ -205,10 +205,10 @@ Partial Public Class Form1
                 DataGridView1.ClearSelection()
                 For h = somethingfoundat + 1 To DataGridView1.Rows.Count - 2
                     'DataGridView1.Rows.Count - 2 (minus 2 is because the initializer row adds an empty row at the end of the datagridview, so the last row in this datagridview is always null)
-                    If DataGridView1.Item(datagridviewcolumn1, h).Value <> Nothing And DataGridView1.Item(datagridviewcolumn1, h).Value <> "" Then
-                        If DataGridView1.Item(datagridviewcolumn1, h).Value.contains(TextBox13.Text) Then
+                    If DataGridView1.Item(datagridviewcolumn, h).Value <> Nothing And DataGridView1.Item(datagridviewcolumn, h).Value <> "" Then
+                        If DataGridView1.Item(datagridviewcolumn, h).Value.contains(TextBox13.Text) Then
                             DataGridView1.RowsDefaultCellStyle.SelectionBackColor = Color.LightGray
-                            DataGridView1.CurrentCell = DataGridView1.Item(datagridviewcolumn1, h)
+                            DataGridView1.CurrentCell = DataGridView1.Item(datagridviewcolumn, h)
                             somethingfoundat = h
                             Exit Sub
                         End If
@@ -226,7 +226,7 @@ Partial Public Class Form1
         ' This resets the search start, so searching a newly chosen column begins at the first
         ' row.
         somethingfoundat = -1
-        datagridviewcolumn1 = ComboBox3.SelectedIndex
+        datagridviewcolumn = ComboBox3.SelectedIndex
     End Sub
 
     Private Sub Button13_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
@@ -286,11 +286,11 @@ Partial Public Class Form1
                 ' All spaces are removed before matching, so IDs are compared without any spaces
                 ' they had in the file.
                 line1 = line1.Replace(" ", "")
-                Dim match4 As match = fresults_regex.match(line1)
-                If match4.Success Then
-                    qorf1 = match4.groups(1).ToString
-                    sorf1 = match4.groups(2).ToString
-                    ev1 = match4.groups(3).ToString
+                Dim matchline As match = fresults_regex.match(line1)
+                If matchline.Success Then
+                    qorf1 = matchline.groups(1).ToString
+                    sorf1 = matchline.groups(2).ToString
+                    ev1 = matchline.groups(3).ToString
                 End If
                 ' sorf1 keeps its value from the last line the regex matched. It is Nothing only
                 ' until the first match, so this message can only come from the first data line.

@@ -13,13 +13,13 @@ Partial Public Class Form1
     ''' Needs genbankexp_hash loaded and results2 written. It clears its working tables first, and
     ''' it rewrites results_for_alone with the rows kept for unique queries.
     ''' </summary>
-    Private Sub best_same_serotype_assignment_for_unique_seqs2()                       'HERE THE FINAL ANALYSIS IS PERFORMED. IT GROUPS SEQUENCES TO DETECT UNIQUE  
+    Private Sub best_same_serotype_assignment_for_unique_seqs()                       'HERE THE FINAL ANALYSIS IS PERFORMED. IT GROUPS SEQUENCES TO DETECT UNIQUE  
         genbankexp_hash_uniq_query_evol_groups.Clear()                                 'ONES AND SAVES THEIR EVOLUTION GROUPS IN GENBANKEXP_HASH_UNIQ_QUERY_EVOL_GROUPS HASH TABLE WHICH WILL BE USED LATER FOR THE CLASSIFICATION. WHENEVER   
         genbankexp_hash_queries.Clear()                                                'NECESSARY, GENBANKEXP_HASH_UNIQ_QUERY_EVOL_GROUPS IS UPDATED
         genbankexp_hash_db.Clear()                                                     'THEN IT DETECTS EVOLUTION GROUPS FOR BLAST OUTPUT SEQUENCES
         resulthash.Clear()                                                             'AND FILTERS RESULTS TO OBEY THE THRESHOLD DISTANCE SO THAT ONLY CLOSEST EVOLUTION GROUPS ARE CONSIDERED. 
 
-        Dim query, anse1, anse2, max, dist, ans, myorg As Object
+        Dim query, anse1, anse2, subject, dist, ans, myorg As Object
 
         For Each entry In Seqhash.Keys
             genbankexp_hash_queries(entry) = genbankexp_hash(entry)
@@ -60,7 +60,7 @@ Partial Public Class Form1
             Dim tocheck As String = Nothing
             Dim tocheck2 As String = Nothing
             Dim anostring5 As String
-            Dim list12 As New List(Of String)
+            Dim hitgroups As New List(Of String)
 
             Do
                 anostring5 = ofile7.ReadLine()
@@ -78,14 +78,14 @@ Partial Public Class Form1
                         query = matchanostring5.Groups(1).ToString
                         anse1 = matchanostring5.Groups(2).ToString
                         anse2 = matchanostring5.Groups(3).ToString
-                        max = matchanostring5.Groups(4).ToString
+                        subject = matchanostring5.Groups(4).ToString
                         ' Dots and commas are stripped, so "0.05" becomes "005". Equality of
                         ' distances is then plain text equality.
                         dist = matchanostring5.Groups(8).ToString
                         dist = dist.ToString.Replace(",", "")
                         dist = dist.ToString.Replace(".", "")
                         ans = query & anse1 & anse2
-                        myorg = genbankexp_hash(max)
+                        myorg = genbankexp_hash(subject)
                     End If
 
                     ' query, ans and dist are declared outside the loop. A line that fails the
@@ -104,7 +104,7 @@ Partial Public Class Form1
                             ' The check further down looks for a substring of it.
                             If Not (resulthash(key1) & vbTab).Contains(vbTab & ans & " " & myorg & vbTab) Then
                                 resulthash(key1) = resulthash(key1) & vbTab & ans & " " & myorg
-                                list12.Add(myorg)
+                                hitgroups.Add(myorg)
                             End If
 
                         Else
@@ -114,7 +114,7 @@ Partial Public Class Form1
 
                                 If Not resulthash(key1).ToString.Contains(ans & " " & myorg) Then
                                     resulthash(key1) = resulthash(key1) & vbTab & ans & " " & myorg
-                                    list12.Add(myorg)
+                                    hitgroups.Add(myorg)
                                 End If
 
                             End If
@@ -134,22 +134,22 @@ Partial Public Class Form1
             '...........................................................................................................................
             'HERE IT GROUPS THE SEQUENCES CONSIDERING HOW MANY TIMES THEY APPEARED IN THE FILTERED BLAST RESULTS. THEN IT FINDS WHICH 
             'GROUP APPEARED THE MOST AND WRITES ITS NAME IN A DICTIONARY:GEBANKEXP_HASH_UNIQ_QUERY_GROUP1
-            Dim results_uniq_128 = list12.GroupBy(Function(value) value)
+            Dim groupedhits = hitgroups.GroupBy(Function(value) value)
             finalhash.Clear()
-            For Each l In results_uniq_128
+            For Each l In groupedhits
                 ' l(0) is the first member of a group, and it equals the group key because the
                 ' grouping is by the value itself.
                 finalhash(l(0)) = l.Count
             Next
-            ' Strict > keeps the group met first when counts tie. With an empty list12,
+            ' Strict > keeps the group met first when counts tie. With an empty hitgroups,
             ' topserotype stays Nothing and Nothing is stored.
             Dim occurence As Double = 0
             Dim topserotype As String = Nothing
 
-            For Each element9 In finalhash.Keys
-                If finalhash(element9) > occurence Then
-                    occurence = finalhash(element9)
-                    topserotype = element9
+            For Each serotype In finalhash.Keys
+                If finalhash(serotype) > occurence Then
+                    occurence = finalhash(serotype)
+                    topserotype = serotype
                 End If
             Next
 
@@ -235,7 +235,7 @@ Partial Public Class Form1
 
             Loop Until anostring = Nothing
 
-            ' The second loop writes out a block only when a row with a new name1+macro1+start key
+            ' The second loop writes out a block only when a row with a new name1+macro1+windowend key
             ' arrives. This end row has a key no real row has, so it flushes the last real block.
             ' It is written after filtering, so it always reaches results2.
             ofr.WriteLine("END_POINT---0--->0" & vbTab & "0000" & vbTab & "0000" & vbTab & "0000" & vbTab & "0000" & vbTab & "0000" & vbTab & "0000" & vbTab & " 0000" & vbTab & "0000" & vbTab & "0000" & vbTab & "0000" & vbTab & "0000")
@@ -243,7 +243,7 @@ Partial Public Class Form1
             ' Closing flushes results2, so anything reading it afterwards sees every row,
             ' including the end row.
             ofr.Close()
-            best_same_serotype_assignment_for_unique_seqs2()
+            best_same_serotype_assignment_for_unique_seqs()
 
             Dim ifr2 As New StreamReader("results2")                    'In this subroutine, results from file 2 are grouped here for specific names (e.g.virus variants)
             Dim ofr2 As New StreamWriter("final_results", False, Encoding.ASCII)
@@ -254,16 +254,16 @@ Partial Public Class Form1
                         & vbTab & "Q-LENGTH" & vbTab & "S-LENGTH" & vbTab & "PIDENT" & vbTab & "PPOS")
             Dim anestring As String
             Dim name1 As String = Nothing
-            Dim oldstart2 As String = Nothing
-            Dim start As Integer
+            Dim querygroup As String = Nothing
+            Dim windowend As Integer
             Dim last As String
             Dim last2 As String
-            Dim name22 As String = Nothing
-            Dim oldstart1 As String = Nothing
-            Dim oldstart As String = Nothing
+            Dim subject As String = Nothing
+            Dim subjectgroup As String = Nothing
+            Dim lastwindowkey As String = Nothing
             Dim warning As Boolean = True
-            Dim start_read As Boolean = False
-            Dim intervalend As String = Nothing
+            Dim samegroupfound As Boolean = False
+            Dim windowkey As String = Nothing
             Dim structurelist As New List(Of String)
             Dim sliding As Boolean = True
             Dim q1 As String = Nothing
@@ -290,11 +290,11 @@ Partial Public Class Form1
                     If matchanestring.Success Then
 
                         name1 = matchanestring.Groups(1).ToString
-                        ' macro1, start and macro5 are Integer, so groups 2, 3 and 6 must hold
+                        ' macro1, windowend and macro5 are Integer, so groups 2, 3 and 6 must hold
                         ' numeric text or the assignment throws.
                         macro1 = matchanestring.Groups(2).ToString
-                        start = matchanestring.Groups(3).ToString
-                        name22 = matchanestring.Groups(4).ToString
+                        windowend = matchanestring.Groups(3).ToString
+                        subject = matchanestring.Groups(4).ToString
                         macro4 = matchanestring.Groups(5).ToString
                         macro5 = matchanestring.Groups(6).ToString
                         last = matchanestring.Groups(7).ToString
@@ -305,26 +305,26 @@ Partial Public Class Form1
                         ' A query found unique keeps the majority group chosen for it in
                         ' genbankexp_hash_uniq_query_evol_groups1, not its own group from the ID
                         ' file.
-                        oldstart2 = genbankexp_hash(name1)
+                        querygroup = genbankexp_hash(name1)
 
                         If genbankexp_hash_uniq_query_evol_groups1.ContainsKey(name1) Then
-                            oldstart2 = genbankexp_hash_uniq_query_evol_groups1(name1)
+                            querygroup = genbankexp_hash_uniq_query_evol_groups1(name1)
                         End If
 
-                        oldstart1 = genbankexp_hash(name22)
-                        intervalend = name1 & macro1 & start
-                        ' Rows sharing name1+macro1+start form one block. Within a block, rows are
+                        subjectgroup = genbankexp_hash(subject)
+                        windowkey = name1 & macro1 & windowend
+                        ' Rows sharing name1+macro1+windowend form one block. Within a block, rows are
                         ' taken until the first row whose subject group equals the query group.
                         ' warning = False then ignores the rest of the block.
-                        If intervalend = oldstart Then
+                        If windowkey = lastwindowkey Then
                             If warning = False Then
                                 Continue Do
 
                             Else
-                                If oldstart2 = oldstart1 Then
+                                If querygroup = subjectgroup Then
                                     warning = False
                                     q1 = macro6
-                                    start_read = True
+                                    samegroupfound = True
                                     structurelist.Add(anestring2)
                                 Else
                                     ' A row of another group is kept only when its group 6 value
@@ -338,11 +338,11 @@ Partial Public Class Form1
                                 End If
                             End If
                         Else
-                            oldstart = intervalend
+                            lastwindowkey = windowkey
                             ' A block is written only if it holds more than one row and a
                             ' same-group row was found.
                             If structurelist.Count > 1 Then
-                                If start_read = True Then
+                                If samegroupfound = True Then
 
                                     For g = 0 To structurelist.Count - 1
                                         Dim anestringy As String
@@ -405,12 +405,12 @@ Partial Public Class Form1
                             ' Resets the block state before the current row starts the next block.
                             structurelist.Clear()
                             secondcriter = macro5
-                            start_read = False
+                            samegroupfound = False
 
                             ' If the block's first row already has the query's own group, nothing
                             ' is added. The block is then never written, because writing needs
-                            ' more than one row and start_read.
-                            If oldstart2 = oldstart1 Then
+                            ' more than one row and samegroupfound.
+                            If querygroup = subjectgroup Then
                                 warning = False
                             Else
                                 structurelist.Add(anestring2)
@@ -552,23 +552,23 @@ Partial Public Class Form1
             ' removes it from.
             idfilename = "thegenbankexp"
         End If
-        Dim afile2 As New StreamReader(idfilename)
+        Dim afile As New StreamReader(idfilename)
         Dim anostring As String
         Do
-            anostring = afile2.ReadLine()
+            anostring = afile.ReadLine()
             If anostring <> Nothing Then
                 ' One space anywhere rejects the whole file. The caller reads proceed after this
                 ' returns.
                 If anostring.Contains(" ") Then
                     proceed = False
-                    afile2.Close()
+                    afile.Close()
                     Exit Sub
                 End If
 
                 Dim matchanostring = genbankexp_regex1.Match(anostring)
                 If matchanostring.Success Then
                     proceed = False
-                    afile2.Close()
+                    afile.Close()
                     Exit Sub
                 End If
 
@@ -586,7 +586,7 @@ Partial Public Class Form1
             End If
 
         Loop Until anostring Is Nothing
-        afile2.Close()
+        afile.Close()
 
     End Sub
     Private Sub Button9_MouseLeave(sender As System.Object, e As System.EventArgs) _

@@ -100,7 +100,7 @@ Partial Public Class Form1
                                 ' This is a keyed assignment, so a repeated ID keeps its last
                                 ' value. This hash is not cleared at the start of this method,
                                 ' unlike the two donor hashes.
-                                If Not csvinputfinal.Contains("<WARNINGS>") Then genbankexp_hash_uniq_query_evol_groups1(csvinputfinal(0).ToString) = csvinputfinal(1).ToString
+                                If Not csvinputfinal.Contains("<WARNINGS>") Then genbankexp_hash_uniq_query_evol_groups1(csvinputfinal(0)) = csvinputfinal(1)
                             End If
                             'Handling warnings reading from final output file (END)
                             'handling major donor detection for ambiguous cases (BEGIN)
@@ -110,9 +110,9 @@ Partial Public Class Form1
                                     ' further column is appended with a trailing tab. For example,
                                     ' fields A, B, 10, 20 store B, and then "10<tab>20<tab>" under
                                     ' A.
-                                    acceptor_mdonor_hash(csvinputfinal(0).ToString) = csvinputfinal(1).ToString
+                                    acceptor_mdonor_hash(csvinputfinal(0)) = csvinputfinal(1)
                                     For kk = 2 To csvinputfinal.Count - 1
-                                        acceptor_mdonor_ft_hash(csvinputfinal(0).ToString) = acceptor_mdonor_ft_hash(csvinputfinal(0).ToString) & csvinputfinal(kk).ToString & vbTab
+                                        acceptor_mdonor_ft_hash(csvinputfinal(0)) = acceptor_mdonor_ft_hash(csvinputfinal(0)) & csvinputfinal(kk) & vbTab
                                     Next
                                 End If
                             ElseIf Not inwarnings Then
@@ -198,10 +198,10 @@ Partial Public Class Form1
     Private Sub Button12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
         Handles Button12.Click
         If DataGridView1.Rows.Count > 1 Then
-            ' While -1 loops until an Exit. The scan starts after the last match. If it fails
+            ' While True loops until an Exit. The scan starts after the last match. If it fails
             ' after a previous match, the start is reset to -1 and rows are scanned once more from
             ' the top, so the search wraps around once before reporting not found.
-            While -1
+            While True
                 DataGridView1.ClearSelection()
                 For h = somethingfoundat + 1 To DataGridView1.Rows.Count - 2
                     'DataGridView1.Rows.Count - 2 (minus 2 is because the initializer row adds an empty row at the end of the datagridview, so the last row in this datagridview is always null)
@@ -437,13 +437,11 @@ Partial Public Class Form1
     ''' With no As clause the Boolean is returned as Object.
     ''' </summary>
     Public Function checkprocess()
-        Dim processcount As Integer
         Dim hasprocess As Boolean = False
 
         Dim prs() As System.Diagnostics.Process
         prs = Process.GetProcessesByName("blastn")
-        processcount = prs.Count
-        If processcount > 0 Then
+        If prs.Count > 0 Then
             hasprocess = True
         Else
             hasprocess = False
@@ -469,8 +467,7 @@ Partial Public Class Form1
     Private Sub Button11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
         Handles Button11.Click
         If busy = True Then Exit Sub
-        Dim msgcancel As MsgBoxResult = MsgBox("Are you sure you want to cancel this project?", MsgBoxStyle.YesNo, "T-RECS")
-        If msgcancel = MsgBoxResult.Yes Then
+        If MsgBox("Are you sure you want to cancel this project?", MsgBoxStyle.YesNo, "T-RECS") = MsgBoxResult.Yes Then
             ' This form is closed before Form2, and the files are deleted last.
             Close()
             Form2.Close()

@@ -299,8 +299,8 @@ Partial Public Class Form1
                         macro5 = matchanestring.Groups(6).ToString
                         last = matchanestring.Groups(7).ToString
                         macro6 = matchanestring.Groups(8).ToString
-                        macro6 = macro6.ToString.Replace(".", "")
-                        macro6 = macro6.ToString.Replace(",", "")
+                        macro6 = macro6.Replace(".", "")
+                        macro6 = macro6.Replace(",", "")
                         last2 = matchanestring.Groups(9).ToString
                         ' A query found unique keeps the majority group chosen for it in
                         ' genbankexp_hash_uniq_query_evol_groups1, not its own group from the ID
@@ -351,8 +351,8 @@ Partial Public Class Form1
                                         If matchalakali.Success = True Then
                                             anestringy = matchalakali.Groups(1).ToString
                                             macro6 = matchalakali.Groups(8).ToString
-                                            macro6 = macro6.ToString.Replace(".", "")
-                                            macro6 = macro6.ToString.Replace(",", "")
+                                            macro6 = macro6.Replace(".", "")
+                                            macro6 = macro6.Replace(",", "")
                                         End If
 
                                         ' Distances are compared as digit text with dots and

@@ -21,7 +21,7 @@ Partial Public Class Form1
     'MAJOR DONORS: ACCEPTOR -> DONOR, AND ACCEPTOR -> THE TAB SEPARATED POSITIONS
     Public acceptor_mdonor_hash As New Hashtable
     Public acceptor_mdonor_ft_hash As New Hashtable
-    Public major_donor_hash1 As New Hashtable
+    Public major_donor_hash As New Hashtable
     Private from_to_major_donor_hash As New Hashtable
 
     Public queryfilename As String
@@ -258,12 +258,12 @@ Partial Public Class Form1
     ''' <summary>
     ''' The major donor of each acceptor of final_results: the donor that is the best hit (the
     ''' first row, as results2 keeps blastn's order) in most of the acceptor's windows, the one met
-    ''' first on a tie. It fills major_donor_hash1 (acceptor -> donor) and from_to_major_donor_hash
+    ''' first on a tie. It fills major_donor_hash (acceptor -> donor) and from_to_major_donor_hash
     ''' (acceptor -> the START-END of those windows, tab separated), and adds them to final_results
     ''' as the MAJOR_DONORS section that savedgv writes, so that fill_datagrid reads them back.
     ''' </summary>
     Private Sub find_major_donors()
-        major_donor_hash1.Clear()
+        major_donor_hash.Clear()
         from_to_major_donor_hash.Clear()
         Dim window_regex As New Regex("^(\S+)---(\S+)-->(\S+)$")
         Dim acceptors As New List(Of String)
@@ -299,7 +299,7 @@ Partial Public Class Form1
             For Each pair In pairs
                 If pair.StartsWith(acceptor & vbTab) And pair_windows(pair) > most Then
                     most = pair_windows(pair)
-                    major_donor_hash1(acceptor) = pair.Substring(acceptor.Length + 1)
+                    major_donor_hash(acceptor) = pair.Substring(acceptor.Length + 1)
                     from_to_major_donor_hash(acceptor) = pair_fromto(pair).ToString.Substring(1)
                 End If
             Next
@@ -308,7 +308,7 @@ Partial Public Class Form1
         Dim ofr As New StreamWriter("final_results", True, System.Text.Encoding.ASCII)
         ofr.WriteLine("<MAJOR_DONORS>")
         For Each acceptor In acceptors
-            ofr.WriteLine(acceptor & vbTab & major_donor_hash1(acceptor) & vbTab & from_to_major_donor_hash(acceptor))
+            ofr.WriteLine(acceptor & vbTab & major_donor_hash(acceptor) & vbTab & from_to_major_donor_hash(acceptor))
         Next
         ofr.Close()
     End Sub

@@ -553,7 +553,7 @@ Partial Public Class Form1
         For Each k In from_to_major_donor_hash.Keys
             ' Column 0 is the key and column 1 the major donor. The rest becomes the key's entry
             ' in acceptor_mdonor_ft_hash on reload.
-            writetofile.WriteLine(k & vbTab & major_donor_hash1(k) & vbTab & from_to_major_donor_hash(k))
+            writetofile.WriteLine(k & vbTab & major_donor_hash(k) & vbTab & from_to_major_donor_hash(k))
         Next
 
         writetofile.Close()

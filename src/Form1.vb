@@ -13,7 +13,7 @@ Partial Public Class Form1
     ''' Needs genbankexp_hash loaded and results2 written. It clears its working tables first, and
     ''' it rewrites results_for_alone with the rows kept for unique queries.
     ''' </summary>
-    Private Sub best_same_serotype_assignment_for_unique_seqs()                       'HERE THE FINAL ANALYSIS IS PERFORMED. IT GROUPS SEQUENCES TO DETECT UNIQUE  
+    Private Sub best_same_serotype_assignment_for_unique_seqs()                        'HERE THE FINAL ANALYSIS IS PERFORMED. IT GROUPS SEQUENCES TO DETECT UNIQUE  
         genbankexp_hash_uniq_query_evol_groups.Clear()                                 'ONES AND SAVES THEIR EVOLUTION GROUPS IN GENBANKEXP_HASH_UNIQ_QUERY_EVOL_GROUPS HASH TABLE WHICH WILL BE USED LATER FOR THE CLASSIFICATION. WHENEVER   
         genbankexp_hash_queries.Clear()                                                'NECESSARY, GENBANKEXP_HASH_UNIQ_QUERY_EVOL_GROUPS IS UPDATED
         genbankexp_hash_db.Clear()                                                     'THEN IT DETECTS EVOLUTION GROUPS FOR BLAST OUTPUT SEQUENCES

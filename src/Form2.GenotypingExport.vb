@@ -518,7 +518,7 @@ k2:
                     exportpath = FolderBrowserDialog1.SelectedPath
                     Dim major_donor As String = Nothing
                     Dim found_mj As Boolean = False
-                    major_donor = Form1.major_donor_hash1(displayname_q)
+                    major_donor = Form1.major_donor_hash(displayname_q)
                     ' The major donor is written into each query's file, so a pair whose donor is
                     ' the major donor is skipped. The comparison ignores case under Option Compare
                     ' Text.

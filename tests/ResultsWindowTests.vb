@@ -197,7 +197,7 @@ Public Class ResultsWindowTests
         Ui.Blast()
         Assert.StartsWith("Blast completed", Ui.Answer())
         Assert.Equal("Total possible acceptors found: 1", Ui.Answer())
-        Assert.Equal("GB_1", Ui.Run(Function() CStr(MyProject.Forms.Form1.major_donor_hash1("REC_1"))))
+        Assert.Equal("GB_1", Ui.Run(Function() CStr(MyProject.Forms.Form1.major_donor_hash("REC_1"))))
         Ui.Post(Sub() MyProject.Forms.Form2.Button14.PerformClick())
         Ui.Answer("Yes")
         Ui.ChooseFile(dir)

@@ -138,8 +138,8 @@ Public Class Form7
                     Next
                     sw.Close()
                     muscle_command = "muscle.exe -in for_muscle -out muscle_aln"
-                    Dim muscle_cmd As String = "echo Muscle alignment In Progress, please wait &" & muscle_command.ToString
-                    Form1.RunCommandCom(muscle_command.ToString, "", False, False)
+                    Dim muscle_cmd As String = "echo Muscle alignment In Progress, please wait &" & muscle_command
+                    Form1.RunCommandCom(muscle_command, "", False, False)
                     muscledbool = True
                     muscle = True
                     muscled.Clear()
@@ -162,8 +162,8 @@ Public Class Form7
                 Next
                 sw.Close()
                 muscle_command = "muscle.exe -in for_muscle -out muscle_aln"
-                Dim muscle_cmd As String = "echo Muscle alignment In Progress, please wait &" & muscle_command.ToString
-                Form1.RunCommandCom(muscle_command.ToString, "", False, False)
+                Dim muscle_cmd As String = "echo Muscle alignment In Progress, please wait &" & muscle_command
+                Form1.RunCommandCom(muscle_command, "", False, False)
                 muscledbool = True
                 muscle = True
                 muscled.Clear()
@@ -253,7 +253,7 @@ Public Class Form7
         ' The query is removed from all three index-aligned lists so it is not plotted against
         ' itself. Exit For stops the loop because the indexes shift after removal.
         For u As Integer = 0 To total_sel_seqs.Count - 1
-            If total_sel_names(u).ToString = queryseq Then
+            If total_sel_names(u) = queryseq Then
                 total_sel_names.RemoveAt(u)
                 total_sel_seqs.RemoveAt(u)
                 total_sel_shortnames.RemoveAt(u)
@@ -275,7 +275,7 @@ Public Class Form7
             ' The series colour is copied from the panel label whose text contains the legend
             ' text.
             For n As Integer = 0 To mypanel.Controls.Count - 1
-                If Form6.SplitContainer1.Panel2.Controls(n).Text.Contains(Form6.Chart1.Series(i).LegendText.ToString) Then
+                If Form6.SplitContainer1.Panel2.Controls(n).Text.Contains(Form6.Chart1.Series(i).LegendText) Then
                     Form6.Chart1.Series(i).Color = Form6.SplitContainer1.Panel2.Controls(n).BackColor
                     seqlabel.ForeColor = Form6.SplitContainer1.Panel2.Controls(n).BackColor
                 End If

@@ -81,7 +81,7 @@ Public Class Form7
             Form6.SplitContainer1.Panel2.Controls.Remove(ctl)
         Next
         Dim key As String
-        Dim queryseq As String = Nothing
+        Dim query_name As String = Nothing
         Dim chosen_name As String = Nothing
         Dim seq_name As String = Nothing
         Dim currentseq As String = Nothing
@@ -93,8 +93,8 @@ Public Class Form7
         total_sel_seqs.Clear()
         For t As Integer = 0 To CheckedListBox1.Items.Count - 1
             If CheckedListBox1.Items(t).ToString = ComboBox1.SelectedItem.ToString Then
-                queryseq = CheckedListBox1.Items(t).ToString
-                currentseq = Seqhash.Item(queryseq)
+                query_name = CheckedListBox1.Items(t).ToString
+                currentseq = Seqhash.Item(query_name)
                 chosen_name = CheckedListBox1.Items(t).ToString
                 querylen = Len(currentseq)
                 Exit For
@@ -123,14 +123,14 @@ Public Class Form7
         For Each sequence As String In total_sel_seqs
             If Not Len(sequence) = querylen Then
                 difflengths = True
-                Dim difflength As Integer = MessageBox.Show("Sequences have different lengths, would you like to align them with muscle?", "Sequence size error", MessageBoxButtons.YesNo)
-                If difflength = DialogResult.No Then
+                Dim alignanswer As Integer = MessageBox.Show("Sequences have different lengths, would you like to align them with muscle?", "Sequence size error", MessageBoxButtons.YesNo)
+                If alignanswer = DialogResult.No Then
                     MessageBox.Show("Please ensure that your input file contains aligned sequences")
                     CheckedListBox1.Visible = True
                     muscledbool = False
                     Exit Sub
                 End If
-                If difflength = DialogResult.Yes Then
+                If alignanswer = DialogResult.Yes Then
                     Dim sw As New System.IO.StreamWriter("for_muscle", False, System.Text.Encoding.ASCII)
                     For t As Integer = 0 To total_sel_names.Count - 1
                         sw.WriteLine(">" & total_sel_names(t))
@@ -175,17 +175,17 @@ Public Class Form7
             Dim alignagain As Boolean = False
             total_sel_seqs.Clear()
             muscle = False
-            Dim muscealn As System.IO.StreamReader
+            Dim musclealn As System.IO.StreamReader
             If My.Computer.FileSystem.FileExists("muscle_aln") = True Then
             Else
                 MsgBox("Muscle has been stopped unexpectedly")
                 Exit Sub
             End If
-            muscealn = New System.IO.StreamReader("muscle_aln")
+            musclealn = New System.IO.StreamReader("muscle_aln")
             id = Nothing
             Dim line As String
             Do
-                line = muscealn.ReadLine
+                line = musclealn.ReadLine
                 ' ReadLine gives Nothing at end of file. With this comparison an empty line
                 ' matches too, and Continue Do jumps to the Loop Until test, so either one stops
                 ' the reading.
@@ -206,11 +206,11 @@ Public Class Form7
                     Seqhash.Item(id) = muscled.Item(id)
                 End If
             Loop Until line = Nothing
-            muscealn.Close()
+            musclealn.Close()
             ' After alignment, the query's text and the x-axis length both come from the aligned
             ' query.
-            currentseq = Seqhash.Item(queryseq)
-            querylen = Len(Seqhash.Item(queryseq))
+            currentseq = Seqhash.Item(query_name)
+            querylen = Len(Seqhash.Item(query_name))
             For k As Integer = 0 To total_sel_names.Count - 1
                 alignseq.Add(muscled.Item(total_sel_names(k)))
             Next
@@ -253,7 +253,7 @@ Public Class Form7
         ' The query is removed from all three index-aligned lists so it is not plotted against
         ' itself. Exit For stops the loop because the indexes shift after removal.
         For u As Integer = 0 To total_sel_seqs.Count - 1
-            If total_sel_names(u) = queryseq Then
+            If total_sel_names(u) = query_name Then
                 total_sel_names.RemoveAt(u)
                 total_sel_seqs.RemoveAt(u)
                 total_sel_shortnames.RemoveAt(u)
@@ -290,48 +290,48 @@ Public Class Form7
             ' end. Example: length 1000, window 200, step 20 gives starts 0 to 780 (40 points),
             ' plotted at x = 100 to 880. A window ending exactly at 1000 is not drawn.
             While seqstart + windowsize < Len(total_sel_seqs(i))
-                ' currentqueryslice comes from the plotted sequence and currentseqslice from the
+                ' currentseqslice comes from the plotted sequence and currentqueryslice from the
                 ' query. Substring throws if the query is shorter than seqstart + windowsize.
-                Dim currentqueryslice As String = total_sel_seqs(i).Substring(seqstart, windowsize)
-                Dim currentseqslice As String = currentseq.Substring(seqstart, windowsize)
-                Dim difference As Integer = 0
-                Dim lengthofslice As Integer = Len(currentqueryslice)
-                ' difference counts matching columns, so the plotted value is percent identity.
+                Dim currentseqslice As String = total_sel_seqs(i).Substring(seqstart, windowsize)
+                Dim currentqueryslice As String = currentseq.Substring(seqstart, windowsize)
+                Dim matches As Integer = 0
+                Dim lengthofslice As Integer = Len(currentseqslice)
+                ' matches counts matching columns, so the plotted value is percent identity.
                 ' With Ignore Gaps, any column with a gap on either side is left out of the
                 ' denominator. Without it, only gap-gap columns are left out, identical letters
                 ' score 1, gap against letter adds Form9.gapvsnongap, and two different letters
                 ' add 0. Example: a window of 10 with 7 matches, 1 gap-gap column and 2 mismatches
                 ' gives 7/9 = 77.8%.
-                For pp As Integer = 0 To Len(currentqueryslice) - 1
-                    Dim queryletter As String = currentqueryslice.Substring(pp, 1)
+                For pp As Integer = 0 To Len(currentseqslice) - 1
                     Dim seqletter As String = currentseqslice.Substring(pp, 1)
+                    Dim queryletter As String = currentqueryslice.Substring(pp, 1)
                     If CheckBox3.Checked Then
-                        If queryletter = "-" Or seqletter = "-" Then
+                        If seqletter = "-" Or queryletter = "-" Then
                             lengthofslice = lengthofslice - 1
                         Else
-                            If queryletter = seqletter Then
-                                difference += 1
+                            If seqletter = queryletter Then
+                                matches += 1
                             End If
                         End If
                     Else
                         ' Option Compare Text makes this comparison case-insensitive, so "a" and
                         ' "A" count as a match.
-                        If queryletter = seqletter Then
-                            If queryletter = "-" And seqletter = "-" Then
+                        If seqletter = queryletter Then
+                            If seqletter = "-" And queryletter = "-" Then
                                 lengthofslice = lengthofslice - 1
                             Else
-                                difference += 1
+                                matches += 1
                             End If
                         Else
-                            If (queryletter = "-" And Not seqletter = "-") Or (seqletter = "-" And Not queryletter = "-") Then
-                                difference = difference + Form9.gapvsnongap
+                            If (seqletter = "-" And Not queryletter = "-") Or (queryletter = "-" And Not seqletter = "-") Then
+                                matches = matches + Form9.gapvsnongap
                             End If
                         End If
                     End If
                 Next
                 ' If every column is left out, lengthofslice is 0 and the / operator gives a
                 ' Double NaN (0/0) instead of throwing.
-                Dim pidentitydbl As Double = difference / lengthofslice
+                Dim pidentitydbl As Double = matches / lengthofslice
                 pidentity_datatable.Rows.Add(seqstart + (windowsize / 2), pidentitydbl * 100)
                 seqstart = seqstart + stepsize
             End While
@@ -450,8 +450,8 @@ Public Class Form7
         sender.ChartAreas(0).CursorX.IsUserEnabled = True
         sender.ChartAreas(0).CursorY.IsUserEnabled = True
         Dim currentchart As DataVisualization.Charting.Chart = sender
-        Dim findform As Form = currentchart.FindForm
-        findform.KeyPreview = True
+        Dim chartform As Form = currentchart.FindForm
+        chartform.KeyPreview = True
         currentchart.Focus()
         If chkeydown Then
             Dim myform As Form = sender.FindForm()
@@ -679,12 +679,12 @@ Public Class Form7
             Randomize()
             Dim number1 As Integer = Int((254 * Rnd()) + 0)
             Randomize()
-            Dim number2 As Integer = Int((254 * Rnd()) + 0)
+            Dim red As Integer = Int((254 * Rnd()) + 0)
             Randomize()
-            Dim number3 As Integer = Int((254 * Rnd()) + 0)
+            Dim green As Integer = Int((254 * Rnd()) + 0)
             Randomize()
-            Dim number4 As Integer = Int((254 * Rnd()) + 0)
-            lebel.BackColor = Color.FromArgb(254, number2, number3, number4)
+            Dim blue As Integer = Int((254 * Rnd()) + 0)
+            lebel.BackColor = Color.FromArgb(254, red, green, blue)
             lebel.ForeColor = lebel.BackColor
         End If
         Return ""

@@ -99,12 +99,12 @@ Public Class Form8
             'SELECT MODE
             'BLAST
             If RadioButton1.Checked = True And queryfile = True And databasefile = True And genbankexp = True Then
-                If My.Computer.FileSystem.FileExists(Label21.Text.ToString) = False Then
+                If My.Computer.FileSystem.FileExists(Label21.Text) = False Then
                     MsgBox("Query file does not exist.", MsgBoxStyle.OkOnly)
                     Label21.Text = "-"
                     Return
                 End If
-                If My.Computer.FileSystem.FileExists(Label22.Text.ToString) = False Then
+                If My.Computer.FileSystem.FileExists(Label22.Text) = False Then
                     MsgBox("Database file does not exist.", MsgBoxStyle.OkOnly)
                     Label22.Text = "-"
                     Return
@@ -133,7 +133,7 @@ Public Class Form8
                 Me.Hide()
                 'BLAST BASED GENOTYPING
             ElseIf RadioButton2.Checked = True And queryfile = True And databasefile = True And genbankexp = True Then
-                If My.Computer.FileSystem.FileExists(Label21.Text.ToString) = False Then
+                If My.Computer.FileSystem.FileExists(Label21.Text) = False Then
                     MsgBox("Query file does not exist.", MsgBoxStyle.OkOnly)
                     Label21.Text = "-"
                     Return
@@ -157,7 +157,7 @@ Public Class Form8
                 Next
                 'RECOMBINATION
             ElseIf RadioButton3.Checked = True And queryfile = True Then
-                If My.Computer.FileSystem.FileExists(Label21.Text.ToString) = False Then
+                If My.Computer.FileSystem.FileExists(Label21.Text) = False Then
                     MsgBox("Query file does not exist.", MsgBoxStyle.OkOnly)
                     Label21.Text = "-"
                     Return
@@ -472,7 +472,7 @@ Public Class Form8
         ' The cutoff came from a Double divided by 100 and then stored as a String, so it carries
         ' the current culture's decimal separator. usearch expects a dot: "0,99" is sent as
         ' "0.99".
-        clustcutoff = clustcutoff.ToString().Replace(",", ".")
+        clustcutoff = clustcutoff.Replace(",", ".")
         Dim Process1 As New Process()
         Dim startInfo As New ProcessStartInfo
         ' No path or extension is given, so the OS process search resolves the name and appends
@@ -485,7 +485,8 @@ Public Class Form8
             startInfo.Arguments = ("-cluster_fast """ & Label21.Text & """ -id " & clustcutoff & " -centroids centroids.fasta -uc clusters.uc")
         Else
             ' In autotrecs mode the first run clusters the query file and the next one clusters
-            ' the database file. The two flags also choose the output name at 1174–1175.
+            ' the database file. The two flags also choose RunWorkerCompleted's output name
+            ' (query_centroids_oneline or db_centroids_oneline).
             If queryclustered1 = False Then
                 startInfo.Arguments = ("-cluster_fast """ & Label21.Text & """ -id " & clustcutoff & " -centroids centroids.fasta -uc clusters.uc")
                 queryclustered1 = True
@@ -516,7 +517,7 @@ Public Class Form8
 
     End Sub
     Public Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        Dim defthemode As String = Form1.themode
+        Dim defthemode As Integer = Form1.themode
         Form1.themode = 1   'BASED ON CLUSTERING WITHIN THE EVOLUTIONARY GROUP
         If queryfile = True Then
             If My.Computer.FileSystem.FileExists(Label21.Text) = True Then
@@ -702,7 +703,7 @@ Public Class Form8
             Form13.Panel3.Height = Form13.Label7.Bottom + 2
 
             ' In autotrecs mode the results go to Form14. The group check, the completion message
-            ' (1184) and the centroid count are skipped.
+            ' ("Clustering process has been completed.") and the centroid count are skipped.
             If Form14.autotrecs = True Then
                 Form14.queryclustered = queryclustered1
                 Form14.dbclustered = dbclustered1
@@ -723,7 +724,7 @@ Public Class Form8
         For i = 0 To Form13.ListBox1.Items.Count - 1
             Form13.ListBox1.SelectedIndex = i
             ' Items are "label<TAB>group", so everything before the first tab is the label. Items
-            ' are only ever added with a tab at 1200.
+            ' are only ever added with a tab, by RunWorkerCompleted for each C record.
             cluster_centroid = Form13.ListBox1.SelectedItem.ToString.Substring(0, Form13.ListBox1.SelectedItem.ToString.IndexOf(vbTab))
             ' ListBox2 is read right after ListBox1's selection is set to i, so its items are
             ' whatever Form13 holds for that selection at that moment.

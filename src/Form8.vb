@@ -226,14 +226,14 @@ Public Class Form8
             Form10.Button4.Enabled = False
             Form10.PictureBox2.Visible = True
         End If
-        Dim radio_answer As String = "0"
+        Dim copy_state As String = "0"
         If blastn = False Or muscle = False Or makeblastdb = False Then
             Form10.PictureBox7.Left = Form10.Label1.Left - Form10.PictureBox7.Width
             Form10.PictureBox1.Left = Form10.Label2.Left - Form10.PictureBox1.Width
             Form10.PictureBox2.Left = Form10.Label6.Left - Form10.PictureBox2.Width
 
-            If radio_answer = "2" Then MsgBox("blastn, makeblastdb, muscle or usearch missing. Application will now exit.", MsgBoxStyle.Critical)
-            If radio_answer = "0" Then
+            If copy_state = "2" Then MsgBox("blastn, makeblastdb, muscle or usearch missing. Application will now exit.", MsgBoxStyle.Critical)
+            If copy_state = "0" Then
                 ' The tools are looked for in the working directory, so they are copied there, from
                 ' a setup folder there; without one there is nothing to copy.
                 Dim autocopy_dir As String = Directory.GetCurrentDirectory()
@@ -243,9 +243,9 @@ Public Class Form8
                 My.Computer.FileSystem.CopyFile(autocopy_dir & "\Setup\extra", autocopy_dir & "\blastn.exe", True)
                 My.Computer.FileSystem.CopyFile(autocopy_dir & "\Setup\extra", autocopy_dir & "\makeblastdb.exe", True)
                 My.Computer.FileSystem.CopyFile(autocopy_dir & "\Setup\extra", autocopy_dir & "\usearch.exe", True)
-                radio_answer = "1"
+                copy_state = "1"
             End If
-            If radio_answer <> "1" Then radio_answer = "2"
+            If copy_state <> "1" Then copy_state = "2"
         End If
     End Sub
     Private Sub form1_mode1()
@@ -632,18 +632,18 @@ Public Class Form8
             sr.Close()
 
             'READ COMPLETE
-            Dim newoutputfile1 As String = Nothing
-            newoutputfile1 = Directory.GetCurrentDirectory() & "\centroids_oneline"
+            Dim oneline_file As String = Nothing
+            oneline_file = Directory.GetCurrentDirectory() & "\centroids_oneline"
             If Form14.autotrecs = True Then
                 ' Example: after the first run only queryclustered1 is True, giving
                 ' query_centroids_oneline. After the second run both are True, giving
                 ' db_centroids_oneline.
-                If queryclustered1 = True And dbclustered1 = False Then newoutputfile1 = Directory.GetCurrentDirectory() & "\query_centroids_oneline"
-                If queryclustered1 = True And dbclustered1 = True Then newoutputfile1 = Directory.GetCurrentDirectory() & "\db_centroids_oneline"
+                If queryclustered1 = True And dbclustered1 = False Then oneline_file = Directory.GetCurrentDirectory() & "\query_centroids_oneline"
+                If queryclustered1 = True And dbclustered1 = True Then oneline_file = Directory.GetCurrentDirectory() & "\db_centroids_oneline"
             End If
             ' Overwrites any existing file and writes ASCII, so characters outside ASCII become
             ' "?".
-            Dim sw2 As New IO.StreamWriter(newoutputfile1, False, System.Text.Encoding.ASCII)
+            Dim sw As New IO.StreamWriter(oneline_file, False, System.Text.Encoding.ASCII)
             For Each Key As Object In centroid_oneline_hash.Keys
                 ' Strips gaps and the uppercase ambiguity letters. The regex is case-sensitive, so
                 ' lowercase letters stay. Example: "ACGNNT-A" becomes "ACGTA".
@@ -651,9 +651,9 @@ Public Class Form8
                 ' The key still includes the ">" header line, so the output is FASTA with one
                 ' sequence line per record. Hashtable order, not file order, decides the record
                 ' order.
-                sw2.WriteLine(Key & vbCrLf & out_sequence)
+                sw.WriteLine(Key & vbCrLf & out_sequence)
             Next
-            sw2.Close()
+            sw.Close()
 
             If clustering_ok = True And Form14.autotrecs = False Then MsgBox("Clustering process has been completed.", MsgBoxStyle.Information)
             Form13.ListBox1.Items.Clear()
@@ -665,12 +665,12 @@ Public Class Form8
                 ' As above, an empty line in clusters.uc stops the read, and records after it are
                 ' ignored.
                 If tmp_line2 <> Nothing Then
-                    Dim match2 As Text.RegularExpressions.Match = cluster_regex2.Match(tmp_line2)
-                    If match2.Success Then
-                        If match2.Groups(1).ToString = "C" Then
-                            Dim tmp_cluster_number As String = match2.Groups(2).ToString
-                            Dim tmp_cluster_size As String = match2.Groups(3).ToString
-                            Dim tmp_cluster_centroid As String = match2.Groups(5).ToString
+                    Dim ucmatch As Text.RegularExpressions.Match = cluster_regex2.Match(tmp_line2)
+                    If ucmatch.Success Then
+                        If ucmatch.Groups(1).ToString = "C" Then
+                            Dim tmp_cluster_number As String = ucmatch.Groups(2).ToString
+                            Dim tmp_cluster_size As String = ucmatch.Groups(3).ToString
+                            Dim tmp_cluster_centroid As String = ucmatch.Groups(5).ToString
                             ' Keyed by the field-9 label of the C record. A repeated label keeps
                             ' only the last cluster number and size.
                             clustering_results_cluster_no(tmp_cluster_centroid) = tmp_cluster_number
@@ -679,18 +679,18 @@ Public Class Form8
                             ' group after the tab.
                             Form13.ListBox1.Items.Add(tmp_cluster_centroid & vbTab & Form1.genbankexp_hash(tmp_cluster_centroid))
                         End If
-                        If match2.Groups(1).ToString = "H" Then 'MEMBERS
-                            Dim tmp_member_centroid_size As String = match2.Groups(3).ToString
-                            Dim tmp_member_member_percent As String = match2.Groups(4).ToString
-                            Dim tmp_member_seqid As String = match2.Groups(6).ToString
-                            Dim tmp_member_centroid_id As String = match2.Groups(5).ToString
+                        If ucmatch.Groups(1).ToString = "H" Then 'MEMBERS
+                            Dim tmp_member_centroid_size As String = ucmatch.Groups(3).ToString
+                            Dim tmp_member_percent As String = ucmatch.Groups(4).ToString
+                            Dim tmp_member_centroid_id As String = ucmatch.Groups(6).ToString
+                            Dim tmp_member_seqid As String = ucmatch.Groups(5).ToString
                             ' Appends rather than replaces. A label seen in two H records ends up
                             ' as "<TAB>A<TAB>B".
-                            clustering_results_members(tmp_member_seqid) &= vbTab & tmp_member_centroid_id
-                            clustering_results_cent_size(tmp_member_seqid) = tmp_member_centroid_size
+                            clustering_results_members(tmp_member_centroid_id) &= vbTab & tmp_member_seqid
+                            clustering_results_cent_size(tmp_member_centroid_id) = tmp_member_centroid_size
                             ' Keyed by the field-9 label, so a later H record with the same label
                             ' overwrites the earlier percent.
-                            clustering_results_member_perc(tmp_member_centroid_id) = tmp_member_member_percent
+                            clustering_results_member_perc(tmp_member_seqid) = tmp_member_percent
                         End If
                     End If
                 Else
@@ -719,7 +719,7 @@ Public Class Form8
     Private Sub check_for_invalid_clusters()
         Form13.ListBox3.Items.Clear()
         Dim cluster_centroid As String = Nothing
-        Dim clusterlist As String = Nothing
+        Dim member_label As String = Nothing
         Dim invalidExists As Boolean = False
         For i = 0 To Form13.ListBox1.Items.Count - 1
             Form13.ListBox1.SelectedIndex = i
@@ -730,13 +730,13 @@ Public Class Form8
             ' whatever Form13 holds for that selection at that moment.
             For j = 0 To Form13.ListBox2.Items.Count - 1
                 Form13.ListBox2.SelectedIndex = j
-                clusterlist = Form13.ListBox2.SelectedItem.ToString.Substring(0, Form13.ListBox2.SelectedItem.ToString.IndexOf(vbTab))
+                member_label = Form13.ListBox2.SelectedItem.ToString.Substring(0, Form13.ListBox2.SelectedItem.ToString.IndexOf(vbTab))
                 ' Option Compare Text makes this <> case-insensitive, so group names "A1" and "a1"
                 ' count as the same group. A key missing from genbankexp_hash yields Nothing,
                 ' which compares as an empty string, so a member with no group differs from any
                 ' centroid that has one. The Contains test keeps each centroid to a single entry
                 ' in ListBox3.
-                If Form1.genbankexp_hash(clusterlist) <> Form1.genbankexp_hash(cluster_centroid) And Form13.ListBox3.Items.Contains(cluster_centroid & vbTab & Form1.genbankexp_hash(cluster_centroid)) = False Then
+                If Form1.genbankexp_hash(member_label) <> Form1.genbankexp_hash(cluster_centroid) And Form13.ListBox3.Items.Contains(cluster_centroid & vbTab & Form1.genbankexp_hash(cluster_centroid)) = False Then
                     invalidExists = True
                     Form13.ListBox3.Items.Add(cluster_centroid & vbTab & Form1.genbankexp_hash(cluster_centroid))
                 End If

@@ -27,7 +27,7 @@ Public Class Form9
     ''' filled row has its first five columns filled.
     ''' </summary>
     Private Sub remove_dgv_empty_rows()
-Label1:
+Rescan:
         Dim emptyrow As Boolean = True 'is the row empty
         Dim removedanyrow As Boolean = False 'have we removed any row
         'this double loop will remove every single completely empty row
@@ -51,7 +51,7 @@ Label1:
         Next
         ' The pass restarts until one removes nothing, so rows enumerated after a removal are
         ' checked again on a clean pass.
-        If removedanyrow Then GoTo Label1 'this is for checking if there are any invisible blank rows left and if there are (because of gaps) repeat the removing sub etc
+        If removedanyrow Then GoTo Rescan 'this is for checking if there are any invisible blank rows left and if there are (because of gaps) repeat the removing sub etc
         'check if all values are filled
         Me.DataGridView1.ClearSelection()
         If Me.DataGridView1.Rows.Count > 0 Then
@@ -151,19 +151,19 @@ Label1:
     ''' <summary>
     ''' Takes the colour of the "----" swatch at the same top as the legend entry named like the
     ''' label. Back and fore colour are the same, so the bar text is hidden. With no matching entry,
-    ''' buffer stays 0 and a swatch at top 0 is used if there is one.
+    ''' legend_top stays 0 and a swatch at top 0 is used if there is one.
     ''' </summary>
     Private Sub colorise_subjectlabel_with_legendcolors(ByVal thelabel As Label)
         'colorice the label with the color used in the legend
-        Dim buffer As Double
+        Dim legend_top As Double
         For Each ctrl In Form6.SplitContainer1.Panel2.Controls
             If ctrl.Text = thelabel.Name Then
-                buffer = ctrl.top
+                legend_top = ctrl.top
                 Exit For
             End If
         Next
         For Each ctrl In Form6.SplitContainer1.Panel2.Controls
-            If ctrl.top = buffer And ctrl.text = "----" Then
+            If ctrl.top = legend_top And ctrl.text = "----" Then
                 thelabel.BackColor = ctrl.backcolor
                 thelabel.ForeColor = ctrl.backcolor
             End If
@@ -197,26 +197,26 @@ Label1:
             Me.Panel1.Top = 0
             Me.Panel1.Height = 365
             Me.Panel1.BringToFront()
-            Dim positionlist As New List(Of String)
+            Dim region_names As New List(Of String)
             ' Distinct column 1 values in first-seen order, one per region name. Each name gets
             ' its own colour through Label1.
             For rw As Integer = 0 To Me.DataGridView1.RowCount - 1 'go through the datagrid field by field and collect all feature names
                 Dim nextvalue As String = Me.DataGridView1.Item(1, rw).Value 'if they are deleted or added there will be null values vacuum sequence see else
                 Dim same As Boolean = False
-                For lstindex = 0 To positionlist.Count - 1
-                    If positionlist(lstindex) = nextvalue Then same = True : Exit For
+                For lstindex = 0 To region_names.Count - 1
+                    If region_names(lstindex) = nextvalue Then same = True : Exit For
                 Next
-                If Not same Then positionlist.Add(nextvalue) Else same = False
+                If Not same Then region_names.Add(nextvalue) Else same = False
             Next
-            For Each posname As String In positionlist 'procces each feature separately and firstly twork on the drawing of the head label(s)
+            For Each region_name As String In region_names 'procces each feature separately and firstly twork on the drawing of the head label(s)
                 Form2.colorise_motifs(Label1) 'this will determine the color of the different regions types and thus colorise them
                 Dim pictureconstatnty As Integer = 0
                 For rowincounter As Integer = 0 To Me.DataGridView1.RowCount - 1 'finer grained iteration through field for each features
-                    ' motifname takes column 0 (header "Sequence ID") and seqid takes column 1
-                    ' (header "Motif Name"). The bar match below and the grouping by posname
-                    ' depend on this order.
-                    Dim motifname As String = Me.DataGridView1.Item(0, rowincounter).Value
-                    Dim seqid As String = Me.DataGridView1.Item(1, rowincounter).Value
+                    ' seqid takes column 0 (header "Sequence ID") and motifname takes column 1
+                    ' (header "Motif Name"). The bar match below uses seqid, and the grouping by
+                    ' region_name uses motifname.
+                    Dim seqid As String = Me.DataGridView1.Item(0, rowincounter).Value
+                    Dim motifname As String = Me.DataGridView1.Item(1, rowincounter).Value
                     Dim start_position As String = Me.DataGridView1.Item(2, rowincounter).Value
                     Dim end_position As String = Me.DataGridView1.Item(3, rowincounter).Value
                     Dim commentsinfeature As String = Me.DataGridView1.Item(4, rowincounter).Value
@@ -225,10 +225,10 @@ Label1:
                     Dim initialend As Integer 'the end point
                     ' Stops at the first row with an empty column 0 or column 5, so later rows are
                     ' not drawn for this region name.
-                    If motifname = Nothing Then Exit For 'we reach the blank (new) row at the buttom thus no more data
-                    Dim experimental_sequence As String = Me.DataGridView1.Item(5, rowincounter).Value
-                    If experimental_sequence = Nothing Then Exit For ' the experimental seq is mandatory so we will exit the function at this point if empty
-                    Dim sequence As String = Form7.Seqhash(experimental_sequence)
+                    If seqid = Nothing Then Exit For 'we reach the blank (new) row at the buttom thus no more data
+                    Dim reference_id As String = Me.DataGridView1.Item(5, rowincounter).Value
+                    If reference_id = Nothing Then Exit For ' the experimental seq is mandatory so we will exit the function at this point if empty
+                    Dim sequence As String = Form7.Seqhash(reference_id)
                     ' Maps the 0-based residue positions to alignment columns by counting the
                     ' non-gap letters in the reference sequence's alignment. Example: "A-CG-T"
                     ' with start 1 and end 3 gives columns 2 and 5.
@@ -245,11 +245,11 @@ Label1:
                     start_position = initialst
                     end_position = initialend
 
-                    If seqid = posname Then
+                    If motifname = region_name Then
                         Dim newlabel3 As New Label
                         ' The name is unique per row, so the overlap check leaves out only the
                         ' label itself.
-                        newlabel3.Name = seqid & "-" & rowincounter
+                        newlabel3.Name = motifname & "-" & rowincounter
                         newlabel3.Height = 20
                         newlabel3.BorderStyle = BorderStyle.FixedSingle
                         newlabel3.Text = commentsinfeature
@@ -261,16 +261,16 @@ Label1:
                         newlabel3.BringToFront()
                         For Each ctrl In Me.Panel1.Controls
 
-                            If ctrl.text.ToString = motifname Then
+                            If ctrl.text.ToString = seqid Then
                                 pictureconstatnty = ctrl.top
                                 Me.Panel1.Controls.Add(newlabel3)
                                 Dim goleft As Boolean = False
                                 'if the label found here intersects any of the exisiting ones draw it after it
                                 newlabel3.Height = 2 * newlabel3.Height
                                 newlabel3.Top = pictureconstatnty - newlabel3.Height
-                                For Each button3 In Me.Panel1.Controls
+                                For Each otherlabel In Me.Panel1.Controls
 
-                                    If button3.Bounds.IntersectsWith(newlabel3.Bounds) And button3.name <> newlabel3.Name And button3.name <> "newlabel3" Then
+                                    If otherlabel.Bounds.IntersectsWith(newlabel3.Bounds) And otherlabel.name <> newlabel3.Name And otherlabel.name <> "newlabel3" Then
                                         goleft = True
                                     End If
                                 Next
@@ -278,8 +278,8 @@ Label1:
                                 ' at 50 to 70. With an overlap every control from 70 down moves
                                 ' 20, and the label takes 70 to 90, directly above the moved bar.
                                 If goleft Then 'all labels with top higher than the ones below should be shifted down to accomodate it and its going in the end
-                                    For Each button3 In Me.Panel1.Controls
-                                        If button3.top >= pictureconstatnty Then button3.top += newlabel3.Height / 2
+                                    For Each otherlabel In Me.Panel1.Controls
+                                        If otherlabel.top >= pictureconstatnty Then otherlabel.top += newlabel3.Height / 2
                                     Next
                                     newlabel3.Top += newlabel3.Height
                                     newlabel3.Height = newlabel3.Height / 2 'normally size is too high 40 so it should be 20 everytime
@@ -289,9 +289,9 @@ Label1:
                                 End If
                                 'so no label must reach pas the top of the figure
                                 If newlabel3.Top < 0 Then 'if the top is on the drawing reduce by one so its visible on the top of the drawing, not below
-                                    For Each button3 In Me.Panel1.Controls
-                                        If button3.name <> "newlabel3" And button3.top >= 0 Then 'the latter to check only current features
-                                            button3.top += newlabel3.Height
+                                    For Each otherlabel In Me.Panel1.Controls
+                                        If otherlabel.name <> "newlabel3" And otherlabel.top >= 0 Then 'the latter to check only current features
+                                            otherlabel.top += newlabel3.Height
                                         End If
                                     Next
                                     newlabel3.Top += newlabel3.Height
@@ -459,12 +459,12 @@ Label1:
         AddHandler respicture.MouseWheel, AddressOf respanel_zoom
         RemoveHandler Form6.Chart1.MouseMove, AddressOf resultsformResize
         AddHandler Form6.Chart1.MouseMove, AddressOf resultsformResize
-        Dim position As Integer = Form6.Chart1.ChartAreas(0).AxisX.Maximum
+        Dim chartxmax As Integer = Form6.Chart1.ChartAreas(0).AxisX.Maximum
         ' The picture spans the chart's X axis in pixels from 0 to its maximum, and its height
         ' keeps the captured aspect ratio. An 800-pixel axis and a 900 by 130 capture give a
         ' height of about 115.
         respicture.Left = Form6.Chart1.ChartAreas(0).AxisX.ValueToPixelPosition(0) 'this is the left boundary to which the simplot is trimmed 
-        respicture.Width = Form6.Chart1.ChartAreas(0).AxisX.ValueToPixelPosition(position) - Form6.Chart1.ChartAreas(0).AxisX.ValueToPixelPosition(0)
+        respicture.Width = Form6.Chart1.ChartAreas(0).AxisX.ValueToPixelPosition(chartxmax) - Form6.Chart1.ChartAreas(0).AxisX.ValueToPixelPosition(0)
         respicture.Height = respicture.Width * PictureBox1.Height / PictureBox1.Width
         respanel.Height = respicture.Height
         respanel.Controls.Add(respicture) 'also resizable
@@ -480,9 +480,9 @@ Label1:
     Private Sub resultsformResize(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
         Dim simplotleft As Integer = 0
         Dim simplotwidth As Integer = 0
-        Dim position As Integer = Form6.Chart1.ChartAreas(0).AxisX.Maximum
+        Dim chartxmax As Integer = Form6.Chart1.ChartAreas(0).AxisX.Maximum
         simplotleft = Form6.Chart1.ChartAreas(0).AxisX.ValueToPixelPosition(0)
-        simplotwidth = Form6.Chart1.ChartAreas(0).AxisX.ValueToPixelPosition(position) - Form6.Chart1.ChartAreas(0).AxisX.ValueToPixelPosition(0)
+        simplotwidth = Form6.Chart1.ChartAreas(0).AxisX.ValueToPixelPosition(chartxmax) - Form6.Chart1.ChartAreas(0).AxisX.ValueToPixelPosition(0)
         For Each grpanel In Form6.Controls
             If grpanel.Name = "respanel" Then
 
@@ -600,17 +600,17 @@ Label1:
             ' first, so column 3 holds a number.
             If row.Index = Me.DataGridView1.Rows.Count - 1 Then Exit For
             Dim end_position As Integer = row.Cells(3).Value
-            Dim sequence_value As String = CStr(row.Cells(5).Value)
+            Dim reference_id As String = CStr(row.Cells(5).Value)
             Dim sequence As String = Nothing
 
-            If sequence_value <> Nothing Then 'if this is not true at this point it should give error
-                If Form1.Seqhash.ContainsKey(sequence_value) Then sequence = CStr(Form1.Seqhash(sequence_value))
+            If reference_id <> Nothing Then 'if this is not true at this point it should give error
+                If Form1.Seqhash.ContainsKey(reference_id) Then sequence = CStr(Form1.Seqhash(reference_id))
             Else
                 passed_the_check = False : MsgBox("Sequence to use as reference point field is empty at row: " & row.Index + 1) : Exit Sub
             End If
             ' Compares against the residue count without gaps. Positions count from 0, so "AC-GT"
             ' allows an end of 3 and rejects 4.
-            If Len(sequence.Replace("-", "")) <= end_position Then passed_the_check = False : MsgBox("End position " & end_position & " out of range for sequence: " & sequence_value) : Exit Sub
+            If Len(sequence.Replace("-", "")) <= end_position Then passed_the_check = False : MsgBox("End position " & end_position & " out of range for sequence: " & reference_id) : Exit Sub
         Next
     End Sub
 

@@ -96,8 +96,7 @@ Partial Public Class Form2
 
         For Each box As Control In Panel1.Controls
             If box.Name <> "Label0" And box.Name <> "Label3" Then
-                Dim txt = box.Text.Replace("Possible donor: ", "")
-                Me.CheckedListBox1.Items.Add(txt)
+                Me.CheckedListBox1.Items.Add(box.Text.Replace("Possible donor: ", ""))
             End If
 
             If box.Bottom > curtop Then

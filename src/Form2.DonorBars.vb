@@ -77,12 +77,11 @@ Partial Public Class Form2
                 Dim stt As String = thing(j).Trim
                 ' Skips the empty token left by the trailing space.
                 If stt <> Nothing Then
-                    Dim u As Integer = Form1.window
                     ListBox1.Items.Add(stt)
                     ' End of a window is start plus Form1.window. Example: 858 with a window of
                     ' 100 gives 958.
-                    Dim tt As String = (CDbl(stt) + u)
-                    ListBox2.Items.Add(tt.ToString)
+                    Dim tt As String = (CDbl(stt) + Form1.window)
+                    ListBox2.Items.Add(tt)
                 End If
             Next
 
@@ -482,7 +481,7 @@ Partial Public Class Form2
                 While counter < vara
 
 
-                    If seq.Substring(position, 1).ToString <> "-" Then
+                    If seq.Substring(position, 1) <> "-" Then
                         counter += 1
                     End If
                     If counter = 1 And seq.Substring(position, 1) <> "-" Then

@@ -329,8 +329,7 @@ Partial Public Class Form2
         myform.KeyPreview = True
         mychart.Focus()
         If chkeydown Then
-            Dim myf As Form = sender.FindForm
-            For Each item In myf.Controls
+            For Each item In myform.Controls
                 Try
 
                     ' The label only follows the pointer while the pointer is left of the X axis

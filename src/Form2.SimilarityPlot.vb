@@ -121,8 +121,8 @@ Partial Public Class Form2
                     Next
                     file.Close()
                     muscle_command = "muscle.exe -in for_muscle -out muscle_aln"
-                    Dim msg As String = "echo Muscle alignment In Progress, please wait &" & muscle_command.ToString
-                    Form1.RunCommandCom(muscle_command.ToString, "", False, False)
+                    Dim msg As String = "echo Muscle alignment In Progress, please wait &" & muscle_command
+                    Form1.RunCommandCom(muscle_command, "", False, False)
                     hasruncomplete = True
 
                     ' muscled is cleared because the parse appends to the stored value for each
@@ -151,8 +151,8 @@ Partial Public Class Form2
                 Next
                 file.Close()
                 muscle_command = "muscle.exe -in for_muscle -out muscle_aln"
-                Dim msg As String = "echo Muscle alignment In Progress, please wait &" & muscle_command.ToString
-                Form1.RunCommandCom(muscle_command.ToString, "", False, False)
+                Dim msg As String = "echo Muscle alignment In Progress, please wait &" & muscle_command
+                Form1.RunCommandCom(muscle_command, "", False, False)
                 hasruncomplete = True
                 muscled.Clear()
                 difflengths = True
@@ -332,7 +332,7 @@ Partial Public Class Form2
             ' The series takes the colour of every Panel1 control whose text contains its legend
             ' text, so the last match wins.
             For i2 = 0 To Panel1.Controls.Count - 1
-                If Panel1.Controls(i2).Text.Contains(chart.Series.Item(i1).LegendText.ToString) Then
+                If Panel1.Controls(i2).Text.Contains(chart.Series.Item(i1).LegendText) Then
                     chart.Series.Item(i1).Color = Panel1.Controls(i2).BackColor
                     label_.ForeColor = Panel1.Controls(i2).BackColor
                 End If
@@ -402,17 +402,15 @@ Partial Public Class Form2
                     End If
                 Next
 
-                Dim ppident As Double
                 ' If every position in a window was dropped, lenn is 0 and the ratio is not a
                 ' number instead of raising an error.
-                ppident = ident / lenn
                 ' X is the window midpoint and Y is the identity as a percentage.
-                ad.Rows.Add(start1 + (window / 2), ppident * 100)
+                ad.Rows.Add(start1 + (window / 2), (ident / lenn) * 100)
                 start1 = start1 + step1
             End While
             ' The Y axis is fixed to 0–100 percent and X to the query length, so all series share
             ' one scale.
-            With CType(chart.ChartAreas(0), ChartArea)
+            With chart.ChartAreas(0)
                 .AxisX.Minimum = 0
                 .AxisX.Maximum = x1
                 .AxisY.Minimum = 0

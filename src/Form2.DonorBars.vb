@@ -44,11 +44,11 @@ Partial Public Class Form2
 
         Try
             For Each row As DataGridViewRow In Form1.DataGridView1.Rows
-                Dim x As String = row.Cells(1).Value.ToString
-                Dim y As String = row.Cells(3).Value.ToString
+                Dim window_text As String = row.Cells(1).Value.ToString
+                Dim donor As String = row.Cells(3).Value.ToString
                 Dim z As String = row.Cells(2).Value.ToString
 
-                Dim match As Match = datagrid_regex.Match(x)
+                Dim match As Match = datagrid_regex.Match(window_text)
                 If (match.Success) Then
                     accession = match.Groups(1).ToString()
                     fromm = match.Groups(2).ToString
@@ -56,7 +56,7 @@ Partial Public Class Form2
 
                 ' Values build up as space-separated start positions per "accession donor" key,
                 ' each followed by a space.
-                hash.Item(accession & " " & y) = hash(accession & " " & y) & fromm & " "
+                hash.Item(accession & " " & donor) = hash(accession & " " & donor) & fromm & " "
             Next
 
         Catch ex As Exception
@@ -68,13 +68,13 @@ Partial Public Class Form2
             ListBox1.Items.Clear()
             ListBox2.Items.Clear()
 
-            Dim thing0 As String = hash(hash.Keys(i).ToString).ToString 'thing0 = "858 541 " ---> list of numbers (for complete genome)
-            Dim thing As String() = thing0.Split(New Char() {" "c})   'things --> array of above numbers (like a split function for strings)
+            Dim starts_text As String = hash(hash.Keys(i).ToString).ToString 'starts_text = "858 541 " ---> list of numbers (for complete genome)
+            Dim starts As String() = starts_text.Split(New Char() {" "c})   'starts --> array of above numbers (like a split function for strings)
 
-            Dim thing1 As String() = hash.Keys(i).ToString.Split(New Char() {" "c}) 'thing 1 = "NC_123 99887"
-            Dim thing01 As String = thing1(0)
-            For j As Integer = 0 To thing.Count - 1
-                Dim stt As String = thing(j).Trim
+            Dim key_parts As String() = hash.Keys(i).ToString.Split(New Char() {" "c}) 'key_parts = "NC_123 99887"
+            Dim acceptor As String = key_parts(0)
+            For j As Integer = 0 To starts.Count - 1
+                Dim stt As String = starts(j).Trim
                 ' Skips the empty token left by the trailing space.
                 If stt <> Nothing Then
                     ListBox1.Items.Add(stt)
@@ -90,16 +90,16 @@ Partial Public Class Form2
 
                 ' With one window only, the length is Form1.window.
                 ListBox3.Items.Add(hash.Keys(i).ToString & " " & ListBox1.Items(0) & " " & ListBox2.Items(0) & " " & CInt(ListBox2.Items(0)) - CInt(ListBox1.Items(0)))
-                If Not ListBox4.Items.Contains(thing01) Then
-                    ListBox4.Items.Add(thing01)
+                If Not ListBox4.Items.Contains(acceptor) Then
+                    ListBox4.Items.Add(acceptor)
                 End If
 
             End If
             If ListBox1.Items.Count > 1 Then
 
                 Dim j As Integer = 0
-                Dim x As String = ListBox1.Items(0)
-                Dim y As String = ListBox2.Items(0)
+                Dim span_start As String = ListBox1.Items(0)
+                Dim span_end As String = ListBox2.Items(0)
 
                 ' Spans merge while each window starts at or before the end of the window just
                 ' before it (j trails m by one). Example with window 100: starts 100, 150, 400
@@ -111,18 +111,18 @@ Partial Public Class Form2
 
 
                     If current <= prev Then
-                        y = ListBox2.Items(m)
+                        span_end = ListBox2.Items(m)
 
                     Else
                         ' Entry format is "acceptor donor start end length", split on single
                         ' spaces in TextBox1_TextChanged, so neither accession nor donor may
                         ' contain a space.
-                        ListBox3.Items.Add(hash.Keys(i).ToString & " " & x & " " & y & " " & y - x)
-                        If Not ListBox4.Items.Contains(thing01) Then
-                            ListBox4.Items.Add(thing01)
+                        ListBox3.Items.Add(hash.Keys(i).ToString & " " & span_start & " " & span_end & " " & span_end - span_start)
+                        If Not ListBox4.Items.Contains(acceptor) Then
+                            ListBox4.Items.Add(acceptor)
                         End If
-                        x = current
-                        y = ListBox2.Items(m)
+                        span_start = current
+                        span_end = ListBox2.Items(m)
 
 
                     End If
@@ -130,9 +130,9 @@ Partial Public Class Form2
                     j += 1
 
                 Next
-                ListBox3.Items.Add(hash.Keys(i).ToString & " " & x & " " & y & " " & y - x)
-                If Not ListBox4.Items.Contains(thing01) Then
-                    ListBox4.Items.Add(thing01)
+                ListBox3.Items.Add(hash.Keys(i).ToString & " " & span_start & " " & span_end & " " & span_end - span_start)
+                If Not ListBox4.Items.Contains(acceptor) Then
+                    ListBox4.Items.Add(acceptor)
                 End If
 
             End If
@@ -409,8 +409,8 @@ Partial Public Class Form2
         End If
 
 
-        Dim donor As String = ""
-        Dim newlabel As Label = Nothing
+        Dim prevdonor As String = ""
+        Dim prevlabel As Label = Nothing
 
         ' The "ready" written at the end of this handler raises TextChanged again; this exit stops
         ' that second pass from redrawing.
@@ -419,7 +419,7 @@ Partial Public Class Form2
 
         End If
 
-        Dim x As Integer = 0
+        Dim rowtop As Integer = 0
         Dim ttext As New Label
 
 
@@ -505,21 +505,21 @@ Partial Public Class Form2
         Next
         For i = 0 To ListBox3.Items.Count - 1
 
-            Dim donorarray As String() = ListBox3.Items(i).ToString.Split(New Char() {" "c})
-            Dim key As String = donorarray(0).Trim
-            Dim value As String = donorarray(1).Trim
-            Dim ref_start As Integer = CInt(donorarray(2).Trim)
-            Dim ref_end As Integer = CInt(donorarray(3).Trim)
-            Dim coverage As Integer = CInt(donorarray(4).Trim)
+            Dim span_fields As String() = ListBox3.Items(i).ToString.Split(New Char() {" "c})
+            Dim key As String = span_fields(0).Trim
+            Dim value As String = span_fields(1).Trim
+            Dim ref_start As Integer = CInt(span_fields(2).Trim)
+            Dim ref_end As Integer = CInt(span_fields(3).Trim)
+            Dim coverage As Integer = CInt(span_fields(4).Trim)
 
             If key = TextBox1.Text Then
 
                 ' Each new donor row sits 30 px below the previous one.
-                x += 30
+                rowtop += 30
 
                 Dim lab1 As New System.Windows.Forms.Label
                 Dim colorised As Boolean = False
-                lab1.Name = "Label" & x
+                lab1.Name = "Label" & rowtop
                 lab1.AutoSize = False
 
 
@@ -527,7 +527,7 @@ Partial Public Class Form2
                 ' positions.
                 lab1.Width = ((coverage) * scaler)
                 lab1.Height = 10
-                lab1.Top = x + 10
+                lab1.Top = rowtop + 10
 
                 lab1.Text = "Possible donor: " & value & " - " & Form1.genbankexp_hash.Item(value) & " Coverage: " & ref_start & " - " & ref_end & " Total sequence size: " & Len(Form1.dbhash(value))
 
@@ -557,19 +557,19 @@ Partial Public Class Form2
                 ' A further span of the same donor as the previous entry moves up onto that
                 ' donor's row, gives back the row offset and any palette slot just taken, and
                 ' copies its colour.
-                If donor = value Then
+                If prevdonor = value Then
                     lab1.Top -= 30
                     If colorised Then colorcount -= 1
-                    x -= 30
-                    lab1.BackColor = newlabel.BackColor
-                    lab1.ForeColor = newlabel.ForeColor
+                    rowtop -= 30
+                    lab1.BackColor = prevlabel.BackColor
+                    lab1.ForeColor = prevlabel.ForeColor
                 End If
                 ListBox1.Items.Add(ref_start)
                 ListBox2.Items.Add(coverage)
                 Label3.SendToBack()
 
-                newlabel = lab1
-                donor = value
+                prevlabel = lab1
+                prevdonor = value
             End If
 
         Next

@@ -128,27 +128,27 @@ Partial Public Class Form2
 
             ' Map each segment from ungapped query positions to alignment columns. The query's own
             ' aligned sequence is walked and non-gap characters are counted. For "AC--GT" with
-            ' fw=2 and fw2=4, hollis1 becomes 4 (the G, since the count stays at 2 through the
+            ' range_from=2 and range_to=4, hollis1 becomes 4 (the G, since the count stays at 2 through the
             ' gaps and the last match wins) and hollis2 becomes 5, so the label spans one column
             ' times scaler.
             For index As Integer = 0 To Panel1.Controls.Count - 1
 
                 ' Every control in Panel1 must be a Label here, or the conversion throws.
-                Dim o0 As Label = Panel1.Controls(index)
-                Dim fw As Integer = 0
-                Dim fw2 As Integer = 0
+                Dim bar As Label = Panel1.Controls(index)
+                Dim range_from As Integer = 0
+                Dim range_to As Integer = 0
                 Dim donor As String = Nothing
-                Dim mymatch As Match = from_to.Match(o0.Text)
+                Dim mymatch As Match = from_to.Match(bar.Text)
 
                 If mymatch.Success = True Then
-                    fw = mymatch.Groups(1).ToString
-                    fw2 = mymatch.Groups(2).ToString
+                    range_from = mymatch.Groups(1).ToString
+                    range_to = mymatch.Groups(2).ToString
                 Else
                     ' Labels whose text has no range, such as Label3, keep their position.
                     Continue For
                 End If
 
-                Dim donomatch As Match = donoregex.Match(o0.Text)
+                Dim donomatch As Match = donoregex.Match(bar.Text)
                 If donomatch.Success = True Then
                     donor = donomatch.Groups(1).ToString
                 End If
@@ -156,7 +156,7 @@ Partial Public Class Form2
                 Dim roso0 As String = muscleseqhash(ListBox4.SelectedItem.ToString & "-" & donor)
                 roso0 = muscleseqhash(ListBox4.SelectedItem.ToString & "-" & ListBox4.SelectedItem.ToString)
 
-                Dim decrementer As Integer = 0
+                Dim residue_count As Integer = 0
                 Dim nowim As String
                 Dim hollis1 As Integer
                 Dim hollis2 As Integer
@@ -164,19 +164,19 @@ Partial Public Class Form2
                 For manol = 0 To Len(muscleseqhash(ListBox4.SelectedItem.ToString & "-" & ListBox4.SelectedItem.ToString)) - 1
 
                     nowim = roso0.Substring(manol, 1)
-                    If decrementer = fw Then hollis1 = manol
+                    If residue_count = range_from Then hollis1 = manol
 
-                    If decrementer = fw2 - 1 Then
+                    If residue_count = range_to - 1 Then
                         hollis2 = manol
                         Exit For
                     End If
 
                     If nowim <> "-" Then
-                        decrementer += 1
+                        residue_count += 1
                     End If
                 Next
-                o0.Left = hollis1 * scaler
-                o0.Width = (hollis2 - hollis1) * scaler
+                bar.Left = hollis1 * scaler
+                bar.Width = (hollis2 - hollis1) * scaler
 
             Next
 
@@ -209,17 +209,17 @@ Partial Public Class Form2
         Me.Panel1.Visible = True
 
         ' Label3 is included, so its own bottom counts toward the maximum.
-        Dim winrar As Integer = 0
+        Dim max_bottom As Integer = 0
 
         For maxfinder As Integer = 0 To Panel1.Controls.Count - 1
-            If Panel1.Controls(maxfinder).Bottom > winrar Then
-                winrar = Panel1.Controls(maxfinder).Bottom
+            If Panel1.Controls(maxfinder).Bottom > max_bottom Then
+                max_bottom = Panel1.Controls(maxfinder).Bottom
             End If
         Next
 
         For maxfinder As Integer = 0 To Panel1.Controls.Count - 1
             If Panel1.Controls(maxfinder).Name = "Label3" Then
-                Panel1.Controls(maxfinder).Height = winrar - 3
+                Panel1.Controls(maxfinder).Height = max_bottom - 3
             End If
         Next
 
@@ -289,10 +289,10 @@ Partial Public Class Form2
         Dim majoo As String = Nothing
         ' The value is a tab-separated list of "from-to" ranges. "100-250<tab>400-520" gives two
         ' bars at 100*scaler and 400*scaler, 150*scaler and 120*scaler wide.
-        Dim m0 As String() = Split(Form1.acceptor_mdonor_ft_hash(ListBox4.SelectedItem.ToString), vbTab)
+        Dim ranges As String() = Split(Form1.acceptor_mdonor_ft_hash(ListBox4.SelectedItem.ToString), vbTab)
         Dim l4 As New Label
-        For Each kk As String In m0
-            Dim n0 As String() = Split(kk, "-")
+        For Each kk As String In ranges
+            Dim from_to_parts As String() = Split(kk, "-")
             Dim kox As New Label
             kox.Text = "Major donor: " & Form1.acceptor_mdonor_hash(ListBox4.SelectedItem.ToString) & " - " & genbankexp_hash(Form1.acceptor_mdonor_hash(ListBox4.SelectedItem.ToString))
             ' Fore and back colours match, so the text is only for the mouse handlers.
@@ -305,8 +305,8 @@ Partial Public Class Form2
             ' Empty entries, such as one after a trailing tab, add no bar.
             If kk <> Nothing Then
 
-                kox.Left = n0(0) * scaler
-                kox.Width = (n0(1) - n0(0)) * scaler
+                kox.Left = from_to_parts(0) * scaler
+                kox.Width = (from_to_parts(1) - from_to_parts(0)) * scaler
 
                 Panel13.Controls.Add(kox)
 
@@ -389,16 +389,16 @@ Partial Public Class Form2
                 End If
             Next
         Loop Until Panel4.Controls.Count = 0
-        ' Local row offset; it shadows the field of the same name. Each legend row is 25 pixels
+        ' Local row offset. Each legend row is 25 pixels
         ' below the last, and the offset also makes the names unique.
-        Dim curtop As Integer = 0
+        Dim legend_top As Integer = 0
 
         For Each box As Control In Panel1.Controls
             If box.Name <> "Label3" Then
                 Dim bigl As New Label
                 Dim bigl2 As New Label
-                bigl.Name = "piclabel" & curtop
-                bigl2.Name = "piclabeltext" & curtop
+                bigl.Name = "piclabel" & legend_top
+                bigl2.Name = "piclabeltext" & legend_top
 
                 bigl.BackColor = box.BackColor
                 bigl2.BackColor = Color.Transparent
@@ -408,15 +408,15 @@ Partial Public Class Form2
                 bigl2.Text = box.Text
                 bigl.Width = 20
                 bigl.Height = 20
-                bigl.Top = curtop + 20
+                bigl.Top = legend_top + 20
                 ' The text sits 3 pixels lower than the 20 pixel swatch.
-                bigl2.Top = curtop + 23
+                bigl2.Top = legend_top + 23
                 bigl.Left = 10
                 bigl2.Left = 50
                 bigl.BorderStyle = BorderStyle.FixedSingle
                 Panel4.Controls.Add(bigl)
                 Panel4.Controls.Add(bigl2)
-                curtop += 25
+                legend_top += 25
             End If
         Next
 
@@ -439,17 +439,17 @@ Partial Public Class Form2
         ' Kept out of the captured bitmap and shown again afterwards.
         Label3.Visible = False
 
-        Dim xmax As Integer = 0
+        Dim max_bottom As Integer = 0
         For Each bo As Control In Panel1.Controls
-            If bo.Bottom > xmax Then
-                xmax = bo.Bottom
+            If bo.Bottom > max_bottom Then
+                max_bottom = bo.Bottom
             End If
         Next
 
         ' Grown to the lowest control plus 5 pixels so DrawToBitmap captures every row, then
         ' restored below.
-        Panel1.Height = xmax + 5
-        xmax = 0
+        Panel1.Height = max_bottom + 5
+        max_bottom = 0
 
         Dim ss As System.Drawing.Bitmap = New Bitmap(Panel1.Width, Panel1.Height)
         drawtobitmap_with_children(Panel1, ss)

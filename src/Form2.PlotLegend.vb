@@ -30,9 +30,9 @@ Partial Public Class Form2
                         Dim thesplit As SplitContainer = resultsform.Controls(kk)
 
                         Dim thechart As Chart = thesplit.Panel1.Controls(0)
-                        Dim peakcolor As Integer = sender.name
+                        Dim series_index As Integer = sender.name
 
-                        thechart.Series(peakcolor).Color = ColorDialog1.Color
+                        thechart.Series(series_index).Color = ColorDialog1.Color
                         sender.backcolor = ColorDialog1.Color
                         sender.forecolor = ColorDialog1.Color
 
@@ -56,8 +56,8 @@ Partial Public Class Form2
 
                         ' Only the results form with a control named "respanel" syncs the main
                         ' form's selections and Panel3 as well.
-                        For Each theresform In resultsform.Controls
-                            If theresform.name = "respanel" Then
+                        For Each rescontrol In resultsform.Controls
+                            If rescontrol.name = "respanel" Then
                                 Try
                                     Dim accessionnum As String = Nothing
                                     ' Group 1 of query_for_ncbi, taken from the results window
@@ -122,15 +122,15 @@ Partial Public Class Form2
                 If resultsform.Controls(kk).GetType().ToString() = "System.Windows.Forms.SplitContainer" Then
                     Dim thesplit As SplitContainer = resultsform.Controls(kk)
                     Dim thechart As Chart = thesplit.Panel1.Controls(0)
-                    Dim peakcolor As Integer = sender.name
+                    Dim series_index As Integer = sender.name
 
                     ' Transparent marks a hidden series; ForeColor keeps the chosen color while
                     ' hidden, so showing it again restores that color.
-                    If thechart.Series(peakcolor).Color = Color.Transparent Then
-                        thechart.Series(peakcolor).Color = sender.forecolor
+                    If thechart.Series(series_index).Color = Color.Transparent Then
+                        thechart.Series(series_index).Color = sender.forecolor
                         sender.backcolor = sender.forecolor
                     Else
-                        thechart.Series(peakcolor).Color = Color.Transparent
+                        thechart.Series(series_index).Color = Color.Transparent
                         sender.backcolor = Color.Transparent
                     End If
                     Exit For
@@ -152,7 +152,7 @@ Partial Public Class Form2
     ''' </summary>
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         colorcount = 0
-        resultforms += 1
+        plotcount += 1
         sameseqslist.Clear()
 
         Dim seqid As String = Nothing

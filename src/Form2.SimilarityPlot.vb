@@ -18,16 +18,16 @@ Partial Public Class Form2
     Sub simplotter(no_of_same As Integer)
         Dim z As Integer
         Dim i1 As Integer
-        Dim seqid As Match = Nothing
+        Dim id_match As Match = Nothing
         Dim cherry_id As String = Nothing
         Dim query_id As String = Nothing
         Dim query_seq As String = Nothing
         Dim seqdb_seq As String = Nothing
-        Dim sequence As String = Nothing
-        Dim x1 As Integer = Nothing 'timh len tou query
+        Dim legend_text As String = Nothing
+        Dim query_len As Integer = Nothing 'timh len tou query
         Dim seqlis As New List(Of String)
         Dim sequencelist As New List(Of String)
-        Dim seqdblist As New List(Of String)
+        Dim legendlist As New List(Of String)
         Dim resultlist As List(Of String) 'lista me ta seq tou muscle
         Dim hasruncomplete As Boolean = False
         Dim profile As String
@@ -48,9 +48,9 @@ Partial Public Class Form2
         ' matched.
         For z = 0 To Panel1.Controls.Count - 1 'briskei to query
             If Panel1.Controls(z).Name = "Label0" Then
-                seqid = plot_id1.Match(Panel1.Controls(z).Text) 'vriskei to query id
-                If seqid.Success Then
-                    query_id = seqid.Groups(1).ToString
+                id_match = plot_id1.Match(Panel1.Controls(z).Text) 'vriskei to query id
+                If id_match.Success Then
+                    query_id = id_match.Groups(1).ToString
                     query_seq = Form1.Seqhash.Item(query_id)
                     profile = Panel1.Controls(z).Text
 
@@ -62,7 +62,7 @@ Partial Public Class Form2
                             Exit Sub
                         End If
                     Next
-                    x1 = Len(query_seq)
+                    query_len = Len(query_seq)
                 End If
                 Exit For
             End If
@@ -71,15 +71,15 @@ Partial Public Class Form2
         For z = 0 To CheckedListBox1.Items.Count - 1 'briska ta allin ids
             CheckedListBox1.SelectedItem = CheckedListBox1.Items.Item(z)
             If CheckedListBox1.GetItemChecked(z) = True Then
-                seqid = plot_id.Match(CheckedListBox1.Items(z).ToString)
+                id_match = plot_id.Match(CheckedListBox1.Items(z).ToString)
 
-                If seqid.Success Then
-                    cherry_id = seqid.Groups(1).ToString
+                If id_match.Success Then
+                    cherry_id = id_match.Groups(1).ToString
                     seqdb_seq = Form1.dbhash(cherry_id)
-                    sequence = CheckedListBox1.Items.Item(z).ToString
+                    legend_text = CheckedListBox1.Items.Item(z).ToString
                     seqlis.Add(cherry_id)
                     sequencelist.Add(seqdb_seq)
-                    seqdblist.Add(sequence)
+                    legendlist.Add(legend_text)
                 End If
             End If
         Next
@@ -89,7 +89,7 @@ Partial Public Class Form2
         For z = 0 To no_of_same - 1
             seqlis.Add(sameseqslist.Item(z))
             sequencelist.Add(Form1.dbhash(sameseqslist.Item(z)))
-            seqdblist.Add(sameseqslist.Item(z) & " - " & Form1.genbankexp_hash(sameseqslist.Item(z)) & "-same")
+            legendlist.Add(sameseqslist.Item(z) & " - " & Form1.genbankexp_hash(sameseqslist.Item(z)) & "-same")
         Next
 
         resultlist = New List(Of String)
@@ -99,7 +99,7 @@ Partial Public Class Form2
         ' Exit For keeps it to one alignment run.
         difflengths = False
         For Each consequence In sequencelist
-            If Not Len(consequence) = x1 Then
+            If Not Len(consequence) = query_len Then
                 difflengths = True
                 Dim muscle As Integer = MessageBox.Show("Sequences have different lengths, would you like to align them with muscle?", "Sequence size error", MessageBoxButtons.YesNo)
                 If muscle = vbNo Then
@@ -204,14 +204,14 @@ Partial Public Class Form2
             For Each item In muscleseqhash.Keys
                 acceptorshash.Item(query_id) = item & " " & acceptorshash.Item(query_id) 'extra
             Next
-            ' After alignment the query and x1 are replaced by the aligned query, so windows and
+            ' After alignment the query and query_len are replaced by the aligned query, so windows and
             ' the X axis use alignment columns. The key repeats query_id because the query was
             ' written under its own id.
             query_seq = muscleseqhash.Item(query_id & "-" & query_id)
-            x1 = Len(muscleseqhash.Item(query_id & "-" & query_id))
+            query_len = Len(muscleseqhash.Item(query_id & "-" & query_id))
 
             ' Aligned sequences are taken in seqlis order, so index i still matches seqlis,
-            ' sequencelist and seqdblist.
+            ' sequencelist and legendlist.
             For z = 0 To seqlis.Count - 1
                 resultlist.Add(muscled.Item(seqlis.Item(z)))
             Next
@@ -304,10 +304,10 @@ Partial Public Class Form2
         chart.Legends.Add("Default" & formcounter)
         Dim resultsp As Panel = New Panel 'ta perilamvanei ola
         resultsp.Width = 300
-        resultsp.Name = "paneli" & resultforms
+        resultsp.Name = "paneli" & plotcount
         resultsp.Dock = DockStyle.Right
         resultsp = splitc.Panel2
-        resultsp.Name = "resultsform" & resultforms
+        resultsp.Name = "resultsform" & plotcount
         resultsp.BackColor = Color.Silver
         resultsp.AutoScroll = True
         resultsp.HorizontalScroll.Enabled = True
@@ -325,8 +325,8 @@ Partial Public Class Form2
             resultsp.Controls.Add(label_)
             chart.Series.Add("Series" & i1 & formcounter)
             chart.Series.Item(i1).Legend = "Default" & formcounter
-            chart.Series.Item(i1).LegendText = seqdblist.Item(i1)
-            label_.Text = seqdblist.Item(i1)
+            chart.Series.Item(i1).LegendText = legendlist.Item(i1)
+            label_.Text = legendlist.Item(i1)
 
 
             ' The series takes the colour of every Panel1 control whose text contains its legend
@@ -339,7 +339,7 @@ Partial Public Class Form2
             Next
 
             chart.Legends.Add(chart.Series.Item(i1).LegendText)
-            label_.Text = seqdblist.Item(i1)
+            label_.Text = legendlist.Item(i1)
             ' Sequences in the query's group take Form3.Label4's colour, overriding the colour
             ' chosen above.
             If Form1.genbankexp_hash.Item(seqlis.Item(i1)) = Form1.genbankexp_hash.Item(query_id) Then
@@ -412,7 +412,7 @@ Partial Public Class Form2
             ' one scale.
             With chart.ChartAreas(0)
                 .AxisX.Minimum = 0
-                .AxisX.Maximum = x1
+                .AxisX.Maximum = query_len
                 .AxisY.Minimum = 0
                 .AxisY.Maximum = 1
                 .AxisY.Maximum = 100

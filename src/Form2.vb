@@ -45,7 +45,7 @@ Partial Public Class Form2
     Private difflengths As Boolean = False
     Private sameseqslist As New List(Of String)
 
-    Private resultforms As Integer = 0
+    Private plotcount As Integer = 0
     Private colorlist As New List(Of Color)
     Private colorcount As Integer = 0
     Private filteredarray As New List(Of String)

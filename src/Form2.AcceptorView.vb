@@ -128,9 +128,9 @@ Partial Public Class Form2
 
             ' Map each segment from ungapped query positions to alignment columns. The query's own
             ' aligned sequence is walked and non-gap characters are counted. For "AC--GT" with
-            ' range_from=2 and range_to=4, hollis1 becomes 4 (the G, since the count stays at 2 through the
-            ' gaps and the last match wins) and hollis2 becomes 5, so the label spans one column
-            ' times scaler.
+            ' range_from=2 and range_to=4, hollis1 becomes 4 (the G, since the count stays at 2
+            ' through the gaps and the last match wins) and hollis2 becomes 5, so the label spans
+            ' one column times scaler.
             For index As Integer = 0 To Panel1.Controls.Count - 1
 
                 ' Every control in Panel1 must be a Label here, or the conversion throws.
@@ -389,8 +389,8 @@ Partial Public Class Form2
                 End If
             Next
         Loop Until Panel4.Controls.Count = 0
-        ' Local row offset. Each legend row is 25 pixels
-        ' below the last, and the offset also makes the names unique.
+        ' Local row offset. Each legend row is 25 pixels below the last, and the offset also
+        ' makes the names unique.
         Dim legend_top As Integer = 0
 
         For Each box As Control In Panel1.Controls

@@ -82,19 +82,19 @@ Partial Public Class Form2
             Panel3.Width = chartwidth
             Panel3.Visible = True
 
-            Dim respanel4 As New Panel
-            respanel4.Height = 200
-            respanel4.Dock = DockStyle.Top
-            respanel4.SendToBack()
-            respanel4.Name = "respanel"
-            AddHandler respanel4.MouseMove, AddressOf resultsformResize
-            AddHandler respanel4.MouseWheel, AddressOf respanel_zoom
-            AddHandler respanel4.KeyDown, AddressOf chartKeyDown
-            AddHandler respanel4.KeyUp, AddressOf chartKeyUp
+            Dim respanel As New Panel
+            respanel.Height = 200
+            respanel.Dock = DockStyle.Top
+            respanel.SendToBack()
+            respanel.Name = "respanel"
+            AddHandler respanel.MouseMove, AddressOf resultsformResize
+            AddHandler respanel.MouseWheel, AddressOf respanel_zoom
+            AddHandler respanel.KeyDown, AddressOf chartKeyDown
+            AddHandler respanel.KeyUp, AddressOf chartKeyUp
 
-            ' sw records whether the selected plot window was found. Any earlier strip in that
+            ' plotwindowfound records whether the selected plot window was found. Any earlier strip in that
             ' window is removed first, so each window holds one strip.
-            Dim sw As Boolean = False
+            Dim plotwindowfound As Boolean = False
             For Each f As Form In My.Application.OpenForms
                 ' Under Option Compare Text this title match ignores case, and so do the name
                 ' checks in this file.
@@ -108,8 +108,8 @@ Partial Public Class Form2
                         End If
                     Next
 
-                    f.Controls.Add(respanel4)
-                    respanel4.BackColor = Color.White
+                    f.Controls.Add(respanel)
+                    respanel.BackColor = Color.White
                     ' Panels whose names contain "paneli" are sent behind the new docked strip.
                     ' This lets them claim their docked edges before it.
                     For Each c In f.Controls
@@ -145,30 +145,30 @@ Partial Public Class Form2
                             Exit For
                         End If
                     Next
-                    respanel4.Controls.Add(pb)
-                    sw = True
+                    respanel.Controls.Add(pb)
+                    plotwindowfound = True
                 Else
-                    sw = False
+                    plotwindowfound = False
                 End If
                 Dim chart As DataVisualization.Charting.Chart
-                Dim asdasd As Panel
+                Dim resultspanel As Panel
                 For Each c2 As Control In resultsform.Controls
                     If c2.GetType().ToString() = "System.Windows.Forms.DataVisualization.Charting.Chart" Then
                         chart = c2
                     End If
                     If c2.Name.Contains("resultsform") Then
-                        asdasd = c2
+                        resultspanel = c2
                     End If
                 Next
 
-                ' Without this exit, a later window with a different title would reset sw to
+                ' Without this exit, a later window with a different title would reset plotwindowfound to
                 ' False.
-                If sw = True Then
+                If plotwindowfound = True Then
                     Exit For
                 End If
             Next
-            If sw = False Then MsgBox("Please perform a similarity plot first")
-            If sw = True Then
+            If plotwindowfound = False Then MsgBox("Please perform a similarity plot first")
+            If plotwindowfound = True Then
                 resultsform.Focus()
             End If
 
@@ -179,14 +179,14 @@ Partial Public Class Form2
 
         Dim sequencelength As Integer
         Dim chart1 As DataVisualization.Charting.Chart
-        Dim splitcontainer4 As SplitContainer
-        Dim form4 As Form = sender.findform()
+        Dim thesplit As SplitContainer
+        Dim hostform As Form = sender.findform()
         Dim wpos As Integer = 0
         Dim wwidth As Integer = 0
-        For i = 0 To form4.Controls.Count - 1
-            If form4.Controls(i).GetType().ToString() = "System.Windows.Forms.SplitContainer" Then
-                splitcontainer4 = form4.Controls(i)
-                chart1 = splitcontainer4.Panel1.Controls(0)
+        For i = 0 To hostform.Controls.Count - 1
+            If hostform.Controls(i).GetType().ToString() = "System.Windows.Forms.SplitContainer" Then
+                thesplit = hostform.Controls(i)
+                chart1 = thesplit.Panel1.Controls(0)
                 sequencelength = chart1.ChartAreas(0).AxisX.Maximum
 
                 wpos = chart1.ChartAreas(0).AxisX.ValueToPixelPosition(0)
@@ -194,7 +194,7 @@ Partial Public Class Form2
                 Exit For
             End If
         Next
-        For Each c1 As Object In form4.Controls
+        For Each c1 As Object In hostform.Controls
             If c1.Name = "respanel" Then
 
                 ' Every control inside respanel must be a PictureBox, because this loop casts each
@@ -210,15 +210,15 @@ Partial Public Class Form2
     Private Sub resultsformResize(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
 
 
-        Dim form4 As Form = sender.findform()
+        Dim hostform As Form = sender.findform()
         Dim wpos As Integer = 0
         Dim wwidth As Integer = 0
         Dim chart1 As DataVisualization.Charting.Chart = Nothing
-        Dim splitcontainer4 As SplitContainer = Nothing
-        For i = 0 To form4.Controls.Count - 1
-            If form4.Controls(i).GetType().ToString() = "System.Windows.Forms.SplitContainer" Then
-                splitcontainer4 = form4.Controls(i)
-                chart1 = splitcontainer4.Panel1.Controls(0)
+        Dim thesplit As SplitContainer = Nothing
+        For i = 0 To hostform.Controls.Count - 1
+            If hostform.Controls(i).GetType().ToString() = "System.Windows.Forms.SplitContainer" Then
+                thesplit = hostform.Controls(i)
+                chart1 = thesplit.Panel1.Controls(0)
                 Dim sequencelength As Integer
                 sequencelength = chart1.ChartAreas(0).AxisX.Maximum
                 wpos = chart1.ChartAreas(0).AxisX.ValueToPixelPosition(0)
@@ -226,7 +226,7 @@ Partial Public Class Form2
                 Exit For
             End If
         Next
-        For Each c1 As Object In form4.Controls
+        For Each c1 As Object In hostform.Controls
             If c1.Name = "respanel" Then
                 ' Focusing the strip panel lets it receive mouse wheel events for zooming.
                 c1.focus()
@@ -240,12 +240,12 @@ Partial Public Class Form2
         Next
         ' Only the first of svbtn or helpbtn found is moved, 2 pixels above the split container's
         ' bottom.
-        For Each c As Object In form4.Controls
+        For Each c As Object In hostform.Controls
             If c.name = "svbtn" Then
-                c.Top = splitcontainer4.Bottom - c.Height - 2
+                c.Top = thesplit.Bottom - c.Height - 2
                 Exit For
             ElseIf c.name = "helpbtn" Then
-                c.Top = splitcontainer4.Bottom - c.Height - 2
+                c.Top = thesplit.Bottom - c.Height - 2
 
                 Exit For
             End If

@@ -83,19 +83,19 @@ Partial Public Class Form2
                                 frag = muscleseqhash(ListBox4.Text & "-" & ntsequ)
                             End If
                             Dim MotifStart As Integer = DataGridView1.Item(2, t).Value
-                            Dim motifwidth As Integer = DataGridView1.Item(3, t).Value
+                            Dim motifend As Integer = DataGridView1.Item(3, t).Value
                             Dim genomicpos As Integer = 0
                             Dim tracker As Integer = 0
                             Dim boolybool As Boolean = False
                             ' Walks the gapped row and counts only non-gap characters, turning
                             ' ungapped positions into alignment columns. Columns 2 and 3 hold the
-                            ' start and the end position, not a width. For frag "A-CGTA", start 2
+                            ' start and the end position (MotifStart and motifend). For frag "A-CGTA", start 2
                             ' and end 4 give flank_5 = 2 and flank_3 = 4. flank_5 is taken on the
                             ' start residue's own column only, not on the gaps after it, where the
                             ' count still equals the start. If the end is 0 or less the raw grid
                             ' values stay in flank_5 and flank_3; if it exceeds the ungapped
                             ' length, Substring throws and the Catch shows the message.
-                            Do While tracker < motifwidth
+                            Do While tracker < motifend
                                 If frag.Substring(genomicpos, 1).ToString = "-" Then
 
                                 Else
@@ -104,7 +104,7 @@ Partial Public Class Form2
                                 If tracker = MotifStart And frag.Substring(genomicpos, 1) <> "-" Then
                                     flank_5 = genomicpos
                                 End If
-                                If tracker = motifwidth Then
+                                If tracker = motifend Then
                                     flank_3 = genomicpos
                                 End If
                                 genomicpos += 1

@@ -51,25 +51,25 @@ Partial Public Class Form2
                 ' "startlabel" and sets nowend, and the second click reads that label back.
                 If chkeydown = True And Not nowend Then
                     'First click is made in a chart area
-                    Dim label1 As New Label
-                    label1.Width = 1 'width, height & position set according to coordinates accesed by yvalues and x value (xvalue = x coord.)
+                    Dim startlabel As New Label
+                    startlabel.Width = 1 'width, height & position set according to coordinates accesed by yvalues and x value (xvalue = x coord.)
                     ' Pixel Y grows downward, so the pixel for value 0 minus the pixel for value
                     ' 10 gives the positive height of the band from 0 to 10.
-                    label1.Height = CInt(sender.ChartAreas(0).AxisY.ValueToPixelPosition(0)) - CInt(sender.ChartAreas(0).AxisY.ValueToPixelPosition(10))
-                    label1.Name = "startlabel"
+                    startlabel.Height = CInt(sender.ChartAreas(0).AxisY.ValueToPixelPosition(0)) - CInt(sender.ChartAreas(0).AxisY.ValueToPixelPosition(10))
+                    startlabel.Name = "startlabel"
                     ' The label is added to the form rather than the chart, so the chart's pixel Y
                     ' is shifted by the grandparent's Top.
-                    label1.Top = CInt(sender.ChartAreas(0).AxisY.ValueToPixelPosition(10)) + sender.Parent.Parent.Top 'applicable if only 1 chart exists within #form1.
-                    label1.TextAlign = ContentAlignment.MiddleCenter
-                    label1.BackColor = Color.MediumPurple
-                    label1.BorderStyle = Windows.Forms.BorderStyle.FixedSingle
-                    label1.Visible = True
-                    label1.Left = e.X
-                    AddHandler label1.MouseMove, AddressOf blastselectmouse
+                    startlabel.Top = CInt(sender.ChartAreas(0).AxisY.ValueToPixelPosition(10)) + sender.Parent.Parent.Top 'applicable if only 1 chart exists within #form1.
+                    startlabel.TextAlign = ContentAlignment.MiddleCenter
+                    startlabel.BackColor = Color.MediumPurple
+                    startlabel.BorderStyle = Windows.Forms.BorderStyle.FixedSingle
+                    startlabel.Visible = True
+                    startlabel.Left = e.X
+                    AddHandler startlabel.MouseMove, AddressOf blastselectmouse
                     Dim hostform As Form = sender.FindForm
-                    hostform.Controls.Add(label1)
+                    hostform.Controls.Add(startlabel)
 
-                    label1.BringToFront()
+                    startlabel.BringToFront()
                     nowend = True
                     sender.Focus()                      'set focus to sender control, needed to not focus a control that also has keydown eventhandlers.
                 Else

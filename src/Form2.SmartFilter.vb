@@ -178,11 +178,11 @@ Partial Public Class Form2
                     Dim bitmatch As System.Text.RegularExpressions.Match = accession_and_bitscore_from_blastresults.Match(st)
                     If bitmatch.Success Then
 
-                        Dim accessionns As String = bitmatch.Groups(1).ToString
-                        Dim bitscorrre As String = bitmatch.Groups(2).ToString
+                        Dim hit_accession As String = bitmatch.Groups(1).ToString
+                        Dim bitscore As String = bitmatch.Groups(2).ToString
 
                         ' Each segment keeps its highest score (Val reads the dot whatever the culture).
-                        If Val(bitscorrre) > Val(bitscorehash(accessionns)) Then bitscorehash(accessionns) = bitscorrre
+                        If Val(bitscore) > Val(bitscorehash(hit_accession)) Then bitscorehash(hit_accession) = bitscore
 
 
                     End If
@@ -221,7 +221,7 @@ Partial Public Class Form2
                 End If
             Next
 
-            Dim prevnext As Boolean = False
+            Dim overlaps As Boolean = False
             ' A donor label that overlaps no other donor label is kept in filteredarray whatever
             ' its score.
             For Each m In Panel1.Controls
@@ -230,14 +230,14 @@ Partial Public Class Form2
                         If n.Name <> "Label0" And n.Name <> "Label3" Then
                             If n.Name <> "Label3" And n.Name <> m.Name Then
                                 If m.Bounds.IntersectsWith(n.Bounds) Then
-                                    prevnext = True
+                                    overlaps = True
                                     Exit For
                                 End If
                             End If
                         End If
                     Next
                 End If
-                If prevnext = False Then
+                If overlaps = False Then
                     Dim matching_string As String = m.Text.Replace("Possible donor: ", "")
                     Dim mati As System.Text.RegularExpressions.Match = plot_id.Match(matching_string)
                     Dim mate As System.Text.RegularExpressions.Match = from_to.Match(matching_string)
@@ -250,7 +250,7 @@ Partial Public Class Form2
                         End If
                     End If
                 Else
-                    prevnext = False
+                    overlaps = False
                 End If
             Next
 

@@ -45,20 +45,20 @@ Partial Public Class Form2
         Next
 
 
-        Dim state4 As Boolean = False
+        Dim found As Boolean = False
         For Each key In genbankexp_hash.Keys
             ' Option Compare Text makes this match ignore case, and the added item keeps the key's
             ' stored spelling, in the form "id - group".
             If added_sequence_id = key Then
                 CheckedListBox1.Items.Add((key) & " - " & genbankexp_hash(key))
                 CheckedListBox1.SetItemChecked(CheckedListBox1.Items.Count - 1, True)
-                state4 = True
+                found = True
                 Exit For
             End If
         Next
         ' Only reached when no list item matched, e.g. an empty list with cancelled input.
         If added_sequence_id = "" Then Exit Sub
-        If state4 = False Then
+        If found = False Then
             MsgBox("Sequence not found.")
             added_sequence_id = ""
         Else
@@ -162,8 +162,8 @@ Partial Public Class Form2
                 End If
             Next
         Loop While Me.Panel11.Controls.Count > 0
-        Dim e3 As Integer
-        e3 = 0
+        Dim rowoffset As Integer
+        rowoffset = 0
         Dim newlabel3 As Label
         newlabel3 = Nothing
         For Each Control3 As Windows.Forms.Control In Me.Panel3.Controls
@@ -174,8 +174,8 @@ Partial Public Class Form2
             If Control3.Name <> "newlabel3" And Control3.Text <> Nothing Then
                 Dim labelbox3 As New Label
                 Dim labelname3 As New Label
-                labelbox3.Name = "piclabel" & e3
-                labelname3.Name = "piclabeltext" & e3
+                labelbox3.Name = "piclabel" & rowoffset
+                labelname3.Name = "piclabeltext" & rowoffset
                 labelbox3.BackColor = Control3.BackColor
                 labelname3.BackColor = Color.Transparent
                 labelbox3.AutoSize = False
@@ -183,14 +183,14 @@ Partial Public Class Form2
                 labelname3.Text = Control3.Text
                 labelbox3.Width = 20
                 labelbox3.Height = 20
-                labelbox3.Top = e3 + 20
-                labelname3.Top = e3 + 23
+                labelbox3.Top = rowoffset + 20
+                labelname3.Top = rowoffset + 23
                 labelbox3.Left = 10
                 labelname3.Left = 50
                 labelbox3.BorderStyle = BorderStyle.FixedSingle
                 Me.Panel11.Controls.Add(labelbox3)
                 Me.Panel11.Controls.Add(labelname3)
-                e3 = e3 + 25
+                rowoffset = rowoffset + 25
             Else
                 newlabel3 = Control3
                 newlabel3.Visible = False
@@ -208,23 +208,23 @@ Partial Public Class Form2
             End If
         Next
 
-        Dim max_right1 As Integer = 0
-        Dim max_bottom1 = 0
+        Dim legend_right As Integer = 0
+        Dim legend_bottom = 0
         Me.Panel11.BackColor = Color.White
         For Each Control4 As Control In Panel11.Controls
-            If Control4.Right > max_right1 Then
-                max_right1 = Control4.Right
+            If Control4.Right > legend_right Then
+                legend_right = Control4.Right
             End If
-            If Control4.Bottom > max_bottom1 Then
-                max_bottom1 = Control4.Bottom
+            If Control4.Bottom > legend_bottom Then
+                legend_bottom = Control4.Bottom
             End If
         Next
 
         Dim bottom_pos As Integer
-        If max_bottom > max_bottom1 = True Then
+        If max_bottom > legend_bottom = True Then
             bottom_pos = max_bottom
         Else
-            bottom_pos = max_bottom1
+            bottom_pos = legend_bottom
         End If
 
 
@@ -251,11 +251,11 @@ Partial Public Class Form2
 
         ' The legend panel is grown the same way and is set to the taller of the two heights, so
         ' both pictures line up. It is restored to 272x113 afterwards.
-        Me.Panel11.Width = Me.Panel11.Width + (max_right1 - Me.Panel11.Width)
+        Me.Panel11.Width = Me.Panel11.Width + (legend_right - Me.Panel11.Width)
         Me.Panel11.Height = bottom_pos
-        Dim newBitmap1 As New Bitmap(Me.Panel11.Width, Me.Panel11.Height)
-        drawtobitmap_with_children(Me.Panel11, newBitmap1)
-        PictureBox1.BackgroundImage = newBitmap1
+        Dim legendBitmap As New Bitmap(Me.Panel11.Width, Me.Panel11.Height)
+        drawtobitmap_with_children(Me.Panel11, legendBitmap)
+        PictureBox1.BackgroundImage = legendBitmap
         Me.PictureBox1.SizeMode = PictureBoxSizeMode.AutoSize
 
         Me.PictureBox1.Width = Me.Panel11.Width
@@ -276,10 +276,10 @@ Partial Public Class Form2
         ' combined image shown in PictureBox3.
         Me.Panel5.Width = PictureBox1.Width + PictureBox2.Width
         Me.Panel5.Height = PictureBox1.Height
-        Dim newBitmap3 As New Bitmap(Me.Panel5.Width, Me.Panel5.Height)
-        drawtobitmap_with_children(Me.Panel5, newBitmap3)
+        Dim combinedBitmap As New Bitmap(Me.Panel5.Width, Me.Panel5.Height)
+        drawtobitmap_with_children(Me.Panel5, combinedBitmap)
 
-        PictureBox3.Image = newBitmap3
+        PictureBox3.Image = combinedBitmap
         PictureBox3.Size = Panel5.Size
 
         SaveFileDialog1.FileName = "Results"
@@ -297,7 +297,7 @@ Partial Public Class Form2
         ListBox6.Items.Clear()
         ListBox7.Items.Clear()
 
-        Dim state As Object
+        Dim merged As Object
         Dim scorelist = New List(Of String)
         fromstoshash.Clear()
         'First handle of the results
@@ -333,7 +333,7 @@ Partial Public Class Form2
                 ListBox7.Items.Add(array4(x3))
             Next
 k2:
-            state = False
+            merged = False
             For y3 = 0 To ListBox7.Items.Count - 1
                 Dim generegex = New Regex("(\S+) (\S+)")
                 Dim genematch = generegex.Match(ListBox7.Items(y3))
@@ -352,33 +352,33 @@ k2:
                     If ListBox7.Items(y4) = Nothing Then
                         Exit For
                     ElseIf x1 <= x2 And x2 <= y1 And y2 >= y1 Then
-                        state = True
+                        merged = True
                         y1 = y2
                         x4 = y4
                         Exit For
                     ElseIf x1 <= x2 And y2 <= y1 Then
-                        state = True
+                        merged = True
                         x4 = y4
                         Exit For
                     ElseIf y1 = x2 Then
-                        state = True
+                        merged = True
                         y1 = y2
                         x4 = y4
                         Exit For
                     ElseIf x1 >= x2 And y2 >= x1 Then
-                        state = True
+                        merged = True
                         x1 = x2
                         If y2 > y1 Then y1 = y2
                         x4 = y4
                         Exit For
                     ElseIf x1 = y2 Then
-                        state = True
+                        merged = True
                         x1 = x2
                         x4 = y4
                         Exit For
                     End If
                 Next
-                If state = True Then
+                If merged = True Then
                     ListBox7.Items(y3) = x1 & " " & y1
                     ListBox7.Items.RemoveAt(x4)
                     ' Restart the scan from the top after every merge: the For bounds were fixed
@@ -427,29 +427,29 @@ k2:
             ' selection. For example, 129 of a 500-long sequence gives 25.8, and CInt below rounds
             ' it to 26.
             fromstoshash1(key1) = (CDbl(fromstoshash(key1)) / CDbl(Form1.Seqhash(ListBox4.SelectedItem.ToString).length) * 100)
-            Dim max_position_as_string = fromstoshash1(key1).ToString()
-            list3.Add(CInt(max_position_as_string))
+            Dim percentage_as_string = fromstoshash1(key1).ToString()
+            list3.Add(CInt(percentage_as_string))
             ' Keyed by the rounded percentage, so the sorted list3 values can be turned back into
             ' "26% G" lines; groups of the same percentage share the key's list.
-            If percentage_hash(CInt(max_position_as_string)) Is Nothing Then percentage_hash(CInt(max_position_as_string)) = New List(Of String)
-            percentage_hash(CInt(max_position_as_string)).Add("% " & key1)
+            If percentage_hash(CInt(percentage_as_string)) Is Nothing Then percentage_hash(CInt(percentage_as_string)) = New List(Of String)
+            percentage_hash(CInt(percentage_as_string)).Add("% " & key1)
         Next
         list3.Sort()
         ListBox8.Sorted = False
-        For Each Integer1 In list3.Distinct()
-            For Each group_line In percentage_hash(Integer1)
-                ListBox8.Items.Add(Integer1.ToString & group_line)
+        For Each percentage In list3.Distinct()
+            For Each group_line In percentage_hash(percentage)
+                ListBox8.Items.Add(percentage.ToString & group_line)
             Next
         Next
-        ' c3 holds the original count, because the loop below appends copies of the items in
+        ' originalcount holds the original count, because the loop below appends copies of the items in
         ' reverse order after the originals.
-        Dim c3 = ListBox8.Items.Count()
+        Dim originalcount = ListBox8.Items.Count()
         Dim y As Integer
         For y = ListBox8.Items.Count() - 1 To 0 Step -1
             ListBox8.Items(y) = ListBox8.Items(y).ToString
             ListBox8.Items.Add(ListBox8.Items(y))
         Next
-        For y = 0 To c3 - 1
+        For y = 0 To originalcount - 1
             ListBox8.Items.RemoveAt(CInt(ListBox8.SelectedItem))
         Next
 
@@ -510,10 +510,10 @@ k2:
 
 
             For Each key In hash.Keys
-                Dim match3 = genotyping_regex.Match(key)
-                If match3.Success() Then
-                    displayname_q = match3.Groups(1).ToString()
-                    displayname_d = match3.Groups(2).ToString()
+                Dim keymatch = genotyping_regex.Match(key)
+                If keymatch.Success() Then
+                    displayname_q = keymatch.Groups(1).ToString()
+                    displayname_d = keymatch.Groups(2).ToString()
                     Dim exportpath As String
                     exportpath = FolderBrowserDialog1.SelectedPath
                     Dim major_donor As String = Nothing

@@ -85,20 +85,20 @@ Partial Public Class Form2
                       RichTextBox1.Clear()
                       RichTextBox1.Visible = True
                   End Sub)
-        Dim prog0 As New Process
-        Dim prog0start As New ProcessStartInfo
-        prog0start.FileName = "muscle.exe"
+        Dim muscleproc As New Process
+        Dim musclestartinfo As New ProcessStartInfo
+        musclestartinfo.FileName = "muscle.exe"
         ' The relative file names are resolved against the working directory.
-        prog0start.Arguments = "-in for_muscle -out muscle_aln"
+        musclestartinfo.Arguments = "-in for_muscle -out muscle_aln"
         ' Redirecting the output requires UseShellExecute to be False.
-        prog0start.UseShellExecute = False
-        prog0start.CreateNoWindow = True
-        prog0start.RedirectStandardOutput = True
-        prog0start.RedirectStandardError = True
-        prog0.StartInfo = prog0start
-        prog0.Start()
-        Dim output As StreamReader = prog0.StandardOutput
-        Dim erroutput As StreamReader = prog0.StandardError
+        musclestartinfo.UseShellExecute = False
+        musclestartinfo.CreateNoWindow = True
+        musclestartinfo.RedirectStandardOutput = True
+        musclestartinfo.RedirectStandardError = True
+        muscleproc.StartInfo = musclestartinfo
+        muscleproc.Start()
+        Dim output As StreamReader = muscleproc.StandardOutput
+        Dim erroutput As StreamReader = muscleproc.StandardError
         ' ReadToEnd blocks until the program closes its output, so the text is complete before
         ' bgw2 is cleared. The error stream is read at the same time, so that neither pipe fills
         ' up and stops the aligner.
@@ -107,7 +107,7 @@ Partial Public Class Form2
         Me.Invoke(Sub() RichTextBox1.Text += outtext & errtext.Result)
         output.Close()
         erroutput.Close()
-        prog0.Close()
+        muscleproc.Close()
         bgw2 = False
         Me.Invoke(Sub() RichTextBox1.Visible = False)
     End Sub
@@ -130,12 +130,12 @@ Partial Public Class Form2
                 If c.bottom > maxfbottom And c.name <> "Label3" Then maxfbottom = c.bottom
             Next
 
-            Dim overlap2 As Boolean
+            Dim overlap As Boolean
             Dim formerpos As Integer
             Dim cahb As Control
             Dim cahb2 As Control
             Do
-                overlap2 = False
+                overlap = False
                 formerpos = 0
                 cahb = Nothing
                 cahb2 = Nothing
@@ -159,12 +159,12 @@ Partial Public Class Form2
                                 ' removing itself when it meets its own bounds.
                                 If Control2.Width > cahb2.Width Then
                                     cahb = cahb2
-                                    overlap2 = True
+                                    overlap = True
                                     Exit Do
                                 Else
                                     If Control2.Width < cahb2.Width Then
                                         cahb = Control2
-                                        overlap2 = True
+                                        overlap = True
                                         Exit Do
                                     End If
                                 End If
@@ -173,17 +173,17 @@ Partial Public Class Form2
                         cahb2.Top += 5
                     Loop
                     cahb2.Top = formerpos
-                    If overlap2 = True Then
+                    If overlap = True Then
                         Exit For
                     End If
                 Next
                 ' After a removal the scan restarts from the first control, because the collection
                 ' has changed. The loop ends only after a full pass finds no overlap.
-                If overlap2 = True Then
+                If overlap = True Then
                     cahb2.Top = formerpos 'return IL12B cursor to original position
                     Panel1.Controls.Remove(cahb) 'remove IFN-g
                     cahb.Dispose()
-                    overlap2 = False
+                    overlap = False
                 Else
                     Exit Do
                 End If
@@ -195,12 +195,12 @@ Partial Public Class Form2
                     heightlist.Add(Panel1.Controls(i).Top)
                 End If
             Next
-            Dim heightlist2 As List(Of Integer) = heightlist.Distinct().ToList() 'sort doesnt work for pure lists
-            heightlist2.Sort()
+            Dim distincttops As List(Of Integer) = heightlist.Distinct().ToList() 'sort doesnt work for pure lists
+            distincttops.Sort()
             Dim lowesttop As Integer = 30
-            For i As Integer = 0 To heightlist2.Count - 1
+            For i As Integer = 0 To distincttops.Count - 1
                 For i2 As Integer = 0 To Panel1.Controls.Count - 1
-                    If (Panel1.Controls(i2).Name <> "Label0" And Panel1.Controls(i2).Name <> "Label3") And Panel1.Controls(i2).Top = heightlist2(i) Then
+                    If (Panel1.Controls(i2).Name <> "Label0" And Panel1.Controls(i2).Name <> "Label3") And Panel1.Controls(i2).Top = distincttops(i) Then
                         ' Each distinct top becomes its own evenly spaced row. Example: tops 25,
                         ' 60, 60, 95 become 40, 70, 70, 100. Controls at top 20 or above keep
                         ' their place.
@@ -304,21 +304,21 @@ Partial Public Class Form2
             If Row.Index = DataGridView1.Rows.Count - 1 Then Exit Sub
             Dim endpos As Integer = Row.Cells(3).Value
             Dim seqname As String = Row.Cells(5).Value.ToString
-            Dim seq5 As String
+            Dim acceptorseq As String
             If muscledbool = False And seqname <> Nothing Then
                 If Form1.Seqhash.ContainsKey(seqname) Then
-                    seq5 = Form1.Seqhash.Item(seqname)
+                    acceptorseq = Form1.Seqhash.Item(seqname)
                 Else
-                    seq5 = Form1.dbhash.Item(seqname)
+                    acceptorseq = Form1.dbhash.Item(seqname)
                 End If
             Else
                 ' When muscledbool is set, the aligned copy is looked up under the key "<ListBox4
                 ' text>-<acceptor ID>".
-                seq5 = muscleseqhash.Item(ListBox4.Text & "-" & seqname)
+                acceptorseq = muscleseqhash.Item(ListBox4.Text & "-" & seqname)
             End If
             ' Gaps are dropped before the length is compared. Example: "AC-GT" has length 4, so an
             ' end position of 5 fails.
-            If Len(seq5.Replace("-", "")) < endpos Then
+            If Len(acceptorseq.Replace("-", "")) < endpos Then
                 passed_the_check = False
                 MsgBox("End position " & CStr(endpos) & " out of range for sequence: " & seqname)
                 Exit Sub

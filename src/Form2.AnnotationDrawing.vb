@@ -96,7 +96,7 @@ Partial Public Class Form2
                             ' values stay in flank_5 and flank_3; if it exceeds the ungapped
                             ' length, Substring throws and the Catch shows the message.
                             Do While tracker < motifend
-                                If frag.Substring(genomicpos, 1).ToString = "-" Then
+                                If frag.Substring(genomicpos, 1) = "-" Then
 
                                 Else
                                     tracker += 1

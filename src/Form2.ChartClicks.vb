@@ -82,15 +82,11 @@ Partial Public Class Form2
                                 Dim a As Integer = CInt(sender.ChartAreas(0).AxisX.PixelPositionToValue(elmnt.left))
                                 'calculate coordinate end
                                 Dim b As Integer = CInt(sender.ChartAreas(0).AxisX.PixelPositionToValue(elmnt.width + elmnt.left))
-                                Dim ownerform As Form
-                                ownerform = sender.FindForm
                                 'get form's title and parse for accession no.
-                                Dim ownertext As String = ownerform.Text
-                                Dim Match As Match = query_for_ncbi.Match(ownertext)
+                                Dim Match As Match = query_for_ncbi.Match(hostform.Text)
                                 If Match.Success Then
-                                    Dim Seqforchart As String = Match.Groups.Item(1).ToString 'The 1st group =  accession no.
-                                    Dim accession As String = Seqforchart
-                                    Seqforchart = Form1.Seqhash(Seqforchart)
+                                    Dim accession As String = Match.Groups.Item(1).ToString 'The 1st group =  accession no.
+                                    Dim Seqforchart As String = Form1.Seqhash(accession)
                                     '-- Get original blast sequence --- (If muscle set, get muscle sequence.)
                                     Dim seqstartatb, seqendatb As Integer
                                     Dim textstr As String

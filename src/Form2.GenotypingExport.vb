@@ -23,16 +23,11 @@ Partial Public Class Form2
 
     Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
         Handles Button6.Click
-        Dim str As Object = "Enter the ID of a sequence included in the query or database file"
-        Dim str7 As Object = "Add sequence"
-        Dim str8 As String = ""
 
         Dim added_sequence_id As String
-        added_sequence_id = InputBox(str, str7, str8, 100, 100)
+        added_sequence_id = InputBox("Enter the ID of a sequence included in the query or database file", "Add sequence", "", 100, 100)
 
-        Dim i = CheckedListBox1.Items.Count - 1
-        Dim e3 As Integer
-        For e3 = 0 To i
+        For e3 As Integer = 0 To CheckedListBox1.Items.Count - 1
             If CheckedListBox1.Items.Item(e3).ToString.Contains((added_sequence_id + " - ")) Then
                 ' When the input is cancelled it is empty, and " - " alone is contained in every
                 ' item. Exit quietly here instead of reporting a duplicate.
@@ -100,9 +95,7 @@ Partial Public Class Form2
         Handles CheckBox7.CheckedChanged
         If CheckBox7.Checked = False Then
             ListBox4.Items.Clear()
-            Dim s3 As Integer
-            s3 = list4.Count - 1
-            For e3 As Integer = 0 To s3
+            For e3 As Integer = 0 To list4.Count - 1
                 ListBox4.Items.Add(list4(e3))
             Next
             list4.Clear()
@@ -115,9 +108,7 @@ Partial Public Class Form2
             Form11.Visible = True
             Me.Enabled = False
             Form11.ListBox1.Items.Clear()
-            Dim s3 As Integer
-            s3 = ListBox4.Items.Count - 1
-            For e3 As Integer = 0 To s3
+            For e3 As Integer = 0 To ListBox4.Items.Count - 1
                 If Not Form11.ListBox1.Items.Contains(genbankexp_hash(ListBox4.Items(e3))) Then
                     Form11.ListBox1.Items.Add(genbankexp_hash(ListBox4.Items(e3)))
                 End If
@@ -135,15 +126,11 @@ Partial Public Class Form2
         ' The fixed folder is made when it is missing, and characters invalid in file names become
         ' "_", so each query's file is written inside it.
         Directory.CreateDirectory("C:\files\")
-        Dim s3 As Integer
-        s3 = ListBox4.Items.Count - 1
-        For e3 As Integer = 0 To s3
+        For e3 As Integer = 0 To ListBox4.Items.Count - 1
             ListBox4.SelectedIndex = e3
             Dim outStream As New StreamWriter("C:\files\" & String.Join("_", ListBox4.SelectedItem.ToString().Split(Path.GetInvalidFileNameChars())) + ".txt", False, Encoding.ASCII)
             outStream.WriteLine(ListBox4.SelectedItem.ToString())
-            Dim b4 As Integer
-            b4 = CheckedListBox1.Items.Count - 1
-            For e4 As Integer = 0 To b4
+            For e4 As Integer = 0 To CheckedListBox1.Items.Count - 1
                 CheckedListBox1.SelectedIndex = e4
                 outStream.WriteLine(CheckedListBox1.SelectedItem.ToString())
             Next
@@ -327,9 +314,7 @@ Partial Public Class Form2
         For Each key In fromstoshash.Keys
             Dim array4() As String = fromstoshash(key).ToString().Split(",")
             ListBox7.Items.Clear()
-            array4 = array4.ToArray
-            Dim length4 = array4.Count - 1
-            For x3 = 0 To length4
+            For x3 = 0 To array4.Count - 1
                 ListBox7.Items.Add(array4(x3))
             Next
 k2:
@@ -401,7 +386,7 @@ k2:
 
         ' Distinct compares the strings by value, so a group and span that appear more than once
         ' are listed once.
-        ListBox6.Items.AddRange(b.AsEnumerable().Distinct().ToArray())
+        ListBox6.Items.AddRange(b.Distinct().ToArray())
         ListBox6.Sorted = True
 
         fromstoshash.Clear()
@@ -530,8 +515,8 @@ k2:
                     displayname_q0 = displayname_q.Replace("\", "_")
                     ' Invalid file-name characters become "_", and FileInfo.Name keeps only the
                     ' last path segment, so each query maps to one file inside the chosen folder.
-                    Dim filenametocheckq As New IO.FileInfo(System.Text.RegularExpressions.Regex.Replace(displayname_q, String.Format("[{0}]", String.Join(String.Empty, New String() {New String(System.IO.Path.GetInvalidFileNameChars())})), "_"))
-                    displayname_q0 = filenametocheckq.Name.ToString
+                    Dim filenametocheckq As New IO.FileInfo(System.Text.RegularExpressions.Regex.Replace(displayname_q, String.Format("[{0}]", New String(System.IO.Path.GetInvalidFileNameChars())), "_"))
+                    displayname_q0 = filenametocheckq.Name
 
                     ' The first pair for a query creates the file with the query (_Q), its major
                     ' donor (_MD) and the donor (_D). Later pairs only append their donor.

@@ -63,7 +63,7 @@ Partial Public Class Form2
                 bmp5 = bitmap
                 ' Characters invalid in file names become "_". Example: "Plot: A/B" becomes "Plot_
                 ' A_B".
-                Dim f2 As New FileInfo(Regex.Replace(f.Text, String.Format("[{0}]", String.Join(String.Empty, New String(Path.GetInvalidFileNameChars()))), "_"))
+                Dim f2 As New FileInfo(Regex.Replace(f.Text, String.Format("[{0}]", New String(Path.GetInvalidFileNameChars())), "_"))
                 SaveFileDialog2.FileName = f2.ToString.Replace(": ", "_")
                 SaveFileDialog2.DefaultExt = "png"
                 SaveFileDialog2.Filter = "Png files (*.png)|*.png|All files (*.*)|*.*"
@@ -320,7 +320,7 @@ Partial Public Class Form2
             ' end position of 5 fails.
             If Len(acceptorseq.Replace("-", "")) < endpos Then
                 passed_the_check = False
-                MsgBox("End position " & CStr(endpos) & " out of range for sequence: " & seqname)
+                MsgBox("End position " & endpos & " out of range for sequence: " & seqname)
                 Exit Sub
             End If
         Next

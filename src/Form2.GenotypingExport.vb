@@ -10,7 +10,7 @@ Imports System.Windows.Forms.DataVisualization.Charting
 Partial Public Class Form2
     Inherits System.Windows.Forms.Form
 
-    'file to paint
+    'the genotyping results text file chosen in SaveFileDialog3
     Private mergedfilepath As String
 
     Friend WithEvents CheckBox7 As System.Windows.Forms.CheckBox

@@ -9,8 +9,8 @@ Partial Public Class Form2
 
     Friend WithEvents RichTextBox1 As System.Windows.Forms.RichTextBox
 
-    Dim bmp5 As Image  'is used in save_as
-    'bgw1 is used exclusively to call the align (muscle) form2 action
+    Dim bmp5 As Image  'is used in SaveFileDialog2_FileOk
+    'BackgroundWorker2_DoWork runs the align (muscle) form2 action and clears bgw2
 
 
     Private Sub svbtn_click(ByVal sender As System.Object, ByVal e As System.EventArgs)

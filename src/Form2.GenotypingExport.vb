@@ -403,7 +403,7 @@ k2:
             End If
         Next
 
-        fromstoshash1.Clear()
+        coverage_percent_hash.Clear()
         ListBox8.Items.Clear()
         Dim list3 As New List(Of Integer)
         percentage_hash.Clear()
@@ -411,8 +411,8 @@ k2:
             ' Coverage as a percent of the query selected in ListBox4, which must have a
             ' selection. For example, 129 of a 500-long sequence gives 25.8, and CInt below rounds
             ' it to 26.
-            fromstoshash1(key1) = (CDbl(fromstoshash(key1)) / CDbl(Form1.Seqhash(ListBox4.SelectedItem.ToString).length) * 100)
-            Dim percentage_as_string = fromstoshash1(key1).ToString()
+            coverage_percent_hash(key1) = (CDbl(fromstoshash(key1)) / CDbl(Form1.Seqhash(ListBox4.SelectedItem.ToString).length) * 100)
+            Dim percentage_as_string = coverage_percent_hash(key1).ToString()
             list3.Add(CInt(percentage_as_string))
             ' Keyed by the rounded percentage, so the sorted list3 values can be turned back into
             ' "26% G" lines; groups of the same percentage share the key's list.

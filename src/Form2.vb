@@ -14,7 +14,7 @@ Partial Public Class Form2
     Public bitscorehash As New Hashtable
     Public acceptorhash As New Hashtable
     Public fromstoshash As New Hashtable
-    Public fromstoshash1 As New Hashtable
+    Public coverage_percent_hash As New Hashtable
     Public percentage_hash As New Hashtable
     Public list4 As New ArrayList
 
